@@ -1,0 +1,4 @@
+Partial Class FrmDoc
+    Inherits System.Windows.Forms.Form
+
+End Class

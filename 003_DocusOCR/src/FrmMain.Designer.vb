@@ -1,0 +1,50 @@
+Partial Class FrmMain
+    Inherits DevExpress.XtraBars.Ribbon.RibbonForm
+
+    Friend WithEvents RibbonControl As DevExpress.XtraBars.Ribbon.RibbonControl
+    Friend WithEvents RibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents RibbonPageGroupDoc As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RibbonStatusBar As DevExpress.XtraBars.Ribbon.RibbonStatusBar
+    Friend WithEvents RibbonPageVista As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents RibbonPageGroupSkin As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RibbonPageA3Erp As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents RibbonPageGroupMaestrosA3erp As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RibbonPageAyuda As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents RibbonPageGroupInformacion As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BBI_AcercaDe As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SkinDropDownButtonItem1 As DevExpress.XtraBars.SkinDropDownButtonItem
+    Friend WithEvents SkinPaletteDropDownButtonItem1 As DevExpress.XtraBars.SkinPaletteDropDownButtonItem
+    Friend WithEvents RibbonPageGroupCarteraA3erp As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BBI_Ayuda As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BBI_Cartera As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BBI_ClientesA3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BBI_ProveedoresA3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BBI_ArticulosA3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BBI_ActualizarCache As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BSI_DatosBasicosA3 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents BBI_CuentasA3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BBI_FormasPagoA3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BBI_DocPagoA3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BBI_BancosA3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BBI_Setup As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroupSetup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BBI_Salir As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroupSalir As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BBI_ReconectarNax As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BBaseDatos As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents RepositoryItemButtonEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents CoEmpresa As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents RepositoryItemComboBox1 As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
+    Friend WithEvents BSI_Nax As DevExpress.XtraBars.BarStaticItem
+    Friend WithEvents TUsuario As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents RepositoryItemButtonEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents RepositoryItemHypertextLabel1 As DevExpress.XtraEditors.Repository.RepositoryItemHypertextLabel
+    Friend WithEvents RepositoryItemHyperLinkEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemHyperLinkEdit
+    Friend WithEvents BBI_SeleccionarEmpresa As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroupSeleccion As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BSI_DB As DevExpress.XtraBars.BarStaticItem
+    Friend WithEvents BBI_NuevoDoc As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroupImportar As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BBI_ImportarDocumentos As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BBI_ImportarAsientos As DevExpress.XtraBars.BarButtonItem
+End Class

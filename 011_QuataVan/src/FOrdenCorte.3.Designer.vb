@@ -1,0 +1,55 @@
+Partial Class FOrdenCorte
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents GridView2 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LUsuarioAnulacion As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LLUsuarioAnulacion As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LFechaAnulacion As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LLFechaAnulacion As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents XtraTabPageOTs As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GridOTs As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView3 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents PanelControl2 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents BarEditItem1 As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents XtraTabPageOrdenCentros As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GridOpOrden As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView4 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents PanelControl3 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents BOrdenBajar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BOrdenSubir As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents RadioGroupOrden As DevExpress.XtraEditors.RadioGroup
+    Friend WithEvents XtraTabPageResumen As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GridResumen As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView5 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents PanelControl4 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents XtraTabPageRecursos As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents BAsignarLineaProd As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BResumenAsignarLineaProd As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BAsignarRecursos As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BBI_AplicarOrdenacion As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ChAgruparPorEstado As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ChAgruparPorOT As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ChAgruparPorFechaEntrega As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ChAgruparPorOrigen As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ChAgruparPorLineaProd As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ChAgruparPorArticulo As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ChAgruparPorCentro As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ChAgruparPorCliente As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ChAgruparPorTipoCliente As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ChAgruparPorFechaProd As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ChAgruparPorOP As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LabelControl6 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents SL_TurnoProd As DevExpress.XtraEditors.SearchLookUpEdit
+    Friend WithEvents GridView7 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LabelControl7 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents SL_ZonaProd As DevExpress.XtraEditors.SearchLookUpEdit
+    Friend WithEvents GridView6 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents PanelControl5 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents SL_LineaProd As DevExpress.XtraEditors.SearchLookUpEdit
+    Friend WithEvents GridView8 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LabelControl3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents BTiemposAumentarOrden As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BTiemposReducirOrden As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents THoraInicio As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
+End Class

@@ -1,0 +1,63 @@
+Partial Class FPesajePalets
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PanelTop As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents BCerrar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents PanelVisor As System.Windows.Forms.Panel
+    Public WithEvents LInfoCom As System.Windows.Forms.Label
+    Friend WithEvents LPesoRecibido As System.Windows.Forms.Label
+    Public WithEvents LLNeto As System.Windows.Forms.Label
+    Public WithEvents LPesoNeto As System.Windows.Forms.Label
+    Friend WithEvents CoTara As System.Windows.Forms.ComboBox
+    Public WithEvents LLTara As System.Windows.Forms.Label
+    Friend WithEvents BPesoBruto As System.Windows.Forms.Button
+    Friend WithEvents CoBasculas As System.Windows.Forms.ComboBox
+    Public WithEvents lkg As System.Windows.Forms.Label
+    Friend WithEvents TPesoBruto As System.Windows.Forms.TextBox
+    Friend WithEvents TimerPeso As System.Windows.Forms.Timer
+    Friend WithEvents PanelControl1 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents TId As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents PanelControl3 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents BArticulo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BPedido As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BCentro As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BFechaEntrega As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents B72 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents B48 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents CoArticulo As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents CoPedido As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents TFechaEntrega As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents LabelControl6 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents CoCentro As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents BMenosCajas As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BMasCajas As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents CoNCajas As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl5 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl2 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents BGrabar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LInfoComEti As System.Windows.Forms.Label
+    Friend WithEvents BMenosUnidades As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BMasUnidades As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents CoNUnidades As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl7 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents BLineaProduccion As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents CoLineaProduccion As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LLineaProduccion As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents BCliente As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents CoCliente As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LCliente As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LID As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents BRepetirEtiqueta As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LDesvPeso As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LLPesoBrutoTeorico As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LPesoBrutoTeorico As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LTaraCajas As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LTaraBarquetas As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LTaraPalet As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LTaraNetoTeorico As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl8 As DevExpress.XtraEditors.LabelControl
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class FormPlantilla
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents BarManager1 As DevExpress.XtraBars.BarManager
+    Friend WithEvents Bar1 As DevExpress.XtraBars.Bar
+    Friend WithEvents Bar2 As DevExpress.XtraBars.Bar
+    Friend WithEvents Bar3 As DevExpress.XtraBars.Bar
+    Friend WithEvents barDockControlTop As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlBottom As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlLeft As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlRight As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents BBI_Aceptar As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BBI_Cancelar As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents PanelTop As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents TNombre As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LNombre As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents TCodigo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LCodigo As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents PanelInf As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents SplitC1 As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents PanelFases As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents LabelControl1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents BFasesBorrar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BFasesEditar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BFasesNuevo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BBI_Grabar As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BFasesSubir As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BFasesBajar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SplitCElementos As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents GridMp As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents PanelControl1 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents BMpBajar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BMpSubir As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BMpBorrar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BMpEditar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BMpNuevo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LabelControl2 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents GridPt As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView2 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents PanelControl2 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents BPtBajar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BPtSubir As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BPtBorrar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BPtEditar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BPtNuevo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LabelControl3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents GridFases As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView3 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents XtraTabControlDetalle As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents XtraTabPageDetalle As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents LLFamilia As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LArtGenNombre As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LArtGen As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LLArtGen As DevExpress.XtraEditors.LabelControl
+End Class

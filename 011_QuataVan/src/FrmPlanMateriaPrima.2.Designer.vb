@@ -1,0 +1,55 @@
+Partial Class FrmPlanMateriaPrima
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents BBI_Cerrar As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SplitContainerControl1 As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents PanelTop1 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents SplitC2 As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents PanelControl1 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents PanelControl2 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents GridStock As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView2 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LStock As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents GridStockPLU As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LStockPlu As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents GridNecesidadesPLU As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView3 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LabelControl3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents BBI_RehacerLista As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents TFechaHasta As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents LabelControl5 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents CoTipoCliente As DevExpress.XtraEditors.CheckedComboBoxEdit
+    Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents ChPrevisiones As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ChPedidos As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents RaAgrupacionStock As DevExpress.XtraEditors.RadioGroup
+    Friend WithEvents ChStockPlu As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ChStockMarca As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents BAsignarPluAut As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BAsignarPluMan As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents ChAplicarSoloPtes As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TClase As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents TTipo As DevExpress.XtraEditors.ButtonEdit
+    Public WithEvents LClase As Label
+    Public WithEvents LTipo As Label
+    Friend WithEvents BSeleccionarTodo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BSeleccionarArticuloActual As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BSeleccionarGenericoActual As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BBI_PorcPt As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BRehacerGridNecesidades As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BCambiarFechaPrevista As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BAtrasar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents TIncremento As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents BAdelantar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BAsignacionAutomatica As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents TCamara As DevExpress.XtraEditors.ButtonEdit
+    Public WithEvents LCamara As Label
+    Friend WithEvents BAsignarPedido As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents ChVerReservas As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents BSeleccionarGrupoActual As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BarSubItemMenuOpciones As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents BTS_VerPluFormula As DevExpress.XtraBars.BarToggleSwitchItem
+    Friend WithEvents BTS_LimpiarPlu As DevExpress.XtraBars.BarToggleSwitchItem
+    Friend WithEvents BarToggleSwitchItem1 As DevExpress.XtraBars.BarToggleSwitchItem
+End Class
