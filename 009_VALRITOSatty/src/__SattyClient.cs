@@ -53,6 +53,10 @@ namespace VALRITO.Satty
         {
             get
             {
+                // Setting: SATTY_API_URL points every environment at another server (a stand-in on this machine).
+                var url = System.Environment.GetEnvironmentVariable("SATTY_API_URL");
+                if (!string.IsNullOrEmpty(url)) return url;
+
                 switch (_environment)
                 {
                     case "production":
@@ -1116,7 +1120,7 @@ namespace VALRITO.Satty
          string clientName,
          string clientVatID)
         {
-            var url = "https://pdf2json.example/api/tenants/api-keys/";
+            var url = (System.Environment.GetEnvironmentVariable("PDF2JSON_API_URL") ?? "https://pdf2json.example") + "/api/tenants/api-keys/";
 
             var payload = new __Pdf2Json_ApiKeyRequest
             {
