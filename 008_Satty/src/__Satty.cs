@@ -47,13 +47,13 @@ namespace Satty
         /// </summary>
         public bool UserIsSattyAdmin => CurrentUser?.ProfileCode == __SattyClient.SattyProfiles.SattyAdmin.ToString();
         /// <summary>
-        /// Retorna true si el usuario es de profile SattyTenant
+        /// Retorna true si el usuario es de profile TenantAdmin
         /// </summary>
-        public bool UserIsTenantAdmin => CurrentUser?.ProfileCode == __SattyClient.SattyProfiles.SattyTenant.ToString();
+        public bool UserIsTenantAdmin => CurrentUser?.ProfileCode == __SattyClient.SattyProfiles.TenantAdmin.ToString();
         /// <summary>
-        /// Retorna true si el usuario es de profile SattyEnd
+        /// Retorna true si el usuario es de profile EndUser
         /// </summary>
-        public bool UserIsEndUser => CurrentUser?.ProfileCode == __SattyClient.SattyProfiles.SattyEnd.ToString();
+        public bool UserIsEndUser => CurrentUser?.ProfileCode == __SattyClient.SattyProfiles.EndUser.ToString();
         /// <summary>
         /// Retorna true si el usuario tiene algún profile
         /// </summary>
