@@ -6,6 +6,18 @@ export MONO_IOMAP=all
 
 dotnet build Suite.slnx -c Release -nologo -v minimal || { echo "0 passed, 1 failed"; exit 1; }
 
+# Stand-ins the tests need, on this machine, with fresh data each run.
+rm -rf .data && mkdir -p .data
+pids=()
+trap 'kill "${pids[@]}" 2>/dev/null' EXIT
+start() { dotnet "stubs/$1/bin/Release/$1.dll" "${@:2}" > ".data/$1.log" 2>&1 & pids+=($!); }
+wait_port() { for _ in $(seq 1 100); do (echo > "/dev/tcp/127.0.0.1/$1") 2>/dev/null && return 0; sleep 0.2; done; echo "stand-in on port $1 did not start"; }
+start SqlServer --port 1433 --data .data/sql
+start SattyApi --port 5080 --data .data/satty-api.json
+start Pdf2JsonApi --port 5090 --data .data/pdf2json-api.json
+wait_port 1433; wait_port 5080; wait_port 5090
+export SQLSERVER_TEST_ADDRESS="127.0.0.1,1433" SATTY_API_URL="http://127.0.0.1:5080" PDF2JSON_API_URL="http://127.0.0.1:5090"
+
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 

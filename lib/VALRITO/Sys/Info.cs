@@ -1,4 +1,8 @@
 using System;
+using System.Diagnostics;
+using System.Globalization;
+using System.IO;
+using System.Reflection;
 
 namespace VALRITO.Sys
 {
@@ -6,5 +10,36 @@ namespace VALRITO.Sys
     public static class Info
     {
         public static string MachineName => Environment.MachineName;
+        public static string UserAppDataFolder => Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData);
+        public static string CommonAppDataFolder => Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData);
+        public static string DecimalSeparator => CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator;
+
+        public static class Application
+        {
+            /// <summary>The folder of the program, without a final separator.</summary>
+            public static string Directory => AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar, '/');
+            /// <summary>Version resources of the program's file (ProductVersion, FileVersion...).</summary>
+            public static FileVersionInfo Version => FileVersionInfo.GetVersionInfo((Assembly.GetEntryAssembly() ?? typeof(Info).Assembly).Location);
+        }
+
+        public static class OS
+        {
+            public static bool Is64bitsProcess => Environment.Is64BitProcess;
+        }
+    }
+
+    public static class File
+    {
+        public static readonly string PathSeparator = Path.DirectorySeparatorChar.ToString();
+
+        /// <summary>Opens file with the program the system has for it.</summary>
+        public static Process Execute(string file, string arguments, string workingDirectory) =>
+            Process.Start(new ProcessStartInfo(file, arguments) { UseShellExecute = true, WorkingDirectory = workingDirectory ?? "" });
+    }
+
+    public class GettingNewDocEventArgs : EventArgs
+    {
+        public GettingNewDocEventArgs(string filePath) { FilePath = filePath; }
+        public string FilePath { get; }
     }
 }
