@@ -22,8 +22,9 @@ packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //'
 runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 
 passed=0; failed=0; status=0
-for dll in tests/*/bin/Release/*.Tests.dll; do
-  out=$(xvfb-run -a mono "$runner" "$dll" -noshadow 2>&1); rc=$?
+for proj in $(grep -o 'tests/[^"]*proj' Suite.slnx); do
+  dir=$(dirname "$proj"); dll="$dir/bin/Release/$(basename "${proj%.*}").dll"
+  out=$(timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow 2>&1); rc=$?
   echo "$out"
   line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
   if [ -z "$line" ]; then failed=$((failed + 1)); status=1; continue; fi

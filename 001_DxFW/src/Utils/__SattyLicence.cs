@@ -1,5 +1,4 @@
-using VALRITO.Sys.Info;
-using VALRITO.Sys.Sys;
+using __SysInfo = VALRITO.Sys.Info;
 using System;
 using System.Threading.Tasks;
 using System.Windows.Forms;
