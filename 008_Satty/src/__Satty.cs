@@ -9,6 +9,7 @@ using System;
 using System.Threading.Tasks;
 using System.Windows.Forms;
 using DxFW;
+using Dialogs = DxFW.Dialogs;
 
 namespace Satty
 {

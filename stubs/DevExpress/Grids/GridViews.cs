@@ -169,7 +169,14 @@ namespace DevExpress.XtraGrid.Views.Base
             var prev = focused;
             focused = value;
             if (push) PushState();
-            FocusedRowChanged?.Invoke(this, new FocusedRowChangedEventArgs(prev, value));
+            FocusMoved(prev);
+        }
+
+        void FocusMoved(int prev)
+        {
+            FocusedRowChanged?.Invoke(this, new FocusedRowChangedEventArgs(prev, focused));
+            // In single selection the selected row is the focused row, so a focus change is a selection change.
+            if (!OptionsSelection.MultiSelect && prev != focused) SelectionChanged?.Invoke(this, new SelectionChangedEventArgs(CollectionChangeAction.Refresh, GridControl.InvalidRowHandle));
         }
 
         public GridColumn FocusedColumn
@@ -301,7 +308,7 @@ namespace DevExpress.XtraGrid.Views.Base
             selected.Clear();
             if (focused >= 0) selected.Add(focused);
             PushState();
-            if (prev != focused) FocusedRowChanged?.Invoke(this, new FocusedRowChangedEventArgs(prev, focused));
+            if (prev != focused) FocusMoved(prev);
         }
 
         /// <summary>The visible columns in the order they are shown, with their header text.</summary>

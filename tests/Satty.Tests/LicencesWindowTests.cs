@@ -1,0 +1,145 @@
+using System.Collections.Generic;
+using System.Linq;
+using System.Threading.Tasks;
+using System.Windows.Forms;
+using DevExpress.XtraBars;
+using DevExpress.XtraEditors;
+using DevExpress.XtraGrid;
+using DevExpress.XtraGrid.Views.Grid;
+using DevExpress.XtraWizard;
+using Satty.Forms;
+using VALRITO.Satty.Models;
+using Xunit;
+using static Satty.Tests.Ui;
+
+namespace Satty.Tests
+{
+    /// <summary>FrmLicences and its "Nueva licencia" wizard, driven through their own controls and handlers.</summary>
+    public class LicencesWindowTests
+    {
+        const string SystemDb = "SattyTests$SISTEMA";
+
+        /// <summary>Test data: the ERP's company list (EMPRESAS) and each company's VAT ID (DATOSEMP) in the SQL stand-in.</summary>
+        static void CompaniesData()
+        {
+            Sql(SystemDb, "IF OBJECT_ID('EMPRESAS') IS NULL CREATE TABLE EMPRESAS (DESCRIPCION varchar(60), DATABASENAME varchar(60))");
+            Sql(SystemDb, "DELETE FROM EMPRESAS");
+            for (int i = 1; i <= 2; i++)
+            {
+                string db = "SattyTestsEmp" + i;
+                Sql(SystemDb, "INSERT INTO EMPRESAS (DESCRIPCION, DATABASENAME) VALUES (@p0, @p1)", "Empresa " + i, db);
+                Sql(db, "IF OBJECT_ID('DATOSEMP') IS NULL CREATE TABLE DATOSEMP (NIFEMP varchar(20))");
+                Sql(db, "DELETE FROM DATOSEMP");
+                Sql(db, "INSERT INTO DATOSEMP (NIFEMP) VALUES (@p0)", "B1000000" + i);
+            }
+        }
+
+        /// <summary>Goes through the wizard page by page as a user would and presses Finish.</summary>
+        static async Task<DialogResult> OnboardAsync(FrmOnboardingAssistant f, string vat)
+        {
+            var wizard = F<WizardControl>(f, "WizardOnBoardingControl");
+            void Next() => Buttons(wizard).First(b => b.Visible && (b.Text == wizard.NextText || b.Text == wizard.FinishText)).PerformClick();
+            void Type(string field, string text) => F<TextEdit>(f, field).Text = text;
+
+            Next();
+            Type("TEndUserVatID", vat);
+            F<SimpleButton>(f, "BFindVat").PerformClick();
+            await Until(() => F<GroupControl>(f, "GroupEndUserInfo").Enabled);
+            Type("TEndUserName", "Cliente " + vat);
+            Type("TEndUserContactFirstName", "Ana");
+            Type("TEndUserContactLastName", "López");
+            Type("TEndUserEmail", vat + "@cliente.example");
+            Next();
+            Type("TxtSqlInstance", SqlAddress);
+            Type("TxtSqlDatabase", SystemDb);
+            Type("TxtSqlPassword", "test");
+            F<SimpleButton>(f, "SimpleButtonGetSqlServerGuid").PerformClick();
+            Next();
+            F<ComboBoxEdit>(f, "CoApp").SelectedIndex = 0;          // Docus
+            F<ComboBoxEdit>(f, "CoBaseProduct").SelectedIndex = 1;  // SDoc+
+            var companies = F<GridView>(f, "GridViewCompanies");
+            companies.SelectRow(0);
+            companies.SelectRow(1);
+            Next();
+            F<CheckEdit>(f, "CheckEditHeLeido").Checked = true;
+            Next();
+            Next();
+            await Until(() => !f.Visible);
+            return f.DialogResult;
+        }
+
+        static IEnumerable<Button> Buttons(Control c) =>
+            c.Controls.Cast<Control>().SelectMany(x => x is Button b ? new[] { b } : Buttons(x));
+
+        [Fact]
+        public void MainWindowLogsInAndShowsTheLicences()
+        {
+            int listed = Run(async () =>
+            {
+                int rows = -1;
+                AnswerLogin(AdminEmail, "admin");
+                Answer(f => f is FrmLicences, async f =>
+                {
+                    await Until(() => F<GridControl>(f, "GridControlMyLicences").DataSource != null);
+                    rows = F<GridView>(f, "GridViewMyLicences").RowCount;
+                    f.Close();
+                });
+                using (var main = new FrmSatty()) main.ShowDialog();
+                return rows;
+            });
+            Assert.True(listed >= 0);
+        }
+
+        [Fact]
+        public void NewLicenceFromTheWizardIsListedWithItsLinesAndApiKey()
+        {
+            CompaniesData();
+            string vat = "B" + Unique();
+            string guid = __Satty.GetSqlServerGuid(SqlAddress, SystemDb, "sa", "test", out _);
+            var admin = Admin;
+            var (result, listed, details, apiKey) = Run(async () =>
+            {
+                var frm = new FrmLicences(admin);
+                frm.Show();
+                var result = DialogResult.None;
+                Answer(x => x is FrmOnboardingAssistant, async x => result = await OnboardAsync((FrmOnboardingAssistant)x, vat));
+                F<BarButtonItem>(frm, "BBI_LicencesCreate").PerformClick();
+                await Until(() => result != DialogResult.None);
+                var view = F<GridView>(frm, "GridViewMyLicences");
+                var mine = Enumerable.Range(0, view.RowCount).Select(i => (__LicenceInfo)view.GetRow(i)).ToList();
+                frm.Close();
+                var lic = mine.FirstOrDefault(l => l.EndUserName == "Cliente " + vat);
+                var endUser = await admin.GetOrganizationFromVatIdAsync(vat);
+                return (result, lic != null, await admin.GetLicenceDetailsAsync(lic?.LicenceULID ?? ""),
+                        (await admin.GetApiKeyAsync(SattyTests.DocusApp, endUser.OrganizationULID))?.ApiKey);
+            });
+
+            Assert.Equal(DialogResult.OK, result);
+            Assert.True(listed);
+            Assert.Equal(new[] { guid, "B10000001,B10000002" }, details.Select(d => d.ProductDetail));
+            Assert.StartsWith("p2j_", apiKey);
+        }
+
+        [Fact]
+        public void SelectingALicenceShowsItsLines()
+        {
+            var admin = Admin;
+            var lines = Run(async () =>
+            {
+                var org = await SattyTests.NewEndUserAsync(admin);
+                var lic = await admin.CreateNewLicenceAsync(org.VatID, "Docus", "SDoc", "GUID-2", "", 1, "");
+                var frm = new FrmLicences(admin);
+                frm.Show();
+                var view = F<GridView>(frm, "GridViewMyLicences");
+                await Until(() => view.RowCount > 0);
+                view.FocusedRowHandle = Enumerable.Range(0, view.RowCount).Single(i => ((__LicenceInfo)view.GetRow(i)).LicenceULID == lic.LicenceULID);
+                var grid = F<GridControl>(frm, "GridControlLicenceDetails");
+                await Until(() => grid.DataSource is IEnumerable<__LicenceDetailDto> d && d.Any(x => x.ProductDetail == "GUID-2"));
+                var shown = (grid.DataSource as IEnumerable<__LicenceDetailDto>)?.Select(d => d.ProductDetail).ToList();
+                frm.Close();
+                return shown;
+            });
+            Assert.Equal(new[] { "GUID-2", "" }, lines);
+        }
+    }
+}

@@ -1,0 +1,123 @@
+using System;
+using System.Data.SqlClient;
+using System.Linq;
+using System.Reflection;
+using System.Threading;
+using System.Threading.Tasks;
+using System.Windows.Forms;
+using DxFW.Dialogs;
+
+[assembly: Xunit.CollectionBehavior(DisableTestParallelization = true)]
+
+namespace Satty.Tests
+{
+    /// <summary>
+    /// One UI thread for every test, the dialogs answered on it, and the seeded admin signed in once.
+    /// The licence API and Pdf2Json API are the stand-ins SATTY_API_URL and PDF2JSON_API_URL point at;
+    /// the SQL Server stand-in is at SQLSERVER_TEST_ADDRESS (default 127.0.0.1,1433).
+    /// </summary>
+    static class Ui
+    {
+        public const string AdminEmail = "admin@tenant.example";
+        public static string SqlAddress => Environment.GetEnvironmentVariable("SQLSERVER_TEST_ADDRESS") ?? "127.0.0.1,1433";
+
+        private static readonly Control _invoker = StartUiThread();
+        private static __Satty _admin;
+
+        /// <summary>The UI thread and a control on it to send work there (set through a local: the thread may not wait for this class).</summary>
+        static Control StartUiThread()
+        {
+            Control invoker = null;
+            var ready = new ManualResetEventSlim();
+            var t = new Thread(() => { invoker = new Control(); invoker.CreateControl(); ready.Set(); Application.Run(); }) { IsBackground = true };
+            t.SetApartmentState(ApartmentState.STA);
+            t.Start();
+            ready.Wait();
+            return invoker;
+        }
+
+        /// <summary>Runs f on the UI thread and waits for it; its exception is the caller's.</summary>
+        public static T Run<T>(Func<Task<T>> f)
+        {
+            var done = new TaskCompletionSource<T>();
+            _invoker.BeginInvoke(new Action(async () =>
+            {
+                try { done.SetResult(await f()); } catch (Exception e) { done.SetException(e); }
+            }));
+            if (!done.Task.Wait(TimeSpan.FromSeconds(60)) && !done.Task.IsCompleted) throw new TimeoutException();
+            return done.Task.GetAwaiter().GetResult();
+        }
+
+        public static void Run(Func<Task> f) => Run(async () => { await f(); return true; });
+
+        /// <summary>On the UI thread: answers the first open form that fits, as soon as it shows.</summary>
+        public static void Answer(Func<Form, bool> fits, Action<Form> answer)
+        {
+            var timer = new System.Windows.Forms.Timer { Interval = 100 };
+            timer.Tick += (s, e) =>
+            {
+                var f = Application.OpenForms.Cast<Form>().FirstOrDefault(x => x.Visible && fits(x));
+                if (f == null) return;
+                timer.Dispose();
+                answer(f);
+            };
+            timer.Start();
+        }
+
+        /// <summary>On the UI thread: fills the login dialog when it shows and presses OK.</summary>
+        public static void AnswerLogin(string user, string password) => Answer(f => f is FrmSimpleLogin, f =>
+        {
+            var boxes = f.Controls.OfType<TextBox>().ToList();
+            boxes.Single(b => b.PasswordChar == '\0').Text = user;
+            boxes.Single(b => b.PasswordChar != '\0').Text = password;
+            f.AcceptButton.PerformClick();
+        });
+
+        /// <summary>On the UI thread: types text into the input box when it shows and presses OK.</summary>
+        public static void AnswerInputBox(string text) => Answer(f => f.AcceptButton != null && !(f is FrmSimpleLogin), f =>
+        {
+            f.Controls.OfType<TextBox>().Single().Text = text;
+            f.AcceptButton.PerformClick();
+        });
+
+        /// <summary>A new __Satty after the login dialog was answered with user and password.</summary>
+        public static (__Satty satty, bool ok) LogIn(string user, string password) => Run(async () =>
+        {
+            var satty = new __Satty();
+            AnswerLogin(user, password);
+            bool ok = await satty.ShowChangeUserFormAsync();
+            return (satty, ok);
+        });
+
+        /// <summary>The seeded admin (TenantAdmin of the seeded tenant), signed in once.</summary>
+        public static __Satty Admin => _admin ?? (_admin = LogIn(AdminEmail, "admin").satty);
+
+        /// <summary>Runs f with the signed-in admin on the UI thread.</summary>
+        public static T AsAdmin<T>(Func<__Satty, Task<T>> f) { var a = Admin; return Run(() => f(a)); }
+
+        /// <summary>Lets the UI thread work until done() holds (or 20 s pass).</summary>
+        public static async Task Until(Func<bool> done)
+        {
+            for (int i = 0; i < 200 && !done(); i++) await Task.Delay(100);
+        }
+
+        /// <summary>A private field of a form (its controls).</summary>
+        public static T F<T>(object o, string name) =>
+            (T)o.GetType().GetField(name, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(o);
+
+        /// <summary>A fresh value for e-mails, nicknames and VAT IDs.</summary>
+        public static string Unique() => Guid.NewGuid().ToString("N").Substring(0, 8).ToUpperInvariant();
+
+        /// <summary>Test data in the SQL Server stand-in: one SQL statement on database db, values as @p0, @p1...</summary>
+        public static void Sql(string db, string sql, params object[] values)
+        {
+            using (var cn = new SqlConnection($"Data Source={SqlAddress};Initial Catalog={db};User ID=sa;Password=test"))
+            using (var cmd = new SqlCommand(sql, cn))
+            {
+                for (int i = 0; i < values.Length; i++) cmd.Parameters.AddWithValue("@p" + i, values[i]);
+                cn.Open();
+                cmd.ExecuteNonQuery();
+            }
+        }
+    }
+}
