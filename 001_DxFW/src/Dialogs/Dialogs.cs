@@ -34,12 +34,13 @@ namespace DxFW.Dialogs
         /// <summary>Adds the OK and Cancel buttons under the given controls, top to bottom.</summary>
         internal static void AddButtons(Form f, params Control[] controls)
         {
-            var ok = new Button { Text = "Aceptar", DialogResult = DialogResult.OK };
-            var cancel = new Button { Text = "Cancelar", DialogResult = DialogResult.Cancel };
-            var buttons = new FlowLayoutPanel { Dock = DockStyle.Bottom, FlowDirection = FlowDirection.RightToLeft, Height = 34 };
+            var ok = new Button { Text = "Aceptar", DialogResult = DialogResult.OK, TabIndex = 0 };
+            var cancel = new Button { Text = "Cancelar", DialogResult = DialogResult.Cancel, TabIndex = 1 };
+            var buttons = new FlowLayoutPanel { Dock = DockStyle.Bottom, FlowDirection = FlowDirection.RightToLeft, Height = 34, TabIndex = controls.Length };
             buttons.Controls.AddRange(new Control[] { cancel, ok });
             f.Padding = new Padding(10);
-            for (int i = controls.Length - 1; i >= 0; i--) f.Controls.Add(controls[i]);
+            // Docked controls are added last first; the tab order still runs top to bottom.
+            for (int i = controls.Length - 1; i >= 0; i--) { controls[i].TabIndex = i; f.Controls.Add(controls[i]); }
             f.Controls.Add(buttons);
             f.AcceptButton = ok;
             f.CancelButton = cancel;
