@@ -112,6 +112,12 @@ namespace FenraNex
         }
 //-CodeGen.NET.EndRegion
 
+        // The structure check creates the FenraNex tables along with the framework's.
+        public override __CurrentUserDbModel CreateDbModel()
+        {
+            return new __SymeNexDbModel(this);
+        }
+
         #region Tables definitions
 
         public override VALRITO.Data.ITableDefinition GetCompaniesTableDefinition()

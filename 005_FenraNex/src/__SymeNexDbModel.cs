@@ -102,9 +102,8 @@ namespace FenraNex
             t_PagesTable.AddColumn("FormId", "int", 0, 0, 0, false, "NULL", true, false, false, "Forms", "FormId", "");
             t_PagesTable.AddColumn(def__PagesTable.OrderColumn, "int", 0, 0, 0, false, null, true, false, false, "", "", "");
             t_PagesTable.AddColumn("Lines", "bit", 0, 0, 0, false, null, true, false, false, "", "", "");
-            // This self reference targets ParentPageId, unlike Groups, whose parent column targets
-            // the id column.
-            t_PagesTable.AddColumn("ParentPageId", "int", 0, 0, 0, false, "NULL", true, false, false, "Pages", "ParentPageId", "");
+            // Like Groups, the parent column references the id column.
+            t_PagesTable.AddColumn("ParentPageId", "int", 0, 0, 0, false, "NULL", true, false, false, "Pages", "PageId", "");
             t_PagesTable.AddColumn("VisibilitySqlCondition", "text", 0, 0, 0, false, null, true, false, false, "", "", "");
             t_PagesTable.AddColumn(def__PagesTable.CreateDateColumn, "datetime", 0, 0, 0, false, null, true, false, false, "", "", "");
             t_PagesTable.AddColumn(def__PagesTable.CreateUserColumn, "int", 0, 0, 0, false, "NULL", true, false, false, "Users", "UserId", "");
@@ -124,15 +123,15 @@ namespace FenraNex
             t_ControlsTable.AddColumn(def__ControlsTable.CodeColumns, "varchar", 15, 0, 0, false, null, true, false, true, "", "", "");
             t_ControlsTable.AddColumn(def__ControlsTable.NameColumn, "varchar", 50, 0, 0, false, null, true, false, false, "", "", "");
             t_ControlsTable.AddColumn(def__ControlsTable.OrderColumn, "int", 0, 0, 0, false, null, true, false, false, "", "", "");
-            // Like pages, the parent reference targets ParentControlId rather than ControlId.
-            t_ControlsTable.AddColumn("ParentControlId", "int", 0, 0, 0, false, "NULL", true, false, false, "Controls", "ParentControlId", "");
+            // Like pages, the parent column references the id column.
+            t_ControlsTable.AddColumn("ParentControlId", "int", 0, 0, 0, false, "NULL", true, false, false, "Controls", "ControlId", "");
             t_ControlsTable.AddColumn("ControlType", "varchar", 15, 0, 0, false, null, true, false, false, "", "", "");
             t_ControlsTable.AddColumn("Width", "int", 0, 0, 0, false, null, true, false, false, "", "", "");
             t_ControlsTable.AddColumn("Height", "int", 0, 0, 0, false, null, true, false, false, "", "", "");
             t_ControlsTable.AddColumn("ReadOnly", "bit", 0, 0, 0, false, null, true, false, false, "", "", "");
-            // Colors are stored as long values.
-            t_ControlsTable.AddColumn("BackColor", "long", 0, 0, 0, false, null, true, false, false, "", "", "");
-            t_ControlsTable.AddColumn("ForeColor", "long", 0, 0, 0, false, null, true, false, false, "", "", "");
+            // Colors are stored as 64-bit integers (bigint).
+            t_ControlsTable.AddColumn("BackColor", "bigint", 0, 0, 0, false, null, true, false, false, "", "", "");
+            t_ControlsTable.AddColumn("ForeColor", "bigint", 0, 0, 0, false, null, true, false, false, "", "", "");
             t_ControlsTable.AddColumn("Caption", "varchar", 250, 0, 0, false, null, true, false, false, "", "", "");
             t_ControlsTable.AddColumn("Checked", "bit", 0, 0, 0, false, null, true, false, false, "", "", "");
             t_ControlsTable.AddColumn("DefaultValue", "varchar", 250, 0, 0, false, null, true, false, false, "", "", "");

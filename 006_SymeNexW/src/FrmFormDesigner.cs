@@ -334,12 +334,12 @@ namespace SymeNexW
 
         private void BarButtonItemTextEdit_ItemClick(object sender, ItemClickEventArgs e)
         {
-            AddControl(ControlsTypes.TextEdit);
+            AddControl(ControlsTypes.Text);
         }
 
         private void BarButtonItemComboBox_ItemClick(object sender, ItemClickEventArgs e)
         {
-            AddControl(ControlsTypes.ComboBox);
+            AddControl(ControlsTypes.Combo);
         }
 
         private void BarButtonItemRadio_ItemClick(object sender, ItemClickEventArgs e)

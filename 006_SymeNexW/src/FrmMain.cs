@@ -84,7 +84,7 @@ namespace SymeNexW
         {
             try
             {
-                await Bars.LoadItemsImagesAsync(RibbonControl1.Manager);
+                await DxFW.Bars.LoadItemsImagesAsync(RibbonControl1.Manager);
 
             }
             catch (Exception ex)
@@ -428,6 +428,8 @@ namespace SymeNexW
 
                 FrmSelectForm frm = new FrmSelectForm(_sdf);
                 frm.MdiParent = this;
+                // The chosen form is shown as the Forms master's "Mostrar formulario" shows it.
+                frm.FormClosed += (s, a) => ShowSelectedForm(frm);
                 frm.Show();
 
             }
@@ -435,6 +437,21 @@ namespace SymeNexW
             {
                 Alerts.Show(ex);
                 return;
+            }
+        }
+
+        private void ShowSelectedForm(FrmSelectForm frm)
+        {
+            try
+            {
+                if (frm.DialogResult != DialogResult.OK || frm.SelectedForm == null) return;
+                FrmForm fr = new FrmForm(_sdf, frm.SelectedForm, null);
+                fr.MdiParent = this;
+                fr.Show();
+            }
+            catch (Exception ex)
+            {
+                Alerts.Show(ex);
             }
         }
     }

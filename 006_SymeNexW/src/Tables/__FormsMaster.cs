@@ -1,6 +1,6 @@
 using DevExpress.XtraBars;
 using DxFW;
-using DxFW.Grid;
+using static DxFW.Grid;
 using DxFW.Images;
 using VALRITO;
 using VALRITO.Data;

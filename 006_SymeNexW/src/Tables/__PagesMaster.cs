@@ -119,30 +119,30 @@ namespace SymeNexW.Tables
                 // Control types that are not listed here are skipped without any error.
                 switch (controlType)
                 {
-                    case FenraNex.ControlsTypes.GroupSinBorde:
+                    case FenraNex.ControlsTypes.Panel:
                         LayoutControlGroup g1 = this.CreateGroup(parent, dr, true);
                         this.CreateControls(g1, controlsDataTable, controlId);
                         break;
-                    case FenraNex.ControlsTypes.Grupo:
+                    case FenraNex.ControlsTypes.Group:
                         LayoutControlGroup g = this.CreateGroup(parent, dr, false);
                         this.CreateControls(g, controlsDataTable, controlId);
                         break;
-                    case FenraNex.ControlsTypes.Etiqueta:
+                    case FenraNex.ControlsTypes.Label:
                         this.CreateLabelItem(parent, dr);
                         break;
-                    case FenraNex.ControlsTypes.Texto:
+                    case FenraNex.ControlsTypes.Text:
                         this.CreateTextItem(parent, dr);
                         break;
-                    case FenraNex.ControlsTypes.Lista:
+                    case FenraNex.ControlsTypes.Combo:
                         this.CreateComboItem(parent, dr);
                         break;
-                    case FenraNex.ControlsTypes.BotonOpciones:
+                    case FenraNex.ControlsTypes.Radio:
                         this.CreateRadioItem(parent, dr);
                         break;
-                    case FenraNex.ControlsTypes.BotonComando:
+                    case FenraNex.ControlsTypes.Check:
                         this.CreateCheckButtonItem(parent, dr);
                         break;
-                    case FenraNex.ControlsTypes.Opcion:
+                    case FenraNex.ControlsTypes.Option:
                         this.CreateCheckItem(parent, dr);
                         break;
                 }

@@ -1,0 +1,36 @@
+Imports DevExpress.XtraBars
+Imports VALRITO.App
+Imports VALRITO.Data
+
+''' <summary>What the masters of an application share: its database and the master windows open on it.</summary>
+Public Class __Conexion
+
+    Private ReadOnly _app As __CurrentUserApp
+
+    ''' <summary>DD: the description of a master used when one names none (Nothing: none).</summary>
+    Public Sub New(App As __CurrentUserApp, DD As __Maestro.EstructuraDatosMaestros, Empresa As String, Usuario As String)
+        _app = App
+    End Sub
+
+    ''' <summary>The application's database.</summary>
+    Public ReadOnly Property Db_Principal As IDb
+        Get
+            Return _app.AppDb
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The open master window whose bar raised a click: sender is its bar manager (or the item clicked);
+    ''' bm gets that bar manager. Nothing when no open master window has it.
+    ''' </summary>
+    Public Function DimeFMaestro(sender As Object, ByRef bm As BarManager) As FMaestro
+        For Each f In Application.OpenForms.OfType(Of FMaestro)().ToList()
+            If f.Z_BarManager Is sender OrElse f.Z_BarManager.Bars(0).ItemLinks.Cast(Of BarItemLink)().Any(Function(l) l.Item Is sender) Then
+                bm = f.Z_BarManager
+                Return f
+            End If
+        Next
+        Return Nothing
+    End Function
+
+End Class
