@@ -3,6 +3,8 @@
 set -uo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+# One virtual display for every test run.
+[ -n "${DISPLAY:-}" ] || exec xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" "$0" "$@"
 
 dotnet build Suite.slnx -c Release -nologo -v minimal || { echo "0 passed, 1 failed"; exit 1; }
 
@@ -19,12 +21,14 @@ wait_port 1433; wait_port 5080; wait_port 5090
 export SQLSERVER_TEST_ADDRESS="127.0.0.1,1433" SATTY_API_URL="http://127.0.0.1:5080" PDF2JSON_API_URL="http://127.0.0.1:5090"
 
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
-runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+runner="$packages/xunit.runner.console/2.9.3/tools/net48"
 
 passed=0; failed=0; status=0
 for proj in $(grep -o 'tests/[^"]*proj' Suite.slnx); do
   dir=$(dirname "$proj"); dll="$dir/bin/Release/$(basename "${proj%.*}").dll"
-  out=$(timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow 2>&1); rc=$?
+  # The runner beside the tests, in the tests' own domain: no domain unload to hang on when the tests end.
+  cp "$runner"/xunit.* "$dir/bin/Release/"
+  out=$(timeout 900 mono "$dir/bin/Release/xunit.console.exe" "$dll" -noshadow -noappdomain 2>&1); rc=$?
   echo "$out"
   line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
   if [ -z "$line" ]; then failed=$((failed + 1)); status=1; continue; fi

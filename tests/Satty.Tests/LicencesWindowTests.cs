@@ -104,11 +104,11 @@ namespace Satty.Tests
                 var result = DialogResult.None;
                 Answer(x => x is FrmOnboardingAssistant, async x => result = await OnboardAsync((FrmOnboardingAssistant)x, vat));
                 F<BarButtonItem>(frm, "BBI_LicencesCreate").PerformClick();
-                await Until(() => result != DialogResult.None);
                 var view = F<GridView>(frm, "GridViewMyLicences");
-                var mine = Enumerable.Range(0, view.RowCount).Select(i => (__LicenceInfo)view.GetRow(i)).ToList();
+                __LicenceInfo Listed() => Enumerable.Range(0, view.RowCount).Select(i => (__LicenceInfo)view.GetRow(i)).FirstOrDefault(l => l.EndUserName == "Cliente " + vat);
+                await Until(() => result != DialogResult.None && Listed() != null);
+                var lic = Listed();
                 frm.Close();
-                var lic = mine.FirstOrDefault(l => l.EndUserName == "Cliente " + vat);
                 var endUser = await admin.GetOrganizationFromVatIdAsync(vat);
                 return (result, lic != null, await admin.GetLicenceDetailsAsync(lic?.LicenceULID ?? ""),
                         (await admin.GetApiKeyAsync(SattyTests.DocusApp, endUser.OrganizationULID))?.ApiKey);
