@@ -14,11 +14,13 @@ pids=()
 trap 'kill "${pids[@]}" 2>/dev/null' EXIT
 start() { dotnet "stubs/$1/bin/Release/$1.dll" "${@:2}" > ".data/$1.log" 2>&1 & pids+=($!); }
 wait_port() { for _ in $(seq 1 100); do (echo > "/dev/tcp/127.0.0.1/$1") 2>/dev/null && return 0; sleep 0.2; done; echo "stand-in on port $1 did not start"; }
-start SqlServer --port 1433 --data .data/sql
-start SattyApi --port 5080 --data .data/satty-api.json
-start Pdf2JsonApi --port 5090 --data .data/pdf2json-api.json
-wait_port 1433; wait_port 5080; wait_port 5090
-export SQLSERVER_TEST_ADDRESS="127.0.0.1,1433" SATTY_API_URL="http://127.0.0.1:5080" PDF2JSON_API_URL="http://127.0.0.1:5090"
+# Ports may be moved (SQL_PORT, SATTY_PORT, PDF2JSON_PORT) so that two checkouts can test side by side.
+sql=${SQL_PORT:-1433}; satty=${SATTY_PORT:-5080}; pdf=${PDF2JSON_PORT:-5090}
+start SqlServer --port $sql --data .data/sql
+start SattyApi --port $satty --data .data/satty-api.json
+start Pdf2JsonApi --port $pdf --data .data/pdf2json-api.json
+wait_port $sql; wait_port $satty; wait_port $pdf
+export SQLSERVER_TEST_ADDRESS="127.0.0.1,$sql" SATTY_API_URL="http://127.0.0.1:$satty" PDF2JSON_API_URL="http://127.0.0.1:$pdf"
 
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$packages/xunit.runner.console/2.9.3/tools/net48"
