@@ -250,7 +250,7 @@ Partial Public Class FEntradaTransformacion
                         ' default, is replaced with the new pallet's SSCC.
                         cmdEtiPaletParam = cmdEtiPaletParam.Replace("{{SSCC}}", nuevoSSCC)
                         DarMensaje("Sacando etiqueta")
-                        Sistema.EjecutarArchivo(cmdEtiPalet, cmdEtiPaletParam)
+                        SL.Sistema.EjecutarArchivo(cmdEtiPalet, cmdEtiPaletParam)
                         DarMensaje("ESPERE........")
                         Exit Do
                     Else

@@ -94,5 +94,6 @@ Partial Public Class FEntradaTransformacion
     ''' the False branch, so test HasValue when "not yet known" must be told apart from False.
     ''' </summary>
     Private _naturales As Boolean?
+    Private _lineaCargada As String
 
 End Class

@@ -267,7 +267,7 @@ Public Class FrmEncolado
             If _strP.Core.Empresa.Articulos.WinPantallaSeleccionar(TArticulo, "{Codigo},{Nombre}", "", False, where, "{CampoCodigo}", False, dtReturn, "") = Windows.Forms.DialogResult.OK Then
                 ' Column 0 of the first returned row is the code and column 1 is the name. An
                 ' empty code leaves the field unchanged.
-                Dim roRet As DataRow = dtReturn(0)
+                Dim roRet As DataRow = dtReturn.Rows(0)
                 Dim cod As String = roRet(0).ToString
                 If cod <> "" Then
                     TArticulo.Text = cod

@@ -62,7 +62,7 @@ Partial Public Class FrmPlanMateriaPrima
 
                             AsignarCodPedido(dt, "", strCodPedido, n)
 
-                        ElseIf strCodPedido.Length = 15 AndAlso _Maestro.AlbaranVenta.Existe(strCodPedido) Then
+                        ElseIf strCodPedido.Length = 15 AndAlso _strP.Core.Empresa.Docs.AlbV.Existe(strCodPedido) Then
                             AsignarCodPedido(dt, "", strCodPedido, n)
                         Else
                             MsgBox("No existe el pedido " & strCodPedido)
@@ -113,8 +113,8 @@ Partial Public Class FrmPlanMateriaPrima
                 Else
                     Dim strCodTubo As String
                     Dim strArticulo As String = _strGridStock.FilaActual("CodArticulo").ToString
-                    strCodTubo = _Maestro.Produccion.Tubos.WinPantallaSeleccionar(, , False)
-                    Dim strCodTuboC As Integer = _Maestro.Produccion.Tubos.DimeId(strCodTubo)
+                    strCodTubo = _strP.Core.Empresa.Produccion.Tubos.WinPantallaSeleccionar(, , False)
+                    Dim strCodTuboC As Integer = _strP.Core.Empresa.Produccion.Tubos.DimeId(strCodTubo)
                     ' An id of zero or less is treated as a cancelled choice and nothing is
                     ' assigned.
                     If strCodTuboC > 0 Then

@@ -16,7 +16,7 @@ Imports SW.Form.Control
 ''' objects, the WinPantalla methods open screens, and DB_ComprobarEstructura checks the schema.
 ''' Every member reads through _core, which the constructor requires to be set.
 ''' </summary>
-Public Class __QuataVan
+Partial Public Class __QuataVan
 
     Private _core As StrTrazaCore.__Core
 
@@ -27,8 +27,8 @@ Public Class __QuataVan
     End Property
 
     ''' <summary>
-    ''' PaletsAut, Lotes, OrdenesProd, OrdenProdPt and OrdenesTrabajo forward to the core on
-    ''' every read and store nothing themselves.
+    ''' PaletsAut, Lotes and OrdenProdPt forward to the core on every read and store nothing
+    ''' themselves.
     ''' </summary>
     Public ReadOnly Property PaletsAut As StrTrazaCore.__Core.__Empresa.__Produccion.__PaletsAut
         Get
@@ -155,21 +155,9 @@ Public Class __QuataVan
         End Get
     End Property
 
-    Public ReadOnly Property OrdenesProd As StrTrazaCore.__Core.__Empresa.__Produccion.__OrdenesProd
-        Get
-            Return _core.Empresa.Produccion.OP
-        End Get
-    End Property
-
     Public ReadOnly Property OrdenProdPt As StrTrazaCore.__Core.__Empresa.__Produccion.__OrdenProdPt
         Get
             Return _core.Empresa.Produccion.OP.Pt
-        End Get
-    End Property
-
-    Public ReadOnly Property OrdenesTrabajo As StrTrazaCore.__Core.__Empresa.__Produccion.__OrdenesProd.__OrdenesTrabajo
-        Get
-            Return _core.Empresa.Produccion.OP.Ot
         End Get
     End Property
 
@@ -1048,7 +1036,7 @@ Public Class __QuataVan
 
             ' Only the type filter is set. The first argument is Nothing and the other
             ' optional arguments keep their defaults.
-            OrdenesProd.WinPantallaNuevo(Nothing, , , filtroTipoOrden)
+            OrdenesProd.WinPantallaNuevo(Nothing, , , , filtroTipoOrden)
             Return True
         Catch ex As Exception
 
@@ -1077,7 +1065,7 @@ Public Class __QuataVan
                 filtroTipoOrden = $"TipoOrden={Db.ToSql(tipoOrden)}"
             End If
 
-            OrdenesProd.WinPantallaNuevo(Nothing, , , filtroTipoOrden)
+            OrdenesProd.WinPantallaNuevo(Nothing, , , , filtroTipoOrden)
             Return True
         Catch ex As Exception
 
@@ -1106,7 +1094,7 @@ Public Class __QuataVan
                 filtroTipoOrden = $"TipoOrden={Db.ToSql(tipoOrden)}"
             End If
 
-            OrdenesProd.WinPantallaNuevo(Nothing, , , filtroTipoOrden)
+            OrdenesProd.WinPantallaNuevo(Nothing, , , , filtroTipoOrden)
             Return True
         Catch ex As Exception
 

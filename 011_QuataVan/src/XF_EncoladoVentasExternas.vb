@@ -245,7 +245,7 @@ Public Class XF_EncoladoVentasExternas
             If _strP.Core.Empresa.Articulos.WinPantallaSeleccionar(TArticulo, "{Codigo},{Nombre}", "", False, wh, "{CampoCodigo}", False, dt) = DialogResult.OK Then
                 ' Only the first selected row is used. Column 0 is the code and column 1 is the
                 ' name.
-                Dim rr As DataRow = dt(0)
+                Dim rr As DataRow = dt.Rows(0)
                 Dim art As String = rr(0).ToString
                 If art <> "" Then
                     TArticulo.Text = art

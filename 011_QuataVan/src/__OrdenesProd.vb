@@ -6,6 +6,7 @@ Imports StrExtensiones.Extensiones
 Imports StrMaestroDX
 Imports StrTrazaCore
 Imports SW
+Imports System.Windows.Forms
 
 Public Class __OrdenesProd
     Inherits __Maestro
@@ -28,6 +29,13 @@ Public Class __OrdenesProd
     Public ReadOnly Property QuataVan() As __QuataVan
         Get
             Return _StrP
+        End Get
+    End Property
+    Private _tiposOrden As __TiposOrdenes
+    Public ReadOnly Property TiposOrden As __TiposOrdenes
+        Get
+            If _tiposOrden Is Nothing Then _tiposOrden = New __TiposOrdenes(_StrP.cnxE)
+            Return _tiposOrden
         End Get
     End Property
     Public Sub New(StrP_ As __QuataVan)
@@ -284,7 +292,7 @@ Public Class __OrdenesProd
                 ' rows are skipped or created twice.
                 For i As Integer = 0 To nPT - 1
                     f.Valor(i, "PT:" & i.ToString)
-                    Dim drPT As DataRow = dtPT(i)
+                    Dim drPT As DataRow = dtPT.Rows(i)
                     Dim datosPT As New DatosPrevisiones
                     datosPT.origen = drPT("Origen").ToString
                     datosPT.codPedido = drPT("CodPedido").ToString
@@ -312,7 +320,7 @@ Public Class __OrdenesProd
                     ' The first row with a higher key stops this loop and waits for the next plan
                     ' line.
                     While indexPT <= m - 1
-                        Dim dr As DataRow = dtPedidos(indexPT)
+                        Dim dr As DataRow = dtPedidos.Rows(indexPT)
                         Dim tipo As String = dr("Tipo").ToString
                         Dim datosPrev As New DatosPrevisiones
                         datosPrev.origen = tipo
@@ -566,7 +574,7 @@ Public Class __OrdenesProd
                 ' them are new.
                 While indexPT <= m - 1
                     f.Valor(indexPT, "Creando registro " & indexPT.ToString & "/" & m.ToString)
-                    Dim drPT As DataRow = dtPedidos(indexPT)
+                    Dim drPT As DataRow = dtPedidos.Rows(indexPT)
                     If Not _StrP.OrdenesProd.GrabarLineaPT("PTE-" & Format(CDate(drPT("FechaEntrega")), "yyMMdd"), drPT) Then
                         fLog.NuevaLinea("Error creando registro " & drPT.ToString)
                     Else
@@ -694,11 +702,11 @@ Public Class __OrdenesProd
                     Dim dtUnicos As DataTable = _DB.DataTable(sql)
                     ' Starts at 1 so the first row by Orden survives.
                     For i As Integer = 1 To dtUnicos.Rows.Count - 1
-                        Dim condi As String = Me.QuataVan.OrdenProdPt.Condicion(dtUnicos(i))
+                        Dim condi As String = Me.QuataVan.OrdenProdPt.Condicion(dtUnicos.Rows(i))
                         Me.QuataVan.OrdenProdPt.Borrar_C(condi)
                         ' A failing log entry must not stop the deletion.
                         Try
-                            Me.QuataVan.Core.Conexion.Log.Registrar("ElemPlan", Me.QuataVan.OrdenProdPt.DimeCodigo(dtUnicos(i)), "BorrarDup", _StrP.Core.Identificacion.Usuario.Codigo)
+                            Me.QuataVan.Core.Conexion.Log.Registrar("ElemPlan", Me.QuataVan.OrdenProdPt.DimeCodigo(dtUnicos.Rows(i)), "BorrarDup", _StrP.Core.Identificacion.Usuario.Codigo)
                         Catch : End Try
                         contadorBorrar += 1
                         ff.Valor(0, "Borrando duplicado " & contadorBorrar.ToString)
@@ -1295,7 +1303,7 @@ Public Class __OrdenesProd
             Return False
         End Try
     End Function
-    Public Overrides Function WinPantallaMaestro(Optional FormPadre As Form = Nothing, Optional Filtro As String = "") As Form
+    Public Overrides Function WinPantallaMaestro(Optional FormPadre As Form = Nothing, Optional Filtro As String = "", Optional ForzarRecarga As Boolean = False) As Form
         Dim Rs As FMaestro = WinForm_Maestro(FormPadre, Filtro)
         ' The button is added only when the form is newly created, so reopening does not duplicate
         ' it. The New button is hidden.

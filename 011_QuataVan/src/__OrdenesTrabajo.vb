@@ -44,7 +44,7 @@ Public Class __OrdenesTrabajo : Inherits __Maestro
 			Return False
 		End If
 
-		Dim OT$, estado As __Core.__Empresa.__Produccion.EstadosOrdenesTrabajo
+		Dim OT As String, estado As __Core.__Empresa.__Produccion.EstadosOrdenesTrabajo
 		For Each DR As DataRow In seleccion.Rows
 			' Uses the state shown in the grid row; the per-order overload below re-reads it from
 			' the database and throws if it changed meanwhile, ending the loop with earlier rows
@@ -81,6 +81,17 @@ Public Class __OrdenesTrabajo : Inherits __Maestro
 		Else
 			Throw New Exception("No se puede pasar a '" & estadoFinal.ToString & "' una orden '" & estado.ToString & "'")
 		End If
+	End Function
+
+	''' <summary>
+	''' The same, asking first when preguntar; registrarFecha stamps FechaFin when the order is finished and
+	''' FechaActivacion when it starts. False when cancelled.
+	''' </summary>
+	Public Function CambiarEstado(ordenTrabajo As String, estadoFinal As __Core.__Empresa.__Produccion.EstadosOrdenesTrabajo, preguntar As Boolean, registrarFecha As Boolean) As Boolean
+		If preguntar AndAlso MsgBox("¿Pasar " & ordenTrabajo & " a " & estadoFinal.ToString & "?", MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Return False
+		If Not CambiarEstado(ordenTrabajo, estadoFinal) Then Return False
+		If registrarFecha Then Actualizar(ordenTrabajo, {If(estadoFinal = EstadosOrdenesTrabajo.Finalizada, "FechaFin", "FechaActivacion")}, {Now})
+		Return True
 	End Function
 
 	Public Function ActivarSiguiente(OP$, lineaProduccion$, ByRef OtActivada$) As Boolean
@@ -149,6 +160,12 @@ Public Class __OrdenesTrabajo : Inherits __Maestro
 			If DR Is Nothing Then Return ""
 			Return DR(0).ToString
 		End If
+	End Function
+
+	''' <summary>The production date of the order OP (its Fecha), Date.MinValue when it has none.</summary>
+	Public Function DimeFechaProduccion(OP As String) As Date
+		Dim fecha As Object = _StrP.OrdenesProd.ValorCampo(OP, "Fecha")
+		Return If(IsDate(fecha), CDate(fecha), Date.MinValue)
 	End Function
 
 	Public Function CalcularDuracionPrevista_min(ot$) As Integer

@@ -1,11 +1,13 @@
-''' <summary>Text and data helpers.</summary>
-Public NotInheritable Class Datos
+Imports System.Runtime.CompilerServices
+
+''' <summary>Text and data helpers (a module: its functions are reached unqualified where SL is imported).</summary>
+Public Module Datos
 
     ''' <summary>
     ''' Returns the text before the first Separador and leaves the text after it in Cadena. Without
     ''' Separador in Cadena, returns all of Cadena and leaves it empty.
     ''' </summary>
-    Public Shared Function VCad(ByRef Cadena As String, Separador As String) As String
+    Public Function VCad(ByRef Cadena As String, Separador As String) As String
         If Cadena Is Nothing Then Cadena = ""
         Dim i As Integer = If(String.IsNullOrEmpty(Separador), -1, Cadena.IndexOf(Separador, StringComparison.Ordinal))
         Dim Valor As String
@@ -19,4 +21,30 @@ Public NotInheritable Class Datos
         Return Valor
     End Function
 
-End Class
+    ''' <summary>The text before the first space (the code of a "code  name" item), the text given left as it is.</summary>
+    <Extension()>
+    Public Function VCad(Cadena As String) As String
+        Return VCad(Cadena, " ")
+    End Function
+
+    ''' <summary>A value read from a row as text: Nothing and DBNull give "".</summary>
+    Public Function A_Texto(Valor As Object) As String
+        If Valor Is Nothing OrElse Valor Is DBNull.Value Then Return ""
+        Return Valor.ToString()
+    End Function
+
+    ''' <summary>The values of one column (by name or index; the first by default) of every row, as text.</summary>
+    <Extension()>
+    Public Function A_Array(Tabla As DataTable, Optional Columna As Object = 0) As String()
+        If Tabla Is Nothing Then Return New String() {}
+        Return Tabla.Rows.Cast(Of DataRow)().Select(Function(r) A_Texto(If(TypeOf Columna Is String, r(CStr(Columna)), r(CInt(Columna))))).ToArray()
+    End Function
+
+    Public NotInheritable Class Fecha
+        ''' <summary>The day of the year as three digits (1 January: "001").</summary>
+        Public Shared Function DiaJuliano_s(Dia As Date) As String
+            Return Dia.DayOfYear.ToString("000")
+        End Function
+    End Class
+
+End Module

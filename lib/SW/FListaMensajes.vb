@@ -1,6 +1,6 @@
 ''' <summary>A window that lists messages, one a line, closed with its button.</summary>
 Public Class FListaMensajes
-    Inherits Form
+    Inherits System.Windows.Forms.Form
 
     Private ReadOnly Lista As New ListBox
     Private ReadOnly BCerrar As New Button
@@ -21,6 +21,13 @@ Public Class FListaMensajes
         AcceptButton = BCerrar
         CancelButton = BCerrar
     End Sub
+
+    ''' <summary>Whether any line has been added (the lines a process writes are its faults).</summary>
+    Public ReadOnly Property HayErrores As Boolean
+        Get
+            Return Lista.Items.Count > 0
+        End Get
+    End Property
 
     ''' <summary>Adds a line at the end; with Refrescar, a window already shown repaints it at once.</summary>
     Public Sub NuevaLinea(Texto As String, Optional Refrescar As Boolean = False)

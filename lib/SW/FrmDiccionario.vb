@@ -3,7 +3,7 @@ Imports VALRITO.Data
 
 ''' <summary>The dictionary of a database: its tables on the left, the columns of the one chosen on the right.</summary>
 Public Class FrmDiccionario
-    Inherits Form
+    Inherits System.Windows.Forms.Form
 
     Private ReadOnly _db As IDb
     Private ReadOnly Tablas As New ListBox

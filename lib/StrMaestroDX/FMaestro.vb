@@ -19,13 +19,14 @@ Public Class FMaestro
 
     Public Sub New(Maestro As __Maestro, Filtro As String)
         _maestro = Maestro
-        Text = Maestro.Table.TableDefinition.TableName
+        Text = If(Maestro.Titulo <> "", Maestro.Titulo, Maestro.Table.TableDefinition.TableName)
         Size = New Drawing.Size(800, 500)
         _grid.MainView = _vista
         _vista.OptionsBehavior.Editable = False
         Controls.Add(_grid)
         Z_BarManager.Form = Me
         Dim bar As New Bar(Z_BarManager, "Maestro")
+        _vista.OptionsSelection.MultiSelect = True
         Boton(bar, "Nuevo", AddressOf Nuevo)
         Boton(bar, "Editar", AddressOf Editar)
         Boton(bar, "Borrar", AddressOf Borrar)
@@ -34,7 +35,7 @@ Public Class FMaestro
     End Sub
 
     Private Sub Boton(bar As Bar, Titulo As String, Accion As Action)
-        Dim b As New BarButtonItem With {.Caption = Titulo, .Name = "Bbi" & Titulo}
+        Dim b As New BarButtonItem With {.Caption = Titulo, .Name = "TSB_" & Titulo}
         AddHandler b.ItemClick, Sub(s, e)
                                     Try
                                         Accion()
@@ -51,6 +52,29 @@ Public Class FMaestro
         _grid.DataSource = _maestro.DataTable("*", Filtro)
     End Sub
 
+    ''' <summary>Shows the window: as a child of its MDI parent, or as a dialog when it has none.</summary>
+    Public Sub Mostrar()
+        If MdiParent Is Nothing Then
+            ShowDialog()
+        Else
+            Show()
+            Activate()
+        End If
+    End Sub
+
+    ''' <summary>The rows selected in the grid (Nothing when there are none).</summary>
+    Public ReadOnly Property Seleccion As DataTable
+        Get
+            Dim dt = TryCast(_grid.DataSource, DataTable)
+            If dt Is Nothing Then Return Nothing
+            Dim sel = dt.Clone()
+            For Each h In _vista.GetSelectedRows()
+                sel.ImportRow(_vista.GetDataRow(h))
+            Next
+            Return If(sel.Rows.Count = 0, Nothing, sel)
+        End Get
+    End Property
+
     ''' <summary>The focused row; Nothing when there is none (Avisar: say so to the user).</summary>
     Public Function FilaActual(Avisar As Boolean) As DataRow
         Dim dr = _vista.GetFocusedDataRow()
@@ -59,6 +83,10 @@ Public Class FMaestro
     End Function
 
     Private Sub Nuevo()
+        If _maestro.CamposClave.Length > 0 AndAlso _maestro.Table.TableDefinition.IdColumn = "" Then
+            If _maestro.WinPantallaNuevo() = DialogResult.OK Then Cargar(_filtro)
+            Return
+        End If
         Dim fila As IRow = Nothing
         If _maestro.WinPantallaNuevo(fila) = DialogResult.OK Then Cargar(_filtro)
     End Sub
@@ -69,6 +97,11 @@ Public Class FMaestro
     End Sub
 
     Private Sub Borrar()
+        If _maestro.CamposClave.Length > 0 AndAlso _maestro.Table.TableDefinition.IdColumn = "" Then
+            Dim dr = FilaActual(True)
+            If dr IsNot Nothing AndAlso _maestro.BorrarWin(_maestro.DimeCodigo(dr)) Then Cargar(_filtro)
+            Return
+        End If
         Dim fila = _maestro.GetRow(FilaActual(True))
         If fila Is Nothing Then Return
         If XtraMessageBox.Show("¿Borrar " & fila.CodesJoin() & "?", Text, MessageBoxButtons.YesNo) <> DialogResult.Yes Then Return

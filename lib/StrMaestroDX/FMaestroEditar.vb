@@ -68,7 +68,18 @@ Namespace DataForms
                     campos.Add(ed.Name)
                     valores.Add(v)
                 Next
-                If Fila Is Nothing Then
+                Dim porCodigo = _maestro.CamposClave.Length > 0 AndAlso _maestro.Table.TableDefinition.IdColumn = ""
+                If porCodigo Then
+                    ' A master found by its code: written through the master, read back by the code.
+                    If Fila Is Nothing Then
+                        Fila = _maestro.Table.GetRow(CType(_maestro.Nuevo(campos.ToArray(), valores.ToArray()), DataRow))
+                    Else
+                        _maestro.Actualizar(_maestro.DimeCodigo(Fila.GetDataRow), campos.ToArray(), valores.ToArray())
+                        Dim dr As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+                        For i = 0 To campos.Count - 1 : dr(campos(i)) = valores(i) : Next
+                        Fila = _maestro.Table.GetRow(_maestro.DataRow(_maestro.CamposClave.Select(Function(c) If(dr.ContainsKey(c), dr(c), Fila.GetDataRow(c))).ToArray()))
+                    End If
+                ElseIf Fila Is Nothing Then
                     Fila = _maestro.Table.InsertNewRow(campos.ToArray(), valores.ToArray(), True, True, False)
                 Else
                     _maestro.Table.UpdateRow(Fila.Id, campos.ToArray(), valores.ToArray())

@@ -5,12 +5,39 @@ Imports VALRITO.Data
 ''' <summary>What the masters of an application share: its database and the master windows open on it.</summary>
 Public Class __Conexion
 
-    Private ReadOnly _app As __CurrentUserApp
+    Public Enum BasesDeDatos
+        Principal
+    End Enum
 
-    ''' <summary>DD: the description of a master used when one names none (Nothing: none).</summary>
+    Private ReadOnly _app As __CurrentUserApp
+    Private _db As SW.__DB
+
+    ''' <summary>DD: the description of a master used when one names none (Nothing: none); Usuario signs the rows the masters write.</summary>
     Public Sub New(App As __CurrentUserApp, DD As __Maestro.EstructuraDatosMaestros, Empresa As String, Usuario As String)
         _app = App
+        Me.Empresa = Empresa
+        Me.Usuario = Usuario
     End Sub
+
+    Public ReadOnly Property Listados As New __Listados()
+
+    ''' <summary>The lists defined in the database: their SQL by code.</summary>
+    Public Class __Listados
+        Public Function InstruccionSql(Codigo As String, Filtro As String, Parametros As Object, ByRef CondicionAmpliada As String, b1 As Boolean, b2 As Boolean) As String
+            Throw New NotImplementedException()
+        End Function
+    End Class
+
+    Public ReadOnly Property Empresa As String
+    Public ReadOnly Property Usuario As String
+
+    ''' <summary>The older database object on the application's database.</summary>
+    Public ReadOnly Property Db As SW.__DB
+        Get
+            If _db Is Nothing Then _db = New SW.__DB(Db_Principal)
+            Return _db
+        End Get
+    End Property
 
     ''' <summary>The application's database.</summary>
     Public ReadOnly Property Db_Principal As IDb

@@ -5,11 +5,8 @@ Imports VALRITO.Data
 ''' A master: one table of the database shown in a grid window (FMaestro) with new, edit and delete,
 ''' and its new/edit dialog (DataForms.FMaestroEditar).
 ''' </summary>
-Public Class __Maestro
+Partial Public Class __Maestro
 
-    ''' <summary>Describes a master table by the names of its columns, for masters not built on a __MasterTable.</summary>
-    Public Class EstructuraDatosMaestros
-    End Class
 
     Private _fMaestro As FMaestro
 
@@ -21,7 +18,7 @@ Public Class __Maestro
     End Sub
 
     Public ReadOnly Property Conexion As __Conexion
-    Public ReadOnly Property Table As __MasterTable
+    Public Property Table As __MasterTable
     Public ReadOnly Property MaxRegistros As Integer
 
     Public ReadOnly Property Db As IDb
@@ -31,10 +28,16 @@ Public Class __Maestro
     End Property
 
     ''' <summary>Columnas of the rows of Filtro (SQL as given; empty: every row), in Orden (empty: the table's order, then codes, then id).</summary>
-    Public Function DataTable(Columnas As String, Filtro As String, Optional Orden As String = "") As DataTable
+    Public Function DataTable(Optional Columnas As String = "*", Optional Filtro As String = "", Optional Orden As String = "",
+                              Optional OmitirAnulados As Boolean = False, Optional SinMaximo As Boolean = False) As DataTable
         Dim def = Table.TableDefinition
+        Columnas = Marcas(If(Columnas = "", "*", Columnas))
+        Filtro = Marcas(Filtro)
+        If OmitirAnulados AndAlso def.CancelDateColumn <> "" Then Filtro = If(Filtro = "", "", "(" & Filtro & ") AND ") & def.CancelDateColumn & " IS NULL"
+        Orden = Marcas(Orden)
         If Orden = "" Then Orden = String.Join(",", {def.OrderColumn}.Concat(def.CodeColumnsArray).Concat({def.IdColumn}).Where(Function(c) c <> "").Distinct())
-        Dim sql = "SELECT " & If(MaxRegistros > 0, "TOP " & MaxRegistros & " ", "") & Columnas & " FROM " & def.TableName &
+        Dim sql = "SELECT " & If(MaxRegistros > 0 AndAlso Not SinMaximo, "TOP " & MaxRegistros & " ", "") & Columnas & " FROM " & def.TableName &
+                  If(_dd IsNot Nothing AndAlso def.Alias <> "", " " & def.Alias, "") &
                   If(Filtro <> "", " WHERE " & Filtro, "") & If(Orden <> "", " ORDER BY " & Orden, "")
         Return Db.GetDataTable(sql)
     End Function
@@ -55,19 +58,15 @@ Public Class __Maestro
     ''' </summary>
     Public Overridable Function WinPantallaMaestro(Optional FormPadre As Form = Nothing, Optional Filtro As String = "", Optional ForzarRecarga As Boolean = False) As Form
         Dim f = WinForm_Maestro(FormPadre, Filtro, ForzarRecarga)
-        If FormPadre Is Nothing Then
-            f.ShowDialog()
-        Else
-            f.MdiParent = FormPadre
-            f.Show()
-        End If
+        f.Mostrar()
         Return f
     End Function
 
     ''' <summary>The master's grid window, not shown: FormularioRecienCreado says whether it is a new one.</summary>
-    Public Function WinForm_Maestro(FormPadre As Form, Filtro As String, ForzarRecarga As Boolean) As FMaestro
+    Public Function WinForm_Maestro(FormPadre As Form, Filtro As String, Optional ForzarRecarga As Boolean = False) As FMaestro
         If _fMaestro Is Nothing OrElse _fMaestro.IsDisposed Then
             _fMaestro = New FMaestro(Me, Filtro)
+            If FormPadre IsNot Nothing Then _fMaestro.MdiParent = FormPadre
         Else
             _fMaestro.FormularioRecienCreado = False
             If ForzarRecarga Then _fMaestro.Cargar(Filtro)
@@ -89,10 +88,11 @@ Public Class __Maestro
     End Function
 
     Public Overridable Function WinPantallaEditar(Fila As DataRow) As DialogResult
+        If _dd IsNot Nothing AndAlso CamposClave.Length > 0 Then Return WinPantallaEditar(DimeCodigo(Fila))
         Return WinPantallaEditar(GetRow(Fila))
     End Function
 
-    Private Function WinEditor(ByRef Fila As IRow, Editar As IRow, Valores As Dictionary(Of String, Object)) As DialogResult
+    Protected Function WinEditor(ByRef Fila As IRow, Editar As IRow, Valores As Dictionary(Of String, Object)) As DialogResult
         Using f As New DataForms.FMaestroEditar(Me, Editar, Valores)
             Dim r = f.ShowDialog()
             If r = DialogResult.OK Then Fila = f.Fila

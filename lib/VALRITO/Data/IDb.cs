@@ -8,7 +8,7 @@ namespace VALRITO.Data
     public enum DbTypes { SQLServer }
 
     /// <summary>How GetDataTable loads: DataReader loads from a reader, every other way fills through a data adapter.</summary>
-    public enum DataTableMethods { Fill, FillSchema, FillSchemaAndData, DataAdapder, DataReader, Gdi }
+    public enum DataTableMethods { Fill, FillSchema, FillSchemaAndData, DataAdapder, DataReader, Gdi, DataAdapter = DataAdapder }
 
     public enum RowPositions { First, Previous, Next, Last }
 
@@ -88,6 +88,20 @@ namespace VALRITO.Data
         /// <summary>Drops the cached values; the next read loads the row again.</summary>
         void Invalidate();
         string CodesJoin(string separator = " ");
+        /// <summary>The value of the i-th code column.</summary>
+        object Codes(int index);
         string GetValue_s(string column);
+        decimal GetValue_decimal(string column);
+        DateTime GetValue_date(string column);
+        /// <summary>The values of the columns named in a comma list, in that order.</summary>
+        object[] GetValues(string columns);
+    }
+
+    /// <summary>A column and a value, to find a row by.</summary>
+    public class __CV
+    {
+        public __CV(string campo, object valor) { Campo = campo; Valor = valor; }
+        public string Campo { get; }
+        public object Valor { get; }
     }
 }

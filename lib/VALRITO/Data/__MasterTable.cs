@@ -134,6 +134,10 @@ namespace VALRITO.Data
             return Db.ExecuteWithParameters($"UPDATE {Table} SET {sets} WHERE {IdColumn}=@p{cols.Count}", vals.ToArray()) > 0;
         }
 
+        /// <summary>Marks the row as cancelled: CancelDateColumn gets the time now.</summary>
+        public bool CancelRow(IRow row) =>
+            row != null && Db.ExecuteWithParameters($"UPDATE {Table} SET {TableDefinition.CancelDateColumn}=@p0 WHERE {IdColumn}=@p1", DateTime.Now, row.Id) > 0;
+
         public bool DeleteRow(int id) => Db.ExecuteWithParameters($"DELETE FROM {Table} WHERE {IdColumn}=@p0", id) > 0;
 
         /// <summary>Renumbers OrderColumn 1, 2, 3... over the rows of filter, in their present order.</summary>
@@ -185,6 +189,10 @@ namespace VALRITO.Data
             public void Invalidate() { if (_id != 0) _row = null; }
             public string CodesJoin(string separator = " ") => string.Join(separator, TableDefinition.CodeColumnsArray.Select(GetValue_s));
             public string GetValue_s(string column) => DataRow_.GetValue_s(Value(column));
+            public decimal GetValue_decimal(string column) => DataRow_.GetValue_decimal(Value(column));
+            public DateTime GetValue_date(string column) => Value(column) is object v && v != DBNull.Value ? Convert.ToDateTime(v, System.Globalization.CultureInfo.InvariantCulture) : DateTime.MinValue;
+            public object[] GetValues(string columns) => columns.Split(',').Select(c => Value(c.Trim())).ToArray();
+            public object Codes(int index) => Value(TableDefinition.CodeColumnsArray[index]);
 
             private object Value(string column)
             {

@@ -35,6 +35,20 @@ namespace VALRITO.Sys
         /// <summary>Opens file with the program the system has for it.</summary>
         public static Process Execute(string file, string arguments, string workingDirectory) =>
             Process.Start(new ProcessStartInfo(file, arguments) { UseShellExecute = true, WorkingDirectory = workingDirectory ?? "" });
+
+        /// <summary>Writes text as a line (UTF-8) at the end of the file (append) or as its only content; newLineToken in text stands for a line break.</summary>
+        public static bool WriteLine_UTF8(string path, string text, bool append, string header = "", string newLineToken = "", bool createFolder = false)
+        {
+            if (createFolder) System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(path)));
+            if (!string.IsNullOrEmpty(newLineToken)) text = (text ?? "").Replace(newLineToken, Environment.NewLine);
+            bool nuevo = !System.IO.File.Exists(path);
+            using (var w = new System.IO.StreamWriter(path, append, new System.Text.UTF8Encoding(false)))
+            {
+                if ((nuevo || !append) && !string.IsNullOrEmpty(header)) w.WriteLine(header);
+                w.WriteLine(text);
+            }
+            return true;
+        }
     }
 
     public class GettingNewDocEventArgs : EventArgs

@@ -100,21 +100,6 @@ namespace VALRITO.Tools
         }
     }
 
-    /// <summary>A flat YAML code read from a label ("MID: ...", "Lote: ..."); the lot is the value of Lote (or Lot).</summary>
-    public class __Yaml
-    {
-        public __Yaml(string text)
-        {
-            Values = __SetupBase.Parse(text);
-            Lote = Values.TryGetValue("Lote", out var l) || Values.TryGetValue("Lot", out l) ? l : "";
-            ProcesadoCorrecto = Lote.Length > 0;
-        }
-
-        public System.Collections.Generic.Dictionary<string, string> Values { get; }
-        public string Lote { get; }
-        public bool ProcesadoCorrecto { get; }
-    }
-
     /// <summary>
     /// A GS1 Digital Link URL: https://host/01/{GTIN}/10/{lot}?17={yyMMdd}. Cabecera is the scheme and host,
     /// R the other application identifiers as "ai=value" joined by ';'.

@@ -7,7 +7,12 @@ namespace VALRITO.Types
 {
     public static class Type_
     {
-        public enum BasicDataTypes { StringType, BooleanType, Int16Type, Int32Type, Int64Type, SingleType, DoubleType, DecimalType, DateTimeType, DateOnlyType, Other }
+        public enum BasicDataTypes
+        {
+            StringType, BooleanType, Int16Type, Int32Type, Int64Type, SingleType, DoubleType, DecimalType, DateTimeType, DateOnlyType, Other,
+            // The names the older callers give the text type.
+            String = StringType, Texto = StringType, Texts = StringType, cadena = StringType, isDataText = StringType, varchar = StringType
+        }
 
         public static BasicDataTypes GetBasicDataType(Type type)
         {
@@ -78,5 +83,33 @@ namespace VALRITO.Types
         }
 
         public static bool IsOdd(this int value) => value % 2 != 0;
+    }
+}
+
+namespace VALRITO.Types
+{
+    public static class Number
+    {
+        /// <summary>Whether the text is a number in the current culture.</summary>
+        public static bool IsNumeric(string text) =>
+            decimal.TryParse(text, NumberStyles.Any, CultureInfo.CurrentCulture, out _);
+    }
+
+    public static class Date
+    {
+        private static readonly string[] Dias = { "DO", "LU", "MA", "MI", "JU", "VI", "SA" };
+        /// <summary>The day of the week in two Spanish letters (LU, MA... DO).</summary>
+        public static string WeekDayAbreviature_ES(DateTime date) => Dias[(int)date.DayOfWeek];
+    }
+}
+
+namespace VALRITO.Util
+{
+    /// <summary>Functions of the namespace (a module for Visual Basic).</summary>
+    [Microsoft.VisualBasic.CompilerServices.StandardModule]
+    public static class __Util
+    {
+        /// <summary>The day of the year as three digits (1 January: "001").</summary>
+        public static string JulianDate(DateTime date) => date.DayOfYear.ToString("000");
     }
 }

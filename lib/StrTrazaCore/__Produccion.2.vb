@@ -1,0 +1,395 @@
+Imports StrMaestroDX
+Imports VALRITO.Data
+Imports VALRITO.Types
+
+Partial Public Class __Core
+
+    Partial Public Class __Empresa
+
+        Partial Public Class __Produccion
+
+            ''' <summary>The product lines of the production orders (P_OrdenProdPt), found by OrdenProd,Plantilla,Fase,Linea,Detalle.</summary>
+            Public Class __OrdenProdPt
+                Inherits __MaestroCore
+
+                ''' <summary>The states of a line, in the order they are reached (a lower one is less advanced).</summary>
+                Public Enum Estados
+                    Inicio
+                    Pendiente
+                    OT_GENERADA
+                    OT_EnProduccion
+                    Finalizada
+                    TERMINADO_ROTO
+                End Enum
+
+                Public Sub New(Core As __Core)
+                    MyBase.New(Core, "P_OrdenProdPt", "OPT", "OrdenProd,Plantilla,Fase,Linea,Detalle", "Nombre", "Producto de las órdenes")
+                    CampoOrden = "Orden"
+                End Sub
+
+                ''' <summary>The state of its stored name (any case); an unknown name is Inicio.</summary>
+                Public Shared Function __DimeEstadoDadoNombre(Nombre As String) As Estados
+                    Dim e As Estados
+                    If [Enum].TryParse(If(Nombre, "").Trim(), True, e) Then Return e
+                    Return Estados.Inicio
+                End Function
+
+                Public Function DimeSqlListaDetallePT() As String
+                    Throw New NotImplementedException()
+                End Function
+                Public Function AplicarSecuenciaTipo(OrdenProd As String) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function AsignarLineaProduccion(Fila As DataRow, LineaProduccion As String, Log As SW.FListaMensajes) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function AsignarLineaProduccionDefecto(OrdenProd As String, Log As SW.FListaMensajes) As Integer
+                    Throw New NotImplementedException()
+                End Function
+                Public Function CambiarOrden(Codigo As String, Reducir As Boolean, Orden As Integer) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function ComprobarOrden(OrdenProd As String, OrdenTrabajo As String) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function DimePedidoOT_Activa(OrdenProd As String, OrdenTrabajo As String, LineaProduccion As String, CodArticulo As String, ByRef LineaPedido As Integer,
+                                                    ByRef Nombre As String, ByRef Nombre2 As String, ByRef Calle As String, ByRef Orden As Integer) As String
+                    Throw New NotImplementedException()
+                End Function
+                Public Function DimePedidoOT_Siguiente(OrdenProd As String, OrdenTrabajo As String, Orden As Integer, Anterior As Boolean, LineaProduccion As String,
+                                                       ByRef CodPedido As String, ByRef LineaPedido As Integer, ByRef Nombre As String, ByRef Nombre2 As String,
+                                                       ByRef Calle As String, ByRef OrdenNuevo As Integer, VerFinalizados As Boolean) As String
+                    Throw New NotImplementedException()
+                End Function
+                Public Function Dividir_PT(Codigo As String) As String
+                    Throw New NotImplementedException()
+                End Function
+                Public Function Duplicar_PT(Codigo As String) As String
+                    Throw New NotImplementedException()
+                End Function
+                Public Function EliminarDetalle(OrdenProd As String, Fase As String, Maquina As String, Item As Integer) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function GenerarDetalle(OrdenProd As String, Fase As String, Maquina As String, Item As Integer, Articulos As String(), Cantidades As Decimal(),
+                                               Lotes As String(), Optional Unidades As Integer() = Nothing, Optional s1 As String() = Nothing, Optional s2 As String() = Nothing,
+                                               Optional s3 As String() = Nothing, Optional n As Integer() = Nothing, Optional s4 As String() = Nothing) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function PuedoActualizar(Fila As DataRow) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+            End Class
+
+            ''' <summary>The lots (P_Lotes), the lot labels queued to the labellers, and the rules that change a line's lot.</summary>
+            Public Class __Lotes
+                Inherits __MaestroCore
+
+                Public Sub New(Core As __Core)
+                    MyBase.New(Core, "P_Lotes", "L", "IdLote", "Lote", "Lotes", True, "IdLote")
+                    LotesEncolados = New __LotesEncolados(Core)
+                    LotesUI = New __LotesUI(Core)
+                    CriteriosCambioLote = New __CriteriosCambioLote(Core)
+                End Sub
+
+                Public ReadOnly Property LotesEncolados As __LotesEncolados
+                Public ReadOnly Property LotesUI As __LotesUI
+                Public ReadOnly Property CriteriosCambioLote As __CriteriosCambioLote
+
+                ''' <summary>A column of the lot IdLote.</summary>
+                Public Function DimeValor(IdLote As Object, Campo As String) As Object
+                    Return ValorCampo(IdLote, Campo)
+                End Function
+
+                ''' <summary>The id of the lot with this number (the latest one), "" when there is none.</summary>
+                Public Function DimeIdLoteTrz(Lote As String) As String
+                    Return DataRow_.GetValue_s(Db.GetQueryValueWithParameters("SELECT MAX(IdLote) FROM P_Lotes WHERE Lote=@p0", Lote))
+                End Function
+
+                ''' <summary>The traceability data of the lot with this number.</summary>
+                Public Function DimeDatosTrazabilidad(Lote As String) As DatosTrazabilidad
+                    Throw New NotImplementedException()
+                End Function
+
+                Public Function DimeLoteLinea(LoteOrigen As String, LineaProduccion As String, Optional ByRef Fila As DataRow = Nothing) As String
+                    Throw New NotImplementedException()
+                End Function
+
+                Public Function GenerarNuevoLote(Proceso As String, s1 As String, LineaProduccion As String, Datos As DatosTrazabilidad, OrdenProd As String, OrdenTrabajo As String,
+                                                 s2 As String, ByRef Lote As String, ByRef IdLote As Integer) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+
+                Public Class __LotesEncolados
+                    Inherits __MaestroCore
+
+                    Public Sub New(Core As __Core)
+                        MyBase.New(Core, "P_LotesEncolados", "LE", "IdEncolado", "Lote", "Lotes encolados", True, "IdEncolado")
+                    End Sub
+
+                    Public Function DimeValor(IdEncolado As Object, Campo As String) As Object
+                        Return ValorCampo(IdEncolado, Campo)
+                    End Function
+                    Public Function DimeIdEncolado(Lote As String) As Integer
+                        Return DataRow_.GetValue_int(Db.GetQueryValueWithParameters("SELECT MAX(IdEncolado) FROM P_LotesEncolados WHERE Lote=@p0", Lote))
+                    End Function
+                    Public Function DimeCodTipoTercero(IdEncolado As Object) As String
+                        Throw New NotImplementedException()
+                    End Function
+                    Public Function EncolarLote(LineaPlan As String, LineaReal As String, Testigo As String, CodPedido As String, CodArticulo As String) As Integer
+                        Throw New NotImplementedException()
+                    End Function
+                    Public Function ImprimirEncolado(IdEncolado As Integer, Optional SoloLeidos As Boolean = False) As Boolean
+                        Throw New NotImplementedException()
+                    End Function
+                End Class
+
+                Public Class __LotesUI
+                    Private ReadOnly _core As __Core
+                    Public Sub New(Core As __Core)
+                        _core = Core
+                    End Sub
+                    Public Function CalcularArrayLotes(Lista As DevExpress.XtraEditors.ListBoxControl, Cajas As Integer, Unidades As Integer, ByRef Lotes As String(),
+                                                       ByRef CajasLote As Integer(), ByRef UnidadesLote As Integer(), UnidadesCaja As Integer, ByRef Traza As String) As Boolean
+                        Throw New NotImplementedException()
+                    End Function
+                End Class
+
+                Public Class __CriteriosCambioLote
+                    Private ReadOnly _core As __Core
+                    Public Sub New(Core As __Core)
+                        _core = Core
+                    End Sub
+                    Public Function HayCambioLote(LoteOrigen As String, LineaProduccion As String, Datos As DatosTrazabilidad, ByRef Lote As String, ByRef Fila As DataRow) As Boolean
+                        Throw New NotImplementedException()
+                    End Function
+                End Class
+            End Class
+
+            ''' <summary>The pallets the robot palletiser makes (P_PaletsAut) and their lines.</summary>
+            Public Class __PaletsAut
+                Inherits __MaestroCore
+
+                Public Enum EstadosPalet
+                    Preparando
+                    SinPreparar
+                    EnCalentamiento
+                    Pendiente
+                    Iniciado
+                    Sacado_del_Palet
+                    Cerrado
+                    Provisional
+                    Finalizado
+                    FinalizadoSinPareja
+                    Email
+                    Exportado
+                    Cancelado
+                    EnProceso
+                End Enum
+
+                Public Enum ProcedimientoGeneracionPalets
+                    PorArticulo
+                    PorPedido
+                    PorSegmentoPlanificacion
+                End Enum
+
+                Public Sub New(Core As __Core)
+                    MyBase.New(Core, "P_PaletsAut", "PA", "IdPalet", "CodArticulo", "Palets automáticos", True, "IdPalet")
+                    Lineas = New __MaestroCore(Core, "P_PaletsAutLin", "PAL", "IdLinea", "IdPalet", "Líneas de palets automáticos", True, "IdLinea")
+                End Sub
+
+                Public ReadOnly Property Lineas As __MaestroCore
+                Public Property PlantillaSincroIniPalet As String = ""
+                Public Property PlantillaSincroIncrPalet As String = ""
+                Public Property PlantillaSincroFinPalet As String = ""
+
+                Public Function DimeEstadoPalet(IdPalet As Integer) As EstadosPalet
+                    Return DimeEstadoPalet(ValorCampo_s(IdPalet, "Estado"))
+                End Function
+                Public Function DimeEstadoPalet(Estado As String) As EstadosPalet
+                    Dim e As EstadosPalet
+                    If [Enum].TryParse(If(Estado, "").Trim(), True, e) Then Return e
+                    Return EstadosPalet.Pendiente
+                End Function
+                Public Function CambiarEstadoPalet(IdPalet As Integer, Estado As EstadosPalet) As Boolean
+                    Return Actualizar(IdPalet, {"Estado"}, {Estado.ToString()})
+                End Function
+                Public Function CambiarLineaProduccion(Palets As DataTable, LineaProduccion As String) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function CambiarLineaProduccion(IdPalet As Integer, LineaProduccion As String) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function CajasLeidas(OrdenProd As String, OrdenTrabajo As String, LineaProduccion As String, CodArticulo As String, ByRef Total As Integer, Optional n As Integer = 0) As Integer
+                    Throw New NotImplementedException()
+                End Function
+                Public Function DimePalet(OrdenProd As String, CodArticulo As String, LineaProduccion As String, Lineas As String, SoloPendientes As Boolean) As DataRow
+                    Throw New NotImplementedException()
+                End Function
+                Public Function DimePareja(IdPalet As Integer) As Integer
+                    Throw New NotImplementedException()
+                End Function
+                Public Function IncrementarPalet(IdPalet As Integer, Datamatrix As String, IdCaja1 As String, IdCaja2 As String, IdCaja3 As String, Nombre As String,
+                                                 ByRef Aviso As String, ByRef Errores As String) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function FinalizarLecturasPalet(IdPalet As Integer, Etiquetar As Boolean, Cajas As Integer, Unidades As Integer, Fecha As Date, Lote As String, Log As Object) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function FinalizarLecturasPaletIniciado(IdPalet As Integer, ByRef Cancelado As Boolean, ByRef Cajas As Integer) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function FinalizarOT(IdPalet As Integer) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function GenerarPaletGemelo(IdPalet As Integer, Cajas As Integer, b As Boolean, ByRef IdNuevo As Integer) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function GenerarPalets(Modo As ProcedimientoGeneracionPalets, OrdenProd As String, OrdenTrabajo As String, Lineas As String, MinimoTorres As Integer, MinimoCajas As Integer) As Integer
+                    Throw New NotImplementedException()
+                End Function
+                Public Function WinClonar_(IdPalet As Integer) As IRow
+                    Throw New NotImplementedException()
+                End Function
+            End Class
+
+            ''' <summary>The production processes (P_Procesos) and the kind of transformation each does.</summary>
+            Public Class __Procesos
+                Inherits __MaestroCore
+                Public Sub New(Core As __Core)
+                    MyBase.New(Core, "P_Procesos", "PR", "Proceso", "Nombre", "Procesos")
+                End Sub
+                ''' <summary>The process chosen in a list ("" when none).</summary>
+                Public Function SeleccionarProceso() As String
+                    Return WinPantallaSeleccionarCodigo("{Codigo},{Nombre},TipoTransformacion", "Seleccione el proceso", False, "{OmitirAnulados}")
+                End Function
+            End Class
+
+            ''' <summary>The machines of each line (P_Maquinas), with the address of those that have one.</summary>
+            Public Class __Maquinas
+                Inherits __MaestroCore
+                Public Sub New(Core As __Core)
+                    MyBase.New(Core, "P_Maquinas", "M", "Maquina", "Nombre", "Máquinas")
+                End Sub
+                ''' <summary>The first machine of the line of the type (its code); Nombre and Ip get its name and address. "" when there is none.</summary>
+                Public Function DimeMaquina(LineaProduccion As String, TipoMaquina As String, Optional ByRef Nombre As String = "", Optional ByRef Ip As String = "") As String
+                    Dim dr = Db.GetDataTableWithParameters("SELECT Maquina, Nombre, IP FROM P_Maquinas WHERE LineaProduccion=@p0 AND TipoMaquina=@p1 AND FechaAnulacion IS NULL ORDER BY Maquina",
+                                                           LineaProduccion, TipoMaquina).Rows.Cast(Of DataRow)().FirstOrDefault()
+                    If dr Is Nothing Then Return ""
+                    Nombre = DataRow_.GetValue_s(dr("Nombre"))
+                    Ip = DataRow_.GetValue_s(dr("IP"))
+                    Return DataRow_.GetValue_s(dr("Maquina"))
+                End Function
+            End Class
+
+            ''' <summary>The box and pallet types (TB_TIPOS_CAJA) and their number in the robot.</summary>
+            Public Class __TiposCaja
+                Inherits __MaestroCore
+                Public Sub New(Core As __Core)
+                    MyBase.New(Core, "TB_TIPOS_CAJA", "TC", "CODIGO", "NOMBRE", "Tipos de caja", False)
+                End Sub
+                Public Function DimeNumCajaRobot(TipoCaja As String) As Integer
+                    Return ValorCampo_int(TipoCaja, "NumCajaRobot")
+                End Function
+                ''' <summary>The box type with this robot number ("" when none); CajasTorre gets its boxes per tower.</summary>
+                Public Function DimeTipoCaja(NumCajaRobot As Integer, Optional s As String = "", Optional ByRef CajasTorre As Integer = 0) As String
+                    Dim dr = get_Registro_C("NumCajaRobot=" & NumCajaRobot)
+                    If dr Is Nothing Then Return ""
+                    CajasTorre = DataRow_.GetValue_int(dr("CajasTorre"))
+                    Return DataRow_.GetValue_s(dr("CODIGO"))
+                End Function
+            End Class
+
+            ''' <summary>The ageing tubes (P_Tubos) and their reservations.</summary>
+            Public Class __Tubos
+                Inherits __MaestroCore
+                Public Sub New(Core As __Core)
+                    MyBase.New(Core, "P_Tubos", "TU", "CodTubo", "Nombre", "Tubos")
+                    TubosReservas = New __TubosReservas(Core)
+                End Sub
+                Public ReadOnly Property TubosReservas As __TubosReservas
+                Public Function DimeId(CodTubo As String) As Integer
+                    Return ValorCampo_int(CodTubo, "IdTubo")
+                End Function
+                Public Class __TubosReservas
+                    Private ReadOnly _core As __Core
+                    Public Sub New(Core As __Core)
+                        _core = Core
+                    End Sub
+                    Public Function ForzarReserva(IdElemento As String, IdTubo As Integer, Log As SW.FListaMensajes) As Boolean
+                        Throw New NotImplementedException()
+                    End Function
+                    Public Function EliminarReserva(IdElemento As String, Log As SW.FListaMensajes) As Boolean
+                        Throw New NotImplementedException()
+                    End Function
+                End Class
+            End Class
+
+            Public Class __Restricciones
+                Private ReadOnly _core As __Core
+                Public Sub New(Core As __Core)
+                    _core = Core
+                End Sub
+                Public Function ComprobarRestricciones(Tipo As String, Id As String, ByRef Ristras As String) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+            End Class
+
+            ''' <summary>Reads GS1-128 codes (the boxes' labels).</summary>
+            Public Class __Ean128
+                Private ReadOnly _core As __Core
+                Public Sub New(Core As __Core)
+                    _core = Core
+                End Sub
+                Public Function DimeDatos(Codigo As String, s1 As String, s2 As String, ByRef Articulo As String, ByRef Lote As String, s3 As String, s4 As String, s5 As String,
+                                          d1 As Decimal, d2 As Double, ParamArray Resto As Object()) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+            End Class
+
+            Public Class __EncajadoIdCaja
+                Private ReadOnly _core As __Core
+                Public Sub New(Core As __Core)
+                    _core = Core
+                End Sub
+                Public Function DimeEncolado(Codigo1 As String, Codigo2 As String, Codigo3 As String) As Integer
+                    Throw New NotImplementedException()
+                End Function
+                Public Function RegistrarEnvioAsync(IdCaja As String) As Threading.Tasks.Task
+                    Throw New NotImplementedException()
+                End Function
+            End Class
+
+            Public Class __InventarioCajas
+                Private ReadOnly _core As __Core
+                Public Sub New(Core As __Core)
+                    _core = Core
+                End Sub
+                Public Function DimeIdTorre(IdCaja As String) As String
+                    Throw New NotImplementedException()
+                End Function
+                Public Function RegistrarPuntoDecision(IdTorre As String, Punto As String) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+                Public Function DimeDatos(IdTorre As String, ByRef TipoElemento As String, ByRef IdElemento As String, ByRef Producto As String, ByRef Destino As String) As Boolean
+                    Throw New NotImplementedException()
+                End Function
+            End Class
+
+            Public Class __PuntosDecision
+                Private ReadOnly _core As __Core
+                Public Sub New(Core As __Core)
+                    _core = Core
+                End Sub
+                Public Function DimeDestinoPlc(Punto As String, Destino As String) As Integer
+                    Throw New NotImplementedException()
+                End Function
+                Public Function DimeDestinoPlcDefecto(Punto As String) As Integer
+                    Throw New NotImplementedException()
+                End Function
+            End Class
+
+        End Class
+
+    End Class
+
+End Class
