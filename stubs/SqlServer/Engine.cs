@@ -81,6 +81,14 @@ sealed class Engine : IDisposable
         o.End(failed);
     }
 
+    /// <summary>Runs a script into the database db (made when missing); the first error is thrown.</summary>
+    public void Script(string db, string sql)
+    {
+        Open(db);
+        _o = new TdsOut();
+        foreach (var n in Parser.Parse(Lexer.Lex(sql))) Exec(n);
+    }
+
     void Exec(Node n)
     {
         if (n.Body != null) { foreach (var s in n.Body) Exec(s); return; }

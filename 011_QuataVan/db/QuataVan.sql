@@ -1,0 +1,916 @@
+-- QuataVan's factory database: the tables and views the program reads and writes, then a small seed.
+-- Load it (into a new database QuataVan of the SQL Server stand-in) with the command in the README.
+
+-- The tables of the production model (the model __QuataVan.DB_ComprobarEstructura checks), with the columns the code
+-- also reads and writes.
+CREATE TABLE P_ArtBasico (
+    TipoBasico VARCHAR(15) NOT NULL,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_ArtBasico PRIMARY KEY (TipoBasico)
+)
+
+CREATE TABLE P_ArtGenerico (
+    ArtGen VARCHAR(15) NOT NULL,
+    Nombre VARCHAR(60),
+    TipoBasico VARCHAR(15),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_ArtGenerico PRIMARY KEY (ArtGen)
+)
+
+CREATE TABLE P_Plantillas (
+    Plantilla VARCHAR(15) NOT NULL,
+    Nombre VARCHAR(60),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_Plantillas PRIMARY KEY (Plantilla)
+)
+
+CREATE TABLE P_PlantillaFases (
+    Plantilla VARCHAR(15) NOT NULL,
+    Fase VARCHAR(15) NOT NULL,
+    Nombre VARCHAR(60),
+    Orden INT,
+    SoloEscanearMP BIT,
+    Coeficiente DECIMAL(8,2) DEFAULT 1,
+    Familia VARCHAR(3),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_PlantillaFases PRIMARY KEY (Plantilla,Fase)
+)
+
+CREATE TABLE P_PlantillaMp (
+    Plantilla VARCHAR(15) NOT NULL,
+    Fase VARCHAR(15) NOT NULL,
+    Linea INT NOT NULL,
+    ArtGen VARCHAR(15),
+    Nombre VARCHAR(60),
+    Unidades DECIMAL(10,4),
+    Peso_kg DECIMAL(10,4),
+    Orden INT,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CodArticulo VARCHAR(7),
+    Familia VARCHAR(3),
+    TipoAnimal VARCHAR(15),
+    CONSTRAINT PK_P_PlantillaMp PRIMARY KEY (Plantilla,Fase,Linea)
+)
+
+CREATE TABLE P_PlantillaPt (
+    Plantilla VARCHAR(15) NOT NULL,
+    Fase VARCHAR(15) NOT NULL,
+    Linea INT NOT NULL,
+    ArtGen VARCHAR(15),
+    Nombre VARCHAR(60),
+    Unidades DECIMAL(10,4),
+    Peso_kg DECIMAL(10,4),
+    Orden INT,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CodArticulo VARCHAR(7),
+    Familia VARCHAR(3),
+    TipoAnimal VARCHAR(15),
+    ArtGenMP VARCHAR(15),
+    CONSTRAINT PK_P_PlantillaPt PRIMARY KEY (Plantilla,Fase,Linea)
+)
+
+CREATE TABLE P_TiposMaquinas (
+    TipoMaquina VARCHAR(15) NOT NULL,
+    Nombre VARCHAR(60),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_TiposMaquinas PRIMARY KEY (TipoMaquina)
+)
+
+CREATE TABLE P_Maquinas (
+    Maquina VARCHAR(15) NOT NULL,
+    Nombre VARCHAR(60),
+    TipoMaquina VARCHAR(15),
+    IP VARCHAR(25),
+    LineaProduccion VARCHAR(15),
+    Orden INT,
+    ArchivoDatos VARCHAR(255),
+    Marca VARCHAR(25),
+    Modelo VARCHAR(25),
+    FechaCompra DATETIME,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_Maquinas PRIMARY KEY (Maquina)
+)
+
+CREATE TABLE P_PuntosDecision (
+    CodPunto VARCHAR(15) NOT NULL,
+    Nombre VARCHAR(60),
+    DestinoPlcDefecto INT,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_PuntosDecision PRIMARY KEY (CodPunto)
+)
+
+CREATE TABLE P_PuntosDecisionLin (
+    CodPunto VARCHAR(15) NOT NULL,
+    DestinoFinal VARCHAR(15) NOT NULL,
+    DestinoPlc INT,
+    Descripcion VARCHAR(30),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    CONSTRAINT PK_P_PuntosDecisionLin PRIMARY KEY (CodPunto,DestinoFinal)
+)
+
+CREATE TABLE P_InventarioCajas (
+    IdCaja VARCHAR(20) NOT NULL,
+    TipoCaja VARCHAR(12),
+    IdTorre VARCHAR(20),
+    PosTorre INT,
+    CajasTorre INT,
+    IdElemento VARCHAR(13),
+    FechaAsignacion DATETIME,
+    Usos INT,
+    DestinoFinal VARCHAR(15),
+    UltimoPuntoDecision VARCHAR(15),
+    FechaPuntoDecision DATETIME,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    CONSTRAINT PK_P_InventarioCajas PRIMARY KEY (IdCaja)
+)
+
+CREATE TABLE P_TiposOrdenes (
+    TipoOrden VARCHAR(10) NOT NULL,
+    Nombre VARCHAR(60),
+    Tipo VARCHAR(1),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_TiposOrdenes PRIMARY KEY (TipoOrden)
+)
+
+CREATE TABLE P_RecursosTiempos (
+    Recursos VARCHAR(15) NOT NULL,
+    CodArticulo VARCHAR(15) NOT NULL,
+    Nombre VARCHAR(60),
+    kg_Minuto DECIMAL(8,4),
+    Personas INT,
+    Optimo BIT,
+    Orden INT,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    DefectoAM BIT,
+    DefectoPM BIT,
+    CONSTRAINT PK_P_RecursosTiempos PRIMARY KEY (Recursos,CodArticulo)
+)
+
+CREATE TABLE P_LineasProduccion (
+    LineaProduccion VARCHAR(15) NOT NULL,
+    Nombre VARCHAR(60),
+    ZonaProd VARCHAR(15),
+    Porc_OEE DECIMAL(5,2),
+    TipoLinea VARCHAR(15),
+    LineaRobotPaletizado INT,
+    Orden INT,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    HoraComienzo TIME,
+    MinutosCambioRef INT,
+    CONSTRAINT PK_P_LineasProduccion PRIMARY KEY (LineaProduccion)
+)
+
+CREATE TABLE UT_DibujoObjeto (
+    Id INT IDENTITY(1,1) NOT NULL,
+    TipoElemento VARCHAR(15),
+    Elemento VARCHAR(15),
+    Tipo VARCHAR(1),
+    X DECIMAL(7,2),
+    Y DECIMAL(7,2),
+    IncX DECIMAL(7,2),
+    IncY DECIMAL(7,2),
+    Pluma INT,
+    Grosor INT,
+    Brocha INT,
+    Fuente VARCHAR(50),
+    AlturaFuente INT,
+    Texto VARCHAR(200),
+    ToolTip VARCHAR(200),
+    Coordenadas VARCHAR(200),
+    Orden VARCHAR(200),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    CONSTRAINT PK_UT_DibujoObjeto PRIMARY KEY (Id)
+)
+
+CREATE TABLE P_ZonasProduccion (
+    ZonaProd VARCHAR(15) NOT NULL,
+    Nombre VARCHAR(60),
+    Orden INT,
+    ZonaPadre VARCHAR(15),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_ZonasProduccion PRIMARY KEY (ZonaProd)
+)
+
+CREATE TABLE P_TurnosProduccion (
+    TurnoProd VARCHAR(15) NOT NULL,
+    Nombre VARCHAR(60),
+    ZonaProd VARCHAR(15),
+    Orden INT,
+    Duracion_h DECIMAL(5,2),
+    HoraInicio TIME,
+    HoraFin TIME,
+    HoraDescanso1 TIME,
+    DuracionDescanso1_min INT,
+    HoraDescanso2 TIME,
+    DuracionDescanso2_min INT,
+    HoraDescanso3 TIME,
+    DuracionDescanso3_min INT,
+    HoraDescanso4 TIME,
+    DuracionDescanso4_min INT,
+    HoraDescanso5 TIME,
+    DuracionDescanso5_min INT,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_TurnosProduccion PRIMARY KEY (TurnoProd)
+)
+
+CREATE TABLE P_OrdenTrabajo (
+    OrdenTrabajo VARCHAR(15) NOT NULL,
+    Nombre VARCHAR(60),
+    Estado VARCHAR(20),
+    CodArticulo VARCHAR(15),
+    Fecha DATETIME,
+    LineaProduccion VARCHAR(15),
+    Orden INT,
+    DuracionPrevista_min INT,
+    FechaPrevActivacion DATETIME,
+    FechaActivacion DATETIME,
+    FechaFin DATETIME,
+    OrdenProd VARCHAR(15),
+    FechaCalculo DATETIME,
+    kgMpPlan DECIMAL(12,2),
+    kgPtPlan DECIMAL(12,2),
+    kgMP DECIMAL(12,2),
+    kgPT DECIMAL(12,2),
+    PorcRendimiento DECIMAL(6,2),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_OrdenTrabajo PRIMARY KEY (OrdenTrabajo)
+)
+
+CREATE TABLE P_OrdenProd (
+    OrdenProd VARCHAR(15) NOT NULL,
+    Nombre VARCHAR(60),
+    Plantilla VARCHAR(15),
+    TipoOrden VARCHAR(10),
+    Fecha DATETIME,
+    ZonaProd VARCHAR(15),
+    TurnoProd VARCHAR(15),
+    Proceso VARCHAR(15),
+    Halal BIT,
+    FechaDeclaracionLote DATETIME,
+    FechaCierre DATETIME,
+    UsuarioCierre VARCHAR(20),
+    FechaCalculo DATETIME,
+    kgMpPlan DECIMAL(12,2),
+    kgPtPlan DECIMAL(12,2),
+    kgMP DECIMAL(12,2),
+    kgPT DECIMAL(12,2),
+    PorcRendimiento DECIMAL(6,2),
+    Estado VARCHAR(20),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    LoteDespiece VARCHAR(20),
+    LoteSacrificio VARCHAR(20),
+    FechaSacrificio DATETIME,
+    PaisOrigen VARCHAR(3),
+    PaisCrianza VARCHAR(3),
+    PaisSacrificio VARCHAR(3),
+    NrsSacrificio VARCHAR(20),
+    PaisDespiece VARCHAR(3),
+    NrsDespiece VARCHAR(20),
+    TipoAnimal VARCHAR(15),
+    CONSTRAINT PK_P_OrdenProd PRIMARY KEY (OrdenProd)
+)
+
+CREATE TABLE P_LotesTipos (
+    TipoLote VARCHAR(10) NOT NULL,
+    Nombre VARCHAR(30),
+    Plantilla VARCHAR(50),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_LotesTipos PRIMARY KEY (TipoLote)
+)
+
+CREATE TABLE P_Lotes (
+    IdLote INT IDENTITY(1,1) NOT NULL,
+    Lote VARCHAR(15),
+    TipoLote VARCHAR(10),
+    Fecha DATETIME,
+    Testigo VARCHAR(7),
+    CodArtFinal VARCHAR(7),
+    PaisOri VARCHAR(3),
+    PaisCri VARCHAR(3),
+    PaisMat VARCHAR(3),
+    NrsMat VARCHAR(20),
+    FechaMat DATETIME,
+    LoteMat VARCHAR(15),
+    PaisDes VARCHAR(3),
+    NrsDes VARCHAR(20),
+    FechaDes DATETIME,
+    LoteDes VARCHAR(15),
+    IdOri VARCHAR(20),
+    OrdenProd VARCHAR(15),
+    OrdenTrabajo VARCHAR(15),
+    ZonaProd VARCHAR(15),
+    LineaProduccion VARCHAR(15),
+    TurnoProd VARCHAR(15),
+    Halal BIT,
+    FechaCalculo DATETIME,
+    kgMP DECIMAL(12,2),
+    kgPT DECIMAL(12,2),
+    PorcRendimiento DECIMAL(6,2),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_Lotes PRIMARY KEY (IdLote)
+)
+
+CREATE TABLE P_LotesEncolados (
+    IdEncolado INT IDENTITY(1,1) NOT NULL,
+    Encolado VARCHAR(15),
+    Nombre VARCHAR(50),
+    IdLote INT,
+    LineaProdFinal VARCHAR(15),
+    Tarifa VARCHAR(15),
+    PVP Decimal,
+    FechaEnvasado DATETIME,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CodArticulo VARCHAR(15),
+    FechaEnvio DATETIME,
+    CONSTRAINT PK_P_LotesEncolados PRIMARY KEY (IdEncolado)
+)
+
+CREATE TABLE P_LotesCriterios (
+    IdCriterio INT IDENTITY(1,1) NOT NULL,
+    Criterio VARCHAR(15),
+    Nombre VARCHAR(50),
+    CamposIguales VARCHAR(255),
+    CondicionMantenerLote TEXT,
+    CondicionCambiarLote TEXT,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_LotesCriterios PRIMARY KEY (IdCriterio)
+)
+
+CREATE TABLE P_OrdenProdFases (
+    OrdenProd VARCHAR(15) NOT NULL,
+    Plantilla VARCHAR(15) NOT NULL,
+    Fase VARCHAR(15) NOT NULL,
+    Nombre VARCHAR(60),
+    Orden INT,
+    SoloEscanearMP BIT,
+    Coeficiente DECIMAL(8,2),
+    Familia VARCHAR(3),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    TipoAnimal VARCHAR(15),
+    CONSTRAINT PK_P_OrdenProdFases PRIMARY KEY (OrdenProd,Plantilla,Fase)
+)
+
+CREATE TABLE P_OrdenProdMp (
+    OrdenProd VARCHAR(15) NOT NULL,
+    Plantilla VARCHAR(15) NOT NULL,
+    Fase VARCHAR(15) NOT NULL,
+    Linea INT NOT NULL,
+    Detalle INT NOT NULL,
+    ArtGen VARCHAR(15),
+    Nombre VARCHAR(60),
+    CodArticulo VARCHAR(7),
+    Familia VARCHAR(3),
+    Unidades DECIMAL(10,4),
+    Peso_kg DECIMAL(10,4),
+    Orden INT,
+    Destino VARCHAR(10),
+    CodPedido VARCHAR(15),
+    LineaPedido INT,
+    Cliente VARCHAR(12),
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    Lote VARCHAR(15),
+    PaisOrigen VARCHAR(2),
+    PaisCrianza VARCHAR(2),
+    FechaSacrificio DATETIME,
+    TipoAnimal VARCHAR(15),
+    LoteSacrificio VARCHAR(20),
+    CONSTRAINT PK_P_OrdenProdMp PRIMARY KEY (OrdenProd,Plantilla,Fase,Linea,Detalle)
+)
+
+CREATE TABLE P_Ordenacion (
+    Id INT IDENTITY(1,1) NOT NULL,
+    TipoCliente VARCHAR(2),
+    Cliente VARCHAR(12),
+    Centro VARCHAR(12),
+    CodArticulo VARCHAR(7),
+    Orden INT,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_Ordenacion PRIMARY KEY (Id)
+)
+
+CREATE TABLE P_OrdenProdPt (
+    OrdenProd VARCHAR(15) NOT NULL,
+    Plantilla VARCHAR(15) NOT NULL,
+    Fase VARCHAR(15) NOT NULL,
+    Linea INT NOT NULL,
+    Detalle INT NOT NULL,
+    Origen VARCHAR(10),
+    ArtGen VARCHAR(15),
+    Nombre VARCHAR(60),
+    CodArticulo VARCHAR(7),
+    Familia VARCHAR(3),
+    Unidades DECIMAL(10,4),
+    Cajas DECIMAL(10,4),
+    Pales DECIMAL(10,6),
+    Peso_kg DECIMAL(10,4),
+    UnidadesProd DECIMAL(10,4),
+    CajasProd DECIMAL(10,4),
+    PalesProd DECIMAL(10,6),
+    kgProd DECIMAL(10,4),
+    UdPrevision DECIMAL(10,4),
+    CajasPrevision DECIMAL(10,4),
+    PalesPrevision DECIMAL(10,6),
+    kgPrevision DECIMAL(10,4),
+    UdPedido DECIMAL(10,4),
+    CajasPedido DECIMAL(10,4),
+    PalesPedido DECIMAL(10,6),
+    kgPedido DECIMAL(10,4),
+    Orden INT,
+    Destino VARCHAR(10),
+    CodPedido VARCHAR(15),
+    LineaPedido INT,
+    FechaEntrega DATETIME,
+    TipoCliente VARCHAR(2),
+    Cliente VARCHAR(12),
+    Centro VARCHAR(12),
+    OrdenTrabajo VARCHAR(15),
+    Linea_OT INT,
+    LineaProduccion VARCHAR(15),
+    Recursos VARCHAR(10),
+    Personas INT,
+    kg_Minuto DECIMAL(8,4),
+    HoraPrevista TIME,
+    FechaPrevista DATETIME,
+    Estado VARCHAR(20),
+    FechaGeneracionPalets DATETIME,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    ArtGenMP VARCHAR(15),
+    TipoAnimal VARCHAR(15),
+    Lote VARCHAR(20),
+    LoteSacrificio VARCHAR(20),
+    CONSTRAINT PK_P_OrdenProdPt PRIMARY KEY (OrdenProd,Plantilla,Fase,Linea,Detalle)
+)
+
+CREATE TABLE P_PaletsAut (
+    IdPalet INT IDENTITY(1,1) NOT NULL,
+    SSCC VARCHAR(18),
+    OrdenProd VARCHAR(15),
+    FechaProd DATETIME,
+    OrdenTrabajo VARCHAR(15),
+    LineaProduccion VARCHAR(15),
+    LineaProduccionPlan VARCHAR(15),
+    Estado VARCHAR(12),
+    IdGeneracion INT,
+    IdPareja INT,
+    CodArticulo VARCHAR(15),
+    NombreArticulo VARCHAR(50),
+    CodPedido VARCHAR(15),
+    LineaPedido INT,
+    TipoCliente VARCHAR(2),
+    FechaEntrega DATETIME,
+    Cliente VARCHAR(12),
+    Centro VARCHAR(12),
+    Plataforma VARCHAR(50),
+    TipoPalet VARCHAR(12),
+    TipoCaja VARCHAR(12),
+    UdCaja INT,
+    CajasPalet INT,
+    CajasTorre INT,
+    UnidadesPrevistas INT,
+    NumCajasPrevistas INT,
+    NumCajasLeidas INT,
+    NumCajasFinales INT,
+    FechaInicioPalet DATETIME,
+    FechaFinLecturas DATETIME,
+    FechaFinPalet DATETIME,
+    Id VARCHAR(13),
+    CajasFaltan INT,
+    CajasVacias INT,
+    Orden INT,
+    Picos BIT,
+    CajasIncompletas BIT,
+    CajasRecibeDePareja INT,
+    FechaActPlani DATETIME,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_PaletsAut PRIMARY KEY (IdPalet)
+)
+
+CREATE TABLE P_PaletsAutLin (
+    IdLinea INT IDENTITY(1,1) NOT NULL,
+    IdPalet INT,
+    Datamatrix VARCHAR(120),
+    IdCaja1 VARCHAR(30),
+    IdCaja2 VARCHAR(30),
+    IdCaja3 VARCHAR(30),
+    NumCajas INT,
+    Lote VARCHAR(15),
+    FechaEnvasado DATETIME,
+    Orden INT,
+    UsuarioCrea VARCHAR(20),
+    FechaCrea DATETIME,
+    UsuarioAnulacion VARCHAR(20),
+    FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20),
+    FechaModifica DATETIME,
+    Observaciones TEXT,
+    CONSTRAINT PK_P_PaletsAutLin PRIMARY KEY (IdLinea)
+)
+
+-- Masters of the core (StrTrazaCore) and tables of the ERP the program reads.
+CREATE TABLE P_TiposPrevision (
+    TipoPrevision VARCHAR(15) NOT NULL PRIMARY KEY, Nombre VARCHAR(60),
+    UsuarioCrea VARCHAR(20), FechaCrea DATETIME, UsuarioAnulacion VARCHAR(20), FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20), FechaModifica DATETIME, Observaciones TEXT
+)
+
+CREATE TABLE P_Previsiones (
+    IdPrevision INT IDENTITY(1,1) PRIMARY KEY, TipoPrevision VARCHAR(15), FechaEntrega DATETIME, TipoCliente VARCHAR(5),
+    Cliente VARCHAR(15), Centro VARCHAR(15), CodArticulo VARCHAR(15), Unidades DECIMAL(12,2), Cajas DECIMAL(12,2),
+    Peso_kg DECIMAL(12,2), Linea INT
+)
+
+CREATE TABLE P_Procesos (
+    Proceso VARCHAR(15) NOT NULL PRIMARY KEY, Nombre VARCHAR(60), TipoTransformacion VARCHAR(10),
+    UsuarioCrea VARCHAR(20), FechaCrea DATETIME, UsuarioAnulacion VARCHAR(20), FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20), FechaModifica DATETIME, Observaciones TEXT
+)
+
+CREATE TABLE P_TiposAnimal (
+    TipoAnimal VARCHAR(15) NOT NULL PRIMARY KEY, Nombre VARCHAR(60), SufijoLote VARCHAR(5),
+    UsuarioCrea VARCHAR(20), FechaCrea DATETIME, UsuarioAnulacion VARCHAR(20), FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20), FechaModifica DATETIME, Observaciones TEXT
+)
+
+CREATE TABLE P_Tubos (
+    Tubo VARCHAR(15) NOT NULL PRIMARY KEY, IdTubo INT, Nombre VARCHAR(60), CodArticulo VARCHAR(15),
+    UsuarioCrea VARCHAR(20), FechaCrea DATETIME, UsuarioAnulacion VARCHAR(20), FechaAnulacion DATETIME,
+    UsuarioModifica VARCHAR(20), FechaModifica DATETIME, Observaciones TEXT
+)
+
+CREATE TABLE P_TubosReservas (IdElemento VARCHAR(20) NOT NULL, IdTubo INT NOT NULL, Fecha DATETIME)
+
+CREATE TABLE P_ArtVariantes (IdVariante VARCHAR(15) NOT NULL, COD_ARTICULO VARCHAR(15) NOT NULL, FechaDesde DATETIME)
+
+CREATE TABLE ARTICULOS (
+    COD_ARTICULO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60), FAMILIA VARCHAR(15), Clase VARCHAR(15),
+    Tipo_Articulo VARCHAR(15), ArtGen VARCHAR(15), COD_EAN VARCHAR(20), ENVASE VARCHAR(15), TIPO_CAJA VARCHAR(15),
+    TIPO_PALET VARCHAR(15), UDS_CAJA INT, CAJAS_PALET INT, TARA DECIMAL(10,3), TARA_BQTA DECIMAL(10,3),
+    PESO_MEDIO DECIMAL(10,3), Peso_Min DECIMAL(10,3), Peso_Max DECIMAL(10,3), kg_Minuto DECIMAL(8,4),
+    PorcProdAdicional DECIMAL(6,2), FactorCalculoUd DECIMAL(10,4), Halal BIT, TipoAnimal VARCHAR(15),
+    Dias_Caducidad_Fresco INT, DiasRetirada INT, TipoEscPT VARCHAR(15), UTIL_CORTE BIT, Estado VARCHAR(15),
+    CYE_GenerarLotes BIT, TipoAux VARCHAR(15), DESTINO VARCHAR(15), FECHA_BLOQUEO DATETIME
+)
+
+CREATE TABLE TB_FAMILIAS (CODIGO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60))
+CREATE TABLE TB_CLASES (CODIGO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60))
+CREATE TABLE TB_TIPOS_ARTICULO (CODIGO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60))
+CREATE TABLE TB_PAISES (CODIGO VARCHAR(3) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60), Pais VARCHAR(3), PaisOrigen BIT, PaisCrianza BIT, PaisMatanza BIT)
+CREATE TABLE TB_UBICACIONES (COD_UBICACION VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60))
+CREATE TABLE TB_ENVASES (COD_ENVASE VARCHAR(15) NOT NULL PRIMARY KEY, Descripcion VARCHAR(60))
+CREATE TABLE TB_TIPOS_CAJA (CODIGO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60), TARA DECIMAL(10,3), NumCajaRobot INT, CajasTorre INT)
+CREATE TABLE TB_ART_TIPOS_ESCANDALLO (TipoEsc VARCHAR(15) NOT NULL PRIMARY KEY, Principal BIT)
+CREATE TABLE TB_TERCEROS (COD_TERCERO VARCHAR(15) NOT NULL PRIMARY KEY, TIPO_TERCERO VARCHAR(5), NOMBRE VARCHAR(60), COD_TIPO_P VARCHAR(5))
+CREATE TABLE TB_CENTROS (COD_TIPO VARCHAR(5), COD_TERCERO VARCHAR(15) NOT NULL, COD_CENTRO VARCHAR(15) NOT NULL, NOMBRE VARCHAR(60), HORACARGA VARCHAR(5))
+CREATE TABLE TB_DESCRIP_ARTICULOS2 (
+    COD_TERCERO VARCHAR(15), COD_CENTRO VARCHAR(15), COD_ARTICULO VARCHAR(15), TipoCaja VARCHAR(15), TipoPalet VARCHAR(15),
+    UDS_CAJA INT, CAJAS_PALET INT, TARA_BQTA DECIMAL(10,3)
+)
+CREATE TABLE TB_ARTICULOS_CENTRO (COD_TERCERO VARCHAR(15), COD_CENTRO VARCHAR(15), COD_ARTICULO VARCHAR(15))
+CREATE TABLE TB_TARIFAS (Tarifa VARCHAR(15), COD_ARTICULO VARCHAR(15), FechaDesde DATETIME, Precio DECIMAL(12,4))
+CREATE TABLE TB_TARIFAS_CLIENTE (TipoCliente VARCHAR(5), Cliente VARCHAR(15), Centro VARCHAR(15), Tarifa VARCHAR(15))
+
+CREATE TABLE TB_PEDIDOS (
+    COD_PEDIDO VARCHAR(20) NOT NULL PRIMARY KEY, TIPO_TERCERO VARCHAR(5), COD_TERCERO VARCHAR(15), NOMBRE_TERCERO VARCHAR(60),
+    COD_CENTRO VARCHAR(15), NOMBRE_CENTRO VARCHAR(60), FECHA_PEDIDO DATETIME, FECHA_ENTREGA DATETIME, FECHA_CIERRE DATETIME,
+    COD_RUTA VARCHAR(15), SIGES_CDDELEGA VARCHAR(15), ESTADO VARCHAR(15)
+)
+
+CREATE TABLE TB_ELEM_PEDIDO (
+    COD_PEDIDO VARCHAR(20) NOT NULL, SIGES_NMLINEA INT NOT NULL, SIGES_CDDELEGA VARCHAR(15), COD_ARTICULO VARCHAR(15),
+    CONCEPTO VARCHAR(60), UDS DECIMAL(12,2), PESO DECIMAL(12,3), Tipo_Precio VARCHAR(5), UdAsociadas DECIMAL(12,2),
+    UdPrevistas DECIMAL(12,2), ESTADO VARCHAR(15), OP_Codigo VARCHAR(15), OP_Linea INT, COD_PEDIDO_ORI VARCHAR(20),
+    PRIMARY KEY (COD_PEDIDO, SIGES_NMLINEA)
+)
+
+CREATE TABLE TB_ALBC_CAB (NUM_ALBARAN VARCHAR(20) NOT NULL PRIMARY KEY, COD_PEDIDO VARCHAR(20), Ref_Tercero VARCHAR(30), Fecha_Cierre DATETIME, NOMBRE_CENTRO VARCHAR(60))
+
+CREATE TABLE ELEM_RECEPCION (
+    ID VARCHAR(20) NOT NULL PRIMARY KEY, COD_PALET VARCHAR(20), COD_ARTICULO VARCHAR(15), CodArticuloFinal VARCHAR(15),
+    PESO_BRUTO DECIMAL(12,3), TARA DECIMAL(12,3), TaraPalets DECIMAL(12,3), NetoOrigen DECIMAL(12,3), NUM_BULTOS INT,
+    CONT_ET INT, NumCajas INT, NumUnidades INT, NumPalets INT, TipoCaja VARCHAR(15), TipoPalet VARCHAR(15),
+    Lote2 VARCHAR(20), Lote2Origen VARCHAR(20), Lote2Destino VARCHAR(20), LoteOrigen VARCHAR(20), IdLoteOrigen INT,
+    FECHA_PROD DATETIME, FECHA_ENTRADA DATETIME, FECHA_CAD DATETIME, FECHA_PREF DATETIME, FechaEnvasado DATETIME,
+    FECHA_MATANZA DATETIME, DESTINO VARCHAR(20), OpOrigen VARCHAR(15), OtOrigen VARCHAR(15), OpDestino VARCHAR(15),
+    OtDestino VARCHAR(15), ParteOrigen VARCHAR(15), ParteDestino VARCHAR(15), LineaProduccion VARCHAR(15),
+    LineaProdDestino VARCHAR(15), USUBLOQUEO VARCHAR(20), FechaBloqueo DATETIME, COD_PEDIDO_VENTA VARCHAR(20),
+    LIN_PEDIDO INT, COD_CLIENTE VARCHAR(15), COD_UBICACION VARCHAR(15), IdCaja VARCHAR(20), TipoRegistro VARCHAR(20),
+    PAIS_ORIGEN VARCHAR(3), PAIS_CRIANZA VARCHAR(3), PAIS_SACRIFICIO VARCHAR(3), PAIS_DESPIECE VARCHAR(3),
+    NRS_MATADERO VARCHAR(20), NRS_DESPIECE VARCHAR(20), ObsDesglose VARCHAR(255), PartidaT VARCHAR(20),
+    ESTADO VARCHAR(15), PROVEEDOR VARCHAR(15), Marca VARCHAR(15), CodPedidoCompra VARCHAR(20), FECHACREA DATETIME
+)
+
+CREATE TABLE ELEM_AUX (
+    ID VARCHAR(20) NOT NULL PRIMARY KEY, COD_PALET VARCHAR(20), COD_ARTICULO VARCHAR(15), PESO_BRUTO DECIMAL(12,3),
+    TARA DECIMAL(12,3), NUM_BULTOS INT, NumCajas INT, NumUnidades INT, Lote2 VARCHAR(20), Lote2Origen VARCHAR(20),
+    LoteOrigen VARCHAR(20), FECHA_PROD DATETIME, FECHA_ENTRADA DATETIME, FechaEnvasado DATETIME, DESTINO VARCHAR(20),
+    OpOrigen VARCHAR(15), OtOrigen VARCHAR(15), OpDestino VARCHAR(15), OtDestino VARCHAR(15), LineaProduccion VARCHAR(15),
+    USUBLOQUEO VARCHAR(20), TipoRegistro VARCHAR(20), ESTADO VARCHAR(15)
+)
+
+CREATE TABLE MRP_Formulas (Formula VARCHAR(15) NOT NULL, Version INT, TipoFormula VARCHAR(20), Estado VARCHAR(15), CodArticulo VARCHAR(15), FechaDesde DATETIME)
+CREATE TABLE MRP_FormulasLin (Formula VARCHAR(15) NOT NULL, Version INT, TipoFormula VARCHAR(20), TipoLinea VARCHAR(10), CodArticulo VARCHAR(15), Cantidad_OUT DECIMAL(12,4))
+CREATE TABLE Personal (CODIGO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60), CH_DESHUESADOR BIT)
+CREATE TABLE MV_PartidasLin (Id INT NOT NULL, Linea INT NOT NULL, NumeroPelo VARCHAR(20), FECHA_SACRIFICIO DATETIME, FechaMatanza DATETIME)
+CREATE TABLE MV_PartidasLinPlan (Id INT NOT NULL, Linea INT NOT NULL, OrdenProd VARCHAR(15) NOT NULL)
+CREATE TABLE MV_Razas (Raza VARCHAR(15) NOT NULL PRIMARY KEY, Descripcion VARCHAR(60))
+CREATE TABLE UT_GruposLin (TipoGrupo VARCHAR(15), Grupo VARCHAR(15), Codigo VARCHAR(15))
+
+-- The workstation's configuration, the audit log, code equivalences, counters and the users of the application.
+CREATE TABLE ParametrosConfiguracion (Parametro VARCHAR(60) NOT NULL PRIMARY KEY, Valor VARCHAR(255), Observaciones TEXT)
+CREATE TABLE AuditLog (
+    Id INT IDENTITY(1,1) PRIMARY KEY, Fecha DATETIME, Usuario VARCHAR(50), Puesto VARCHAR(50), Tabla VARCHAR(60),
+    Clave VARCHAR(100), Accion VARCHAR(60), Nivel INT, Texto TEXT
+)
+CREATE TABLE Equivalencias (Tabla VARCHAR(60), Empresa VARCHAR(15), Codigo VARCHAR(30), CodigoExterno VARCHAR(30))
+CREATE TABLE Contadores (Tipo VARCHAR(15) NOT NULL, Clave VARCHAR(30) NOT NULL, Numero INT, PRIMARY KEY (Tipo, Clave))
+CREATE TABLE Users (
+    UserId INT IDENTITY(1,1) PRIMARY KEY, UserCode VARCHAR(50), UserName VARCHAR(100), IsAdmin BIT DEFAULT 0,
+    CreateDate DATETIME, UpdateDate DATETIME, CancelationDate DATETIME, Notes TEXT
+)
+
+-- Views: the orders and forecasts of the ERP to import (ELVONEX_*) and to list (CYE_*).
+CREATE VIEW ELVONEX_Pedidos AS
+SELECT 'Pedido' Tipo, C.COD_PEDIDO CodPedido, L.SIGES_NMLINEA Linea, C.FECHA_ENTREGA FechaEntrega, C.TIPO_TERCERO TipoCliente,
+       C.COD_TERCERO CodCliente, C.COD_CENTRO CodCentro, L.COD_ARTICULO CodArticulo, L.UDS UdPedido,
+       L.UDS / NULLIF(A.UDS_CAJA, 0) CajasPedido, L.PESO kgPedido, 0 UdPrevision, 0 CajasPrevision, 0 kgPrevision
+FROM TB_PEDIDOS C JOIN TB_ELEM_PEDIDO L ON L.COD_PEDIDO = C.COD_PEDIDO LEFT JOIN ARTICULOS A ON A.COD_ARTICULO = L.COD_ARTICULO
+WHERE C.FECHA_CIERRE IS NULL
+
+CREATE VIEW ELVONEX_Prevision AS
+SELECT 'Prevision' Tipo, '' CodPedido, P.Linea, P.FechaEntrega, P.TipoCliente, P.Cliente CodCliente, P.Centro CodCentro,
+       P.CodArticulo, 0 UdPedido, 0 CajasPedido, 0 kgPedido, P.Unidades UdPrevision, P.Cajas CajasPrevision, P.Peso_kg kgPrevision
+FROM P_Previsiones P
+
+CREATE VIEW CYE_Prevision AS
+SELECT P.TipoPrevision, T.Nombre NombrePrevision, P.FechaEntrega, P.TipoCliente, P.Cliente, P.Centro, P.CodArticulo,
+       A.NOMBRE Articulo, P.Unidades, P.Cajas, P.Peso_kg
+FROM P_Previsiones P LEFT JOIN P_TiposPrevision T ON T.TipoPrevision = P.TipoPrevision LEFT JOIN ARTICULOS A ON A.COD_ARTICULO = P.CodArticulo
+
+CREATE VIEW CYE_Pedidos AS
+SELECT C.COD_PEDIDO CodPedido, L.SIGES_NMLINEA Linea, C.FECHA_ENTREGA FechaEntrega, C.TIPO_TERCERO TipoCliente,
+       C.COD_TERCERO Cliente, C.NOMBRE_TERCERO NombreCliente, C.COD_CENTRO Centro, C.NOMBRE_CENTRO NombreCentro,
+       L.COD_ARTICULO CodArticulo, A.NOMBRE Articulo, L.UDS Unidades, L.PESO Peso_kg, L.OP_Codigo OrdenProd
+FROM TB_PEDIDOS C JOIN TB_ELEM_PEDIDO L ON L.COD_PEDIDO = C.COD_PEDIDO LEFT JOIN ARTICULOS A ON A.COD_ARTICULO = L.COD_ARTICULO
+
+CREATE VIEW V_Formulas AS
+SELECT F.Formula, F.Version, F.TipoFormula, F.Estado, F.CodArticulo CodArticuloOUT, A.NOMBRE NombreOUT, L.CodArticulo CodArticuloIN,
+       L.Cantidad_OUT, 100 PorcReparto, 0 DiasMadMin, 0 DiasMadMax, 0 DiasVacioMin, 0 DiasVacioMax
+FROM MRP_Formulas F JOIN MRP_FormulasLin L ON L.Formula = F.Formula LEFT JOIN ARTICULOS A ON A.COD_ARTICULO = F.CodArticulo
+
+-- Seed: a cut and pack plant with two lines, a few articles, customers and orders of today, a template,
+-- a production order with its product lines and work orders, lots, pallets and the configuration.
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('ELVONEX_ClasesArticulos', 'CYE')
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('CYE_ClasesArticulos', 'CYE')
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('CYE_TipoCliente', 'C')
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('RecetaEnfardado', '021')
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('PaletizadoAutomatico', '0')
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('UbicacionPT', 'PT01')
+
+INSERT INTO P_Procesos (Proceso, Nombre, TipoTransformacion) VALUES ('CYE', 'Corte y envasado', 'CYE')
+INSERT INTO P_ZonasProduccion (ZonaProd, Nombre) VALUES ('SALA1', 'Sala de corte 1')
+INSERT INTO P_TurnosProduccion (TurnoProd, Nombre, HoraInicio) VALUES ('M', 'Mañana', '06:00')
+INSERT INTO P_TurnosProduccion (TurnoProd, Nombre, HoraInicio) VALUES ('T', 'Tarde', '14:00')
+INSERT INTO P_LineasProduccion (LineaProduccion, Nombre, ZonaProd, Orden, LineaRobotPaletizado) VALUES ('C21', 'Línea 21', 'SALA1', 1, 0)
+INSERT INTO P_LineasProduccion (LineaProduccion, Nombre, ZonaProd, Orden, LineaRobotPaletizado) VALUES ('C22', 'Línea 22', 'SALA1', 2, 0)
+INSERT INTO P_TiposMaquinas (TipoMaquina, Nombre) VALUES ('Etiquetadora', 'Etiquetadora')
+INSERT INTO P_Maquinas (Maquina, Nombre, TipoMaquina, LineaProduccion, IP) VALUES ('ET21', 'Etiquetadora línea 21', 'Etiquetadora', 'C21', '127.0.0.1')
+
+INSERT INTO P_TiposOrdenes (TipoOrden, Nombre, Tipo) VALUES ('Corte', 'Corte y envasado', 'C')
+INSERT INTO P_TiposOrdenes (TipoOrden, Nombre, Tipo) VALUES ('Despiece', 'Despiece', 'D')
+INSERT INTO P_TiposOrdenes (TipoOrden, Nombre, Tipo) VALUES ('Trabucado', 'Trabucado', 'T')
+INSERT INTO P_TiposPrevision (TipoPrevision, Nombre) VALUES ('SEM', 'Previsión semanal')
+INSERT INTO P_TiposPrevision (TipoPrevision, Nombre) VALUES ('PROMO', 'Promoción')
+INSERT INTO P_TiposAnimal (TipoAnimal, Nombre, SufijoLote) VALUES ('CERDO', 'Cerdo', 'C')
+
+INSERT INTO TB_FAMILIAS (CODIGO, NOMBRE) VALUES ('LOMO', 'Lomo')
+INSERT INTO TB_FAMILIAS (CODIGO, NOMBRE) VALUES ('PANC', 'Panceta')
+INSERT INTO TB_CLASES (CODIGO, NOMBRE) VALUES ('CYE', 'Corte y envasado')
+INSERT INTO TB_TIPOS_CAJA (CODIGO, NOMBRE, TARA, NumCajaRobot, CajasTorre) VALUES ('CJ40', 'Caja 40x30', 0.45, 1, 8)
+INSERT INTO TB_TIPOS_CAJA (CODIGO, NOMBRE, TARA, NumCajaRobot, CajasTorre) VALUES ('EUR', 'Palet europeo', 18.5, 0, 0)
+INSERT INTO P_ArtGenerico (ArtGen, Nombre) VALUES ('LOMO', 'Lomo de cerdo')
+INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, COD_EAN, TIPO_CAJA, TIPO_PALET, UDS_CAJA, CAJAS_PALET, TARA, PESO_MEDIO, kg_Minuto, Halal, CYE_GenerarLotes)
+    VALUES ('1001', 'Lomo fileteado 500 g', 'LOMO', 'CYE', 'LOMO', '8436020010014', 'CJ40', 'EUR', 8, 60, 0.45, 0.5, 12, 0, 1)
+INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, COD_EAN, TIPO_CAJA, TIPO_PALET, UDS_CAJA, CAJAS_PALET, TARA, PESO_MEDIO, kg_Minuto, Halal, CYE_GenerarLotes)
+    VALUES ('1002', 'Panceta en tiras 400 g', 'PANC', 'CYE', 'LOMO', '8436020010021', 'CJ40', 'EUR', 10, 60, 0.45, 0.4, 10, 0, 1)
+INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, TIPO_CAJA, UDS_CAJA, PESO_MEDIO)
+    VALUES ('9001', 'Lomo de cerdo (materia prima)', 'LOMO', 'MP', 'LOMO', 'EUR', 1, 6)
+INSERT INTO P_RecursosTiempos (Recursos, CodArticulo, Nombre, kg_Minuto, Personas, Optimo, Orden, DefectoAM, DefectoPM)
+    VALUES ('R4', '1001', '4 personas', 12, 4, 1, 1, 1, 0)
+INSERT INTO P_RecursosTiempos (Recursos, CodArticulo, Nombre, kg_Minuto, Personas, Optimo, Orden, DefectoAM, DefectoPM)
+    VALUES ('R3', '1002', '3 personas', 10, 3, 1, 1, 1, 0)
+
+INSERT INTO TB_TERCEROS (COD_TERCERO, TIPO_TERCERO, NOMBRE) VALUES ('00909', 'C', 'Supermercados del Norte')
+INSERT INTO TB_CENTROS (COD_TIPO, COD_TERCERO, COD_CENTRO, NOMBRE, HORACARGA) VALUES ('C', '00909', '01', 'Plataforma Norte', '16:00')
+INSERT INTO TB_CENTROS (COD_TIPO, COD_TERCERO, COD_CENTRO, NOMBRE, HORACARGA) VALUES ('C', '00909', '02', 'Plataforma Sur', '18:00')
+INSERT INTO TB_PEDIDOS (COD_PEDIDO, TIPO_TERCERO, COD_TERCERO, NOMBRE_TERCERO, COD_CENTRO, NOMBRE_CENTRO, FECHA_PEDIDO, FECHA_ENTREGA)
+    VALUES ('PV-0001', 'C', '00909', 'Supermercados del Norte', '01', 'Plataforma Norte', CAST(GETDATE() AS DATE), CAST(GETDATE() AS DATE))
+INSERT INTO TB_PEDIDOS (COD_PEDIDO, TIPO_TERCERO, COD_TERCERO, NOMBRE_TERCERO, COD_CENTRO, NOMBRE_CENTRO, FECHA_PEDIDO, FECHA_ENTREGA)
+    VALUES ('PV-0002', 'C', '00909', 'Supermercados del Norte', '02', 'Plataforma Sur', CAST(GETDATE() AS DATE), CAST(GETDATE() AS DATE))
+INSERT INTO TB_ELEM_PEDIDO (COD_PEDIDO, SIGES_NMLINEA, COD_ARTICULO, CONCEPTO, UDS, PESO, OP_Codigo, OP_Linea) VALUES ('PV-0001', 1, '1001', 'Lomo fileteado 500 g', 480, 240, 'OPC-0000001', 1)
+INSERT INTO TB_ELEM_PEDIDO (COD_PEDIDO, SIGES_NMLINEA, COD_ARTICULO, CONCEPTO, UDS, PESO, OP_Codigo, OP_Linea) VALUES ('PV-0002', 1, '1002', 'Panceta en tiras 400 g', 600, 240, 'OPC-0000001', 2)
+INSERT INTO P_Previsiones (TipoPrevision, FechaEntrega, TipoCliente, Cliente, Centro, CodArticulo, Unidades, Cajas, Peso_kg)
+    VALUES ('SEM', CAST(GETDATE() + 1 AS DATE), 'C', '00909', '01', '1001', 960, 120, 480)
+INSERT INTO P_Previsiones (TipoPrevision, FechaEntrega, TipoCliente, Cliente, Centro, CodArticulo, Unidades, Cajas, Peso_kg)
+    VALUES ('PROMO', CAST(GETDATE() + 2 AS DATE), 'C', '00909', '02', '1002', 1200, 120, 480)
+
+INSERT INTO P_Plantillas (Plantilla, Nombre) VALUES ('Corte', 'Corte y envasado de lomo y panceta')
+INSERT INTO P_PlantillaFases (Plantilla, Fase, Nombre, Orden) VALUES ('Corte', '1', 'Corte y envasado', 1)
+INSERT INTO P_PlantillaMp (Plantilla, Fase, Linea, ArtGen, Nombre, Unidades, Peso_kg, Orden) VALUES ('Corte', '1', 1, 'LOMO', 'Lomo de cerdo', 1, 6, 1)
+INSERT INTO P_PlantillaPt (Plantilla, Fase, Linea, ArtGen, Nombre, Unidades, Peso_kg, Orden) VALUES ('Corte', '1', 1, 'LOMO', 'Lomo fileteado', 1, 0.5, 1)
+
+INSERT INTO P_OrdenProd (OrdenProd, Nombre, Plantilla, TipoOrden, Fecha, ZonaProd, TurnoProd, Proceso, Estado)
+    VALUES ('OPC-0000001', 'Corte de hoy', 'Corte', 'Corte', CAST(GETDATE() AS DATE), 'SALA1', 'M', 'CYE', 'OT_Generadas')
+INSERT INTO P_OrdenTrabajo (OrdenTrabajo, Nombre, Estado, CodArticulo, Fecha, LineaProduccion, Orden, OrdenProd)
+    VALUES ('OT-0000001', 'Lomo fileteado 500 g', 'Activa', '1001', CAST(GETDATE() AS DATE), 'C21', 1, 'OPC-0000001')
+INSERT INTO P_OrdenTrabajo (OrdenTrabajo, Nombre, Estado, CodArticulo, Fecha, LineaProduccion, Orden, OrdenProd)
+    VALUES ('OT-0000002', 'Panceta en tiras 400 g', 'Secuenciada', '1002', CAST(GETDATE() AS DATE), 'C22', 1, 'OPC-0000001')
+INSERT INTO P_OrdenProdPt (OrdenProd, Plantilla, Fase, Linea, Detalle, Origen, ArtGen, Nombre, CodArticulo, Familia, Unidades, Cajas, Pales, Peso_kg,
+                           UnidadesProd, CajasProd, Orden, CodPedido, LineaPedido, FechaEntrega, TipoCliente, Cliente, Centro, OrdenTrabajo, Linea_OT,
+                           LineaProduccion, Recursos, Personas, kg_Minuto, FechaPrevista, Estado)
+    VALUES ('OPC-0000001', 'Corte', '1', 1, 1, 'Pedido', 'LOMO', 'Lomo fileteado 500 g', '1001', 'LOMO', 480, 60, 1, 240, 240, 30, 1, 'PV-0001', 1,
+            CAST(GETDATE() AS DATE), 'C', '00909', '01', 'OT-0000001', 1, 'C21', 'R4', 4, 12, CAST(CAST(GETDATE() AS DATE) AS DATETIME) + 0.25, 'OT_EnProduccion')
+INSERT INTO P_OrdenProdPt (OrdenProd, Plantilla, Fase, Linea, Detalle, Origen, ArtGen, Nombre, CodArticulo, Familia, Unidades, Cajas, Pales, Peso_kg,
+                           UnidadesProd, CajasProd, Orden, CodPedido, LineaPedido, FechaEntrega, TipoCliente, Cliente, Centro, OrdenTrabajo, Linea_OT,
+                           LineaProduccion, Recursos, Personas, kg_Minuto, FechaPrevista, Estado)
+    VALUES ('OPC-0000001', 'Corte', '1', 2, 1, 'Pedido', 'LOMO', 'Panceta en tiras 400 g', '1002', 'PANC', 600, 60, 1, 240, 0, 0, 2, 'PV-0002', 1,
+            CAST(GETDATE() AS DATE), 'C', '00909', '02', 'OT-0000002', 1, 'C22', 'R3', 3, 10, CAST(CAST(GETDATE() AS DATE) AS DATETIME) + 0.375, 'OT_GENERADA')
+
+INSERT INTO P_LotesTipos (TipoLote, Nombre) VALUES ('CYE', 'Lote de corte y envasado')
+INSERT INTO P_Lotes (Lote, TipoLote, Fecha, Testigo, CodArtFinal, PaisOri, PaisCri, PaisMat, OrdenProd, OrdenTrabajo, ZonaProd, LineaProduccion, TurnoProd, Halal)
+    VALUES ('L21001', 'CYE', CAST(GETDATE() AS DATE), 'T1', '1001', 'ES', 'ES', 'ES', 'OPC-0000001', 'OT-0000001', 'SALA1', 'C21', 'M', 0)
+INSERT INTO P_LotesEncolados (Encolado, Nombre, IdLote, LineaProdFinal, PVP, FechaEnvasado, CodArticulo)
+    VALUES ('E21001', 'Lote L21001 a la etiquetadora', 1, 'C21', 5.95, CAST(GETDATE() AS DATE), '1001')
+
+INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, NumCajas, NumUnidades, NumPalets, Lote2, FECHA_PROD, FechaEnvasado,
+                            DESTINO, OpOrigen, OtOrigen, LineaProduccion, COD_PEDIDO_VENTA, LIN_PEDIDO, COD_CLIENTE, COD_UBICACION, TipoRegistro, ESTADO)
+    VALUES ('0000000000001', '384360200000000018', '1001', 152.5, 32.5, 30, 30, 240, 1, 'L21001', GETDATE(), CAST(GETDATE() AS DATE),
+            'Almacen', 'OPC-0000001', 'OT-0000001', 'C21', 'PV-0001', 1, '00909', 'PT01', 'ProductoTerminado', 'Correcto')
+INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, NumCajas, NumUnidades, NumPalets, Lote2, FECHA_PROD, FECHA_ENTRADA,
+                            DESTINO, OpDestino, OtDestino, LineaProdDestino, COD_UBICACION, TipoRegistro, ESTADO)
+    VALUES ('0000000000002', '384360200000000025', '9001', 620, 20, 1, 1, 100, 1, 'LM0101', GETDATE() - 2, GETDATE(),
+            'Transformacion', 'OPC-0000001', 'OT-0000001', 'C21', 'MP01', 'MateriaPrima', 'Correcto')
