@@ -1,54 +1,20 @@
-Imports System.ComponentModel
-Imports System.IO
-
 Namespace Form
 
     ''' <summary>
-    ''' Keeps a window's place and size, and chosen properties of its controls, in a "name=value" file per window
-    ''' and key in the user's application-data folder.
+    ''' Keeps a window's place and size, and chosen properties of its controls, per window and key: the same store as
+    ''' DxFW.Forms.Position, so that a window saved by either is put back by either.
     ''' </summary>
     Public NotInheritable Class Posicion
 
-        Private Shared Function Archivo(Ventana As Windows.Forms.Form, Clave As String) As String
-            Dim carpeta = Path.Combine(VALRITO.Sys.Info.UserAppDataFolder, VALRITO.Log.Logger.AppCode)
-            Directory.CreateDirectory(carpeta)
-            Return Path.Combine(carpeta, "Posicion_" & Ventana.GetType().Name & Clave & ".txt")
-        End Function
-
         ''' <summary>Puts the window where it was saved (and, with Controles, its controls' saved properties); False when nothing was saved.</summary>
         Public Shared Function Recuperar(Ventana As Windows.Forms.Form, Clave As String, Optional Controles As Boolean = False) As Boolean
-            Dim a = Archivo(Ventana, Clave)
-            If Not File.Exists(a) Then Return False
-            For Each linea In File.ReadAllLines(a)
-                Dim i = linea.IndexOf("="c)
-                If i <= 0 Then Continue For
-                Dim k = linea.Substring(0, i), v = linea.Substring(i + 1)
-                If k = "Bounds" Then
-                    Ventana.StartPosition = FormStartPosition.Manual
-                    Ventana.Bounds = CType(TypeDescriptor.GetConverter(GetType(Rectangle)).ConvertFromInvariantString(v), Rectangle)
-                ElseIf k = "WindowState" Then
-                    If v = FormWindowState.Maximized.ToString() Then Ventana.WindowState = FormWindowState.Maximized
-                ElseIf Controles Then
-                    Dim p = k.LastIndexOf("."c)
-                    Dim c = Ventana.Controls.Find(k.Substring(0, p), True).FirstOrDefault()
-                    Dim pr = c?.GetType().GetProperty(k.Substring(p + 1))
-                    If pr IsNot Nothing Then pr.SetValue(c, TypeDescriptor.GetConverter(pr.PropertyType).ConvertFromInvariantString(v))
-                End If
-            Next
-            Return True
+            Return DxFW.Forms.Position.Read(Ventana, Clave, Controles)
         End Function
 
         ''' <summary>Saves the window's place and size, and Propiedades(i) of Controles(i) with Valores(i).</summary>
         Public Shared Function Guardar(Ventana As Windows.Forms.Form, Clave As String, Optional Tamano As Boolean = True, Optional Controles As Windows.Forms.Control() = Nothing,
                                        Optional Propiedades As String() = Nothing, Optional Valores As Object() = Nothing) As Boolean
-            Dim r = If(Ventana.WindowState = FormWindowState.Normal, Ventana.Bounds, Ventana.RestoreBounds)
-            Dim lineas As New List(Of String) From {"Bounds=" & TypeDescriptor.GetConverter(GetType(Rectangle)).ConvertToInvariantString(r),
-                                                    "WindowState=" & Ventana.WindowState.ToString()}
-            For i = 0 To If(Controles?.Length, 0) - 1
-                lineas.Add(Controles(i).Name & "." & Propiedades(i) & "=" & TypeDescriptor.GetConverter(Valores(i).GetType()).ConvertToInvariantString(Valores(i)))
-            Next
-            File.WriteAllLines(Archivo(Ventana, Clave), lineas)
-            Return True
+            Return DxFW.Forms.Position.Save(Ventana, Clave, Controles, Propiedades, Valores)
         End Function
 
     End Class

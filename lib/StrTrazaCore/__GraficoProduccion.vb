@@ -144,8 +144,10 @@ Partial Public Class __Core
                         Else
                             Dim cond = "PT.TipoCliente=" & _db.ToSql(fila(0)) & " AND PT.Cliente=" & _db.ToSql(fila(1)) & " AND PT.Centro=" & _db.ToSql(fila(2)) &
                                        " AND CAST(PT.FechaEntrega AS DATE)=" & _db.ToSql(fecha.Date) & " AND CAST(OP.Fecha AS DATE)>=CAST(PT.FechaEntrega AS DATE)"
-                            Dim nombre = _db.GetQueryValue_s("SELECT LEFT(NOMBRE,6)+'.'+COALESCE(HORACARGA,'') FROM TB_CENTROS WHERE COD_TIPO=" & _db.ToSql(fila(0)) &
-                                                             " AND COD_TERCERO=" & _db.ToSql(fila(1)) & " AND COD_CENTRO=" & _db.ToSql(fila(2)))
+                            Dim centro = " FROM TB_CENTROS WHERE COD_TIPO=" & _db.ToSql(fila(0)) & " AND COD_TERCERO=" & _db.ToSql(fila(1)) & " AND COD_CENTRO=" & _db.ToSql(fila(2))
+                            ' In the detail the load time goes under the name, away from the figures of the orders.
+                            If Detalle Then g.DrawString(_db.GetQueryValue_s("SELECT COALESCE(HORACARGA,'')" & centro), _fuentePeque, Brushes.Black, 50, y + 12)
+                            Dim nombre = _db.GetQueryValue_s("SELECT LEFT(NOMBRE,6)" & If(Detalle, "", "+'.'+COALESCE(HORACARGA,'')") & centro)
                             y = DibujarFila(g, cond, DataRow_.GetValue_s(fila(2)) & " " & nombre, y, Detalle)
                         End If
                     Next
