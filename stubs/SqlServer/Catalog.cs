@@ -229,7 +229,7 @@ CREATE TEMP TABLE sys_databases (name nvarchar(128) COLLATE NOCASE, database_id 
     {
         "yy" or "yyyy" => "year", "qq" or "q" => "quarter", "mm" or "m" => "month", "dy" or "y" => "dayofyear",
         "dd" or "d" => "day", "wk" or "ww" => "week", "dw" or "w" => "weekday", "hh" => "hour",
-        "mi" or "n" => "minute", "ss" or "s" => "second", "ms" => "millisecond", var x => x
+        "mi" or "n" => "minute", "ss" or "s" => "second", "ms" => "millisecond", "isowk" or "isoww" => "iso_week", var x => x
     };
 
     static DateTime DateAdd(string p, long n, DateTime d) => p switch
@@ -257,6 +257,7 @@ CREATE TEMP TABLE sys_databases (name nvarchar(128) COLLATE NOCASE, database_id 
     {
         "year" => d.Year, "quarter" => (d.Month - 1) / 3 + 1, "month" => d.Month, "dayofyear" => d.DayOfYear,
         "week" => Inv.Calendar.GetWeekOfYear(d, CalendarWeekRule.FirstDay, DayOfWeek.Sunday),
+        "iso_week" => ISOWeek.GetWeekOfYear(d),
         "weekday" => (int)d.DayOfWeek + 1, "hour" => d.Hour, "minute" => d.Minute, "second" => d.Second,
         "millisecond" => d.Millisecond, _ => d.Day
     };
