@@ -7,6 +7,7 @@ using DevExpress.XtraEditors;
 using DevExpress.XtraGrid;
 using DevExpress.XtraGrid.Views.Grid;
 using DevExpress.XtraWizard;
+using DxFW.Dialogs;
 using Satty.Forms;
 using VALRITO.Satty.Models;
 using Xunit;
@@ -89,6 +90,32 @@ namespace Satty.Tests
             });
             Assert.True(listed >= 0);
         }
+
+        /// <summary>FrmSatty shown with the login dialogs answered in turn (null: Cancel); the dialogs shown and whether the licences opened.</summary>
+        static (int logins, bool licences) MainWindow(params string[] passwords) => Run(async () =>
+        {
+            int logins = 0; bool licences = false;
+            void Next(Form previous) => Answer(f => f is FrmSimpleLogin && f != previous, f =>
+            {
+                string password = passwords[logins++];
+                if (password == null) { f.CancelButton.PerformClick(); return; }
+                var boxes = f.Controls.OfType<TextBox>().ToList();
+                boxes.Single(b => b.PasswordChar == '\0').Text = AdminEmail;
+                boxes.Single(b => b.PasswordChar != '\0').Text = password;
+                if (logins < passwords.Length) Next(f);
+                f.AcceptButton.PerformClick();
+            });
+            Next(null);
+            using (Answer(f => f is FrmLicences, f => { licences = true; f.Close(); }))
+            using (var main = new FrmSatty()) main.ShowDialog();
+            return (logins, licences);
+        });
+
+        [Fact]
+        public void RefusedLoginAsksAgainUntilAGoodOne() => Assert.Equal((2, true), MainWindow("wrong", "admin"));
+
+        [Fact]
+        public void CancelledLoginEndsSatty() => Assert.Equal((2, false), MainWindow("wrong", null));
 
         [Fact]
         public void NewLicenceFromTheWizardIsListedWithItsLinesAndApiKey()

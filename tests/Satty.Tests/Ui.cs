@@ -50,8 +50,8 @@ namespace Satty.Tests
 
         public static void Run(Func<Task> f) => Run(async () => { await f(); return true; });
 
-        /// <summary>On the UI thread: answers the first open form that fits, as soon as it shows.</summary>
-        public static void Answer(Func<Form, bool> fits, Action<Form> answer)
+        /// <summary>On the UI thread: answers the first open form that fits, as soon as it shows (until the timer is disposed).</summary>
+        public static System.Windows.Forms.Timer Answer(Func<Form, bool> fits, Action<Form> answer)
         {
             var timer = new System.Windows.Forms.Timer { Interval = 100 };
             timer.Tick += (s, e) =>
@@ -62,6 +62,7 @@ namespace Satty.Tests
                 answer(f);
             };
             timer.Start();
+            return timer;
         }
 
         /// <summary>On the UI thread: fills the login dialog when it shows and presses OK.</summary>
