@@ -109,21 +109,21 @@ Public Class __AdvSoft
 
     Private Function DameConexionAdvSoft() As __Conexion
         Dim ConnectionString As String = ""
-        ConnectionString = ConnectionString & "" & String.Format("Server={0};Database={1};User={2};Password={3};Encrypt=False", "sql01.example", "AdvSoft.Integrator", "svc_integracion", "<PASSWORD>")
+        ConnectionString = ConnectionString & "" & String.Format("Server={0};Database={1};User={2};Password={3};Encrypt=False", My.Settings.ServidorAdvSoft, "AdvSoft.Integrator", "svc_integracion", "<PASSWORD>")
         Dim db_ As VALRITO.Data.IDb = VALRITO.Tools.GetDbConnector("Adv", VALRITO.Data.DbTypes.SQLServer, ConnectionString)
         Return New __Conexion(db_)
     End Function
 
     Private Function DameConexionMELVAVEL() As __Conexion
         Dim ConnectionString As String = ""
-        ConnectionString = ConnectionString & "" & String.Format("Server={0};Database={1};User={2};Password={3}", "sql02.example\SQLINST", "MELVAVEL", "svc_lectura", "<PASSWORD>")
+        ConnectionString = ConnectionString & "" & String.Format("Server={0};Database={1};User={2};Password={3}", My.Settings.ServidorMELVAVEL, "MELVAVEL", "svc_lectura", "<PASSWORD>")
         Dim db_ As VALRITO.Data.IDb = VALRITO.Tools.GetDbConnector("MELVAVEL", VALRITO.Data.DbTypes.SQLServer, ConnectionString)
         Return New __Conexion(db_)
     End Function
 
     Private Function DameConexionWSSTR() As __Conexion
         Dim ConnectionString As String = ""
-        ConnectionString = ConnectionString & "" & String.Format("Server={0};Database={1};User={2};Password={3}", "sql03.example", "Personas", "svc_personal", "<PASSWORD>")
+        ConnectionString = ConnectionString & "" & String.Format("Server={0};Database={1};User={2};Password={3}", My.Settings.ServidorWSSTR, "Personas", "svc_personal", "<PASSWORD>")
         Dim db_ As VALRITO.Data.IDb = VALRITO.Tools.GetDbConnector("", VALRITO.Data.DbTypes.SQLServer, ConnectionString)
         Dim cnx As New __Conexion(db_)
         Return cnx

@@ -22,4 +22,10 @@ Public Module Extensiones
         Return 0
     End Function
 
+    ''' <summary>The text as a SQL literal between Comilla, with each Comilla inside doubled (Nothing as empty).</summary>
+    <Extension()>
+    Public Function SQL_EntreComillas(Texto As String, Optional Comilla As String = "'") As String
+        Return Comilla & If(Texto, "").Replace(Comilla, Comilla & Comilla) & Comilla
+    End Function
+
 End Module

@@ -6,16 +6,22 @@ Imports VALRITO.Data
 Public Class __Conexion
 
     Private ReadOnly _app As __CurrentUserApp
+    Private ReadOnly _db As IDb
 
     ''' <summary>DD: the description of a master used when one names none (Nothing: none).</summary>
     Public Sub New(App As __CurrentUserApp, DD As __Maestro.EstructuraDatosMaestros, Empresa As String, Usuario As String)
         _app = App
     End Sub
 
+    ''' <summary>A connection on a database of its own, outside any application.</summary>
+    Public Sub New(Db As IDb)
+        _db = Db
+    End Sub
+
     ''' <summary>The application's database.</summary>
     Public ReadOnly Property Db_Principal As IDb
         Get
-            Return _app.AppDb
+            Return If(_db, _app.AppDb)
         End Get
     End Property
 

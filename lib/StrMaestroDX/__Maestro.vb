@@ -7,9 +7,38 @@ Imports VALRITO.Data
 ''' </summary>
 Public Class __Maestro
 
-    ''' <summary>Describes a master table by the names of its columns, for masters not built on a __MasterTable.</summary>
+    ''' <summary>Describes a master table by the names of its columns, for masters not built on a __MasterTable (see Crear_DD).</summary>
     Public Class EstructuraDatosMaestros
+        Public Tabla, Prefijo, CampoId, CamposCodigo, CampoNombre As String
+        Public CampoUsuarioCrea, CampoFechaCrea, CampoUsuarioModifica, CampoFechaModifica, CampoUsuarioAnulacion, CampoFechaAnulacion, CampoObservaciones As String
+        Public CampoOrden, CampoPadre, CampoFechaBloqueo, CampoUsuarioBloqueo As String
+
+        ''' <summary>The table's definition, its columns read from Db.</summary>
+        Public Function Definicion(Db As IDb) As __TableDefinition
+            Return New __TableDefinition(Tabla, Prefijo, CampoId, CamposCodigo, CampoNombre, AddressOf Db.Schema.GetSchemaTable, CampoOrden, CampoPadre,
+                                         CampoFechaCrea, CampoFechaModifica, CampoFechaAnulacion, CampoObservaciones,
+                                         CampoUsuarioCrea, CampoUsuarioModifica, CampoUsuarioAnulacion, CampoFechaBloqueo, CampoUsuarioBloqueo)
+        End Function
     End Class
+
+    ''' <summary>
+    ''' The description of a master table: its name, prefix (alias), id column, code columns (comma separated), name column,
+    ''' and the columns of who and when created, modified and cancelled it and of its notes; an empty name means none.
+    ''' OmitirAnulados, LongitudCodigo and CampoEmpresa are not used by this layer.
+    ''' </summary>
+    Public Shared Function Crear_DD(Tabla As String, Prefijo As String, Optional CampoId As String = "", Optional CamposCodigo As String = "", Optional CampoNombre As String = "",
+                                    Optional CampoUsuarioCrea As String = "", Optional CampoFechaCrea As String = "", Optional CampoUsuarioModifica As String = "",
+                                    Optional CampoFechaModifica As String = "", Optional CampoUsuarioAnulacion As String = "", Optional CampoFechaAnulacion As String = "",
+                                    Optional CampoObservaciones As String = "", Optional OmitirAnulados As Boolean = False, Optional LongitudCodigo As Integer = 0,
+                                    Optional CampoOrden As String = "", Optional CampoPadre As String = "", Optional CampoFechaBloqueo As String = "",
+                                    Optional CampoUsuarioBloqueo As String = "", Optional CampoEmpresa As String = "") As EstructuraDatosMaestros
+        Return New EstructuraDatosMaestros With {
+            .Tabla = Tabla, .Prefijo = Prefijo, .CampoId = CampoId, .CamposCodigo = CamposCodigo, .CampoNombre = CampoNombre,
+            .CampoUsuarioCrea = CampoUsuarioCrea, .CampoFechaCrea = CampoFechaCrea, .CampoUsuarioModifica = CampoUsuarioModifica,
+            .CampoFechaModifica = CampoFechaModifica, .CampoUsuarioAnulacion = CampoUsuarioAnulacion, .CampoFechaAnulacion = CampoFechaAnulacion,
+            .CampoObservaciones = CampoObservaciones, .CampoOrden = CampoOrden, .CampoPadre = CampoPadre,
+            .CampoFechaBloqueo = CampoFechaBloqueo, .CampoUsuarioBloqueo = CampoUsuarioBloqueo}
+    End Function
 
     Private _fMaestro As FMaestro
 
@@ -18,6 +47,11 @@ Public Class __Maestro
         Me.Conexion = Conexion
         Me.Table = Tabla
         Me.MaxRegistros = MaxRegistros
+    End Sub
+
+    ''' <summary>A master on the table that DD describes, in the connection's database; Nombre and Descripcion name it.</summary>
+    Public Sub New(Conexion As __Conexion, Nombre As String, DD As EstructuraDatosMaestros, Descripcion As String)
+        Me.New(Conexion, New __MasterTable(Nombre, Conexion.Db_Principal, DD.Definicion(Conexion.Db_Principal), Descripcion), 0)
     End Sub
 
     Public ReadOnly Property Conexion As __Conexion
@@ -37,6 +71,38 @@ Public Class __Maestro
         Dim sql = "SELECT " & If(MaxRegistros > 0, "TOP " & MaxRegistros & " ", "") & Columnas & " FROM " & def.TableName &
                   If(Filtro <> "", " WHERE " & Filtro, "") & If(Orden <> "", " ORDER BY " & Orden, "")
         Return Db.GetDataTable(sql)
+    End Function
+
+    Public Function NumeroRegistros(Filtro As String) As Integer
+        Return Db.GetQueryValue_int("SELECT COUNT(*) FROM " & Table.TableDefinition.TableName & " WHERE " & Filtro)
+    End Function
+
+    ''' <summary>The first row of Filtro (SQL as given), or Nothing.</summary>
+    Public Function GetRow_C(Filtro As String) As IRow
+        Return Table.GetFirstRow(Filtro)
+    End Function
+
+    Public Function Existe(Id As Integer) As Boolean
+        Return GetRow(Id) IsNot Nothing
+    End Function
+
+    ''' <summary>Adds a row with Valores in Campos (its creation date set); the row added.</summary>
+    Public Function Nuevo(Campos As String(), Valores As Object()) As IRow
+        Return Table.InsertNewRow(Campos, Valores)
+    End Function
+
+    ''' <summary>Sets Campos of the row Id to Valores (its modification date too); the text "GETDATE()" puts the server's date and time.</summary>
+    Public Function Actualizar(Id As Integer, Campos As String(), Valores As Object()) As Boolean
+        Return Table.UpdateRow(Id, Campos, Valores.Select(Function(v) If(TypeOf v Is String AndAlso String.Equals(v, "GETDATE()", StringComparison.OrdinalIgnoreCase), Db.GetServerDateTime(), v)).ToArray())
+    End Function
+
+    Public Function Actualizar(Fila As IRow, Campos As String(), Valores As Object()) As Boolean
+        Return Actualizar(Fila.Id, Campos, Valores)
+    End Function
+
+    ''' <summary>Deletes the rows of Filtro (SQL as given); whether there were any.</summary>
+    Public Overridable Function Borrar_C(Filtro As String) As Boolean
+        Return Db.Execute("DELETE FROM " & Table.TableDefinition.TableName & " WHERE " & Filtro) > 0
     End Function
 
     Public Function GetRow(Fila As DataRow, Optional Recargar As Boolean = False) As IRow

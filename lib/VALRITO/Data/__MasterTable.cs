@@ -120,18 +120,24 @@ namespace VALRITO.Data
         }
 
         /// <summary>Sets the columns of the row with this id; UpdateDateColumn is set too.</summary>
-        public bool UpdateRow(int id, string[] columns, object[] values)
+        public bool UpdateRow(int id, string[] columns, object[] values) => Update($"{IdColumn}=@p0", id, columns, values) > 0;
+
+        /// <summary>Sets the columns of every row of filter; UpdateDateColumn is set too. The rows changed.</summary>
+        public int UpdateRows(string filter, string[] columns, object[] values) => Update(filter, null, columns, values);
+
+        /// <summary>UPDATE of the rows of filter, which may name @p0 as id.</summary>
+        private int Update(string filter, object id, string[] columns, object[] values)
         {
             var cols = columns.ToList();
-            var vals = values.ToList();
+            var vals = new List<object> { id };
+            vals.AddRange(values);
             if (!string.IsNullOrEmpty(TableDefinition.UpdateDateColumn) && !cols.Contains(TableDefinition.UpdateDateColumn))
             {
                 cols.Add(TableDefinition.UpdateDateColumn);
                 vals.Add(DateTime.Now);
             }
-            vals.Add(id);
-            string sets = string.Join(",", cols.Select((c, i) => $"{c}=@p{i}"));
-            return Db.ExecuteWithParameters($"UPDATE {Table} SET {sets} WHERE {IdColumn}=@p{cols.Count}", vals.ToArray()) > 0;
+            string sets = string.Join(",", cols.Select((c, i) => $"{c}=@p{i + 1}"));
+            return Db.ExecuteWithParameters($"UPDATE {Table} SET {sets}{Where(filter)}", vals.ToArray());
         }
 
         public bool DeleteRow(int id) => Db.ExecuteWithParameters($"DELETE FROM {Table} WHERE {IdColumn}=@p0", id) > 0;
