@@ -71,7 +71,7 @@ sealed class TdsOut
     }
 
     // ---- result sets ----
-    enum K { Int, BigInt, Bit, Dec, Float, Date, Str, Bin, Guid }
+    enum K { Int, BigInt, Bit, Dec, Float, Date, Date2, Str, Bin, Guid }
 
     sealed class Col { public K Kind; public byte P = 18, S; public object[] V; }
 
@@ -93,6 +93,7 @@ sealed class TdsOut
                 case K.Dec: B(0x6A); B(17); B(c.P); B(c.S); break;
                 case K.Float: B(0x6D); B(8); break;
                 case K.Date: B(0x6F); B(8); break;
+                case K.Date2: B(0x2A); B(7); break;
                 case K.Str: B(0xE7); U16(0xFFFF); Bytes(Collation); break;
                 case K.Bin: B(0xA5); U16(0xFFFF); break;
                 case K.Guid: B(0x24); B(16); break;
@@ -127,6 +128,13 @@ sealed class TdsOut
                 long ticks = (long)Math.Round(d.TimeOfDay.Ticks / 10000.0 * 0.3);
                 if (ticks >= 25920000) { days++; ticks = 0; }
                 B(8); I32(days); I32((int)ticks);
+                break;
+            case K.Date2:
+                // datetime2(7): 100 ns units since midnight in 5 bytes, days since 0001-01-01 in 3.
+                var d2 = (DateTime)v;
+                var t5 = BitConverter.GetBytes(d2.TimeOfDay.Ticks);
+                var d3 = BitConverter.GetBytes((d2.Date - DateTime.MinValue).Days);
+                B(8); Bytes(new[] { t5[0], t5[1], t5[2], t5[3], t5[4], d3[0], d3[1], d3[2] });
                 break;
             case K.Dec:
                 decimal m = Math.Round((decimal)v, c.S, MidpointRounding.AwayFromZero);
@@ -192,7 +200,8 @@ sealed class TdsOut
             case "decimal": case "numeric": return K.Dec;
             case "money": case "smallmoney": c.P = 19; c.S = 4; return K.Dec;
             case "float": case "real": case "double": return K.Float;
-            case "datetime": case "datetime2": case "smalldatetime": case "date": return K.Date;
+            case "datetime": case "smalldatetime": case "date": return K.Date;
+            case "datetime2": return K.Date2;
             case "uniqueidentifier": return K.Guid;
             case "varbinary": case "binary": case "image": case "blob": return K.Bin;
             case "char": case "nchar": case "varchar": case "nvarchar": case "text": case "ntext": case "sysname": case "xml": return K.Str;
@@ -237,6 +246,7 @@ sealed class TdsOut
                 if (!V.TryNum(v, out d)) return false;
                 o = d; return true;
             case K.Date:
+            case K.Date2:
                 if (!V.TryDate(v, out DateTime dt)) return false;
                 o = dt; return true;
             case K.Guid:
@@ -299,6 +309,13 @@ sealed class TdsIn
                         int days = I32(); long ticks = (uint)I32();
                         return V.Date(baseDate.AddDays(days).AddTicks((long)Math.Round(ticks * 100000 / 3.0)));
                 }
+            case 0x2A:
+                int sc = B(); l = B();
+                if (l == 0) return null;
+                long units = 0;
+                for (int k = 0; k < l - 3; k++) units |= (long)B() << (8 * k);
+                int day = B() | B() << 8 | B() << 16;
+                return V.Date(DateTime.MinValue.AddDays(day).AddTicks(units * (long)Math.Pow(10, 7 - sc)));
             case 0x6A: case 0x6C:
                 B(); B(); int scale = B(); l = B();
                 if (l == 0) return null;

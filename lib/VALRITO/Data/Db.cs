@@ -83,6 +83,8 @@ namespace VALRITO.Data
                         var p = cmd.CreateParameter();
                         p.ParameterName = "@p" + i;
                         p.Value = values[i] ?? DBNull.Value;
+                        // datetime2 holds every DateTime, the default date (0001-01-01) too.
+                        if (values[i] is DateTime) p.DbType = DbType.DateTime2;
                         cmd.Parameters.Add(p);
                     }
                     return work(cmd);
