@@ -11,33 +11,31 @@ Public Class __Maestro
     Public Class EstructuraDatosMaestros
         Public Tabla, Prefijo, CampoId, CamposCodigo, CampoNombre As String
         Public CampoUsuarioCrea, CampoFechaCrea, CampoUsuarioModifica, CampoFechaModifica, CampoUsuarioAnulacion, CampoFechaAnulacion, CampoObservaciones As String
-        Public CampoOrden, CampoPadre, CampoFechaBloqueo, CampoUsuarioBloqueo As String
 
         ''' <summary>The table's definition, its columns read from Db.</summary>
         Public Function Definicion(Db As IDb) As __TableDefinition
-            Return New __TableDefinition(Tabla, Prefijo, CampoId, CamposCodigo, CampoNombre, AddressOf Db.Schema.GetSchemaTable, CampoOrden, CampoPadre,
+            Return New __TableDefinition(Tabla, Prefijo, CampoId, CamposCodigo, CampoNombre, AddressOf Db.Schema.GetSchemaTable, "", "",
                                          CampoFechaCrea, CampoFechaModifica, CampoFechaAnulacion, CampoObservaciones,
-                                         CampoUsuarioCrea, CampoUsuarioModifica, CampoUsuarioAnulacion, CampoFechaBloqueo, CampoUsuarioBloqueo)
+                                         CampoUsuarioCrea, CampoUsuarioModifica, CampoUsuarioAnulacion)
         End Function
     End Class
 
     ''' <summary>
     ''' The description of a master table: its name, prefix (alias), id column, code columns (comma separated), name column,
     ''' and the columns of who and when created, modified and cancelled it and of its notes; an empty name means none.
-    ''' OmitirAnulados, LongitudCodigo and CampoEmpresa are not used by this layer.
+    ''' The options after CampoObservaciones (Opcion1 to Opcion7) are not used by this layer.
     ''' </summary>
     Public Shared Function Crear_DD(Tabla As String, Prefijo As String, Optional CampoId As String = "", Optional CamposCodigo As String = "", Optional CampoNombre As String = "",
                                     Optional CampoUsuarioCrea As String = "", Optional CampoFechaCrea As String = "", Optional CampoUsuarioModifica As String = "",
                                     Optional CampoFechaModifica As String = "", Optional CampoUsuarioAnulacion As String = "", Optional CampoFechaAnulacion As String = "",
-                                    Optional CampoObservaciones As String = "", Optional OmitirAnulados As Boolean = False, Optional LongitudCodigo As Integer = 0,
-                                    Optional CampoOrden As String = "", Optional CampoPadre As String = "", Optional CampoFechaBloqueo As String = "",
-                                    Optional CampoUsuarioBloqueo As String = "", Optional CampoEmpresa As String = "") As EstructuraDatosMaestros
+                                    Optional CampoObservaciones As String = "", Optional Opcion1 As Boolean = False, Optional Opcion2 As Integer = 0,
+                                    Optional Opcion3 As String = "", Optional Opcion4 As String = "", Optional Opcion5 As String = "",
+                                    Optional Opcion6 As String = "", Optional Opcion7 As String = "") As EstructuraDatosMaestros
         Return New EstructuraDatosMaestros With {
             .Tabla = Tabla, .Prefijo = Prefijo, .CampoId = CampoId, .CamposCodigo = CamposCodigo, .CampoNombre = CampoNombre,
             .CampoUsuarioCrea = CampoUsuarioCrea, .CampoFechaCrea = CampoFechaCrea, .CampoUsuarioModifica = CampoUsuarioModifica,
             .CampoFechaModifica = CampoFechaModifica, .CampoUsuarioAnulacion = CampoUsuarioAnulacion, .CampoFechaAnulacion = CampoFechaAnulacion,
-            .CampoObservaciones = CampoObservaciones, .CampoOrden = CampoOrden, .CampoPadre = CampoPadre,
-            .CampoFechaBloqueo = CampoFechaBloqueo, .CampoUsuarioBloqueo = CampoUsuarioBloqueo}
+            .CampoObservaciones = CampoObservaciones}
     End Function
 
     Private _fMaestro As FMaestro
