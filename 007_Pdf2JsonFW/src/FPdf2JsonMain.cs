@@ -320,6 +320,7 @@ namespace Pdf2JsonFW
                 this.TEndPoint.Text = this.App.Endpoint;
                 this.TAiModel.Text = this.App.AiModel;
                 this.TApiKey.Text = this.App.ApiKey;
+                this.TMethod.Text = this.App.ProcessPdfMethod;
                 TInputPath.Text = App.AppSetup.GetValue("InputPdfsPath", true, "");
                 TOutputPath.Text = App.AppSetup.GetValue("ProcessedPdfsPath", true, "");
                 CheckEditKeepOriginalPdfs.Checked = App.AppSetup.GetValue_bool("KeepOriginalPdfs", true);

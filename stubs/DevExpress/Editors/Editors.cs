@@ -715,11 +715,14 @@ namespace DevExpress.XtraEditors
         {
             var fix = Fixed; var other = fix == Panel1 ? Panel2 : Panel1;
             bool second = fix == Panel2;
-            Panel1.Visible = visibility != SplitPanelVisibility.Panel2 && !(collapsed && collapsePanel == SplitCollapsePanel.Panel1);
-            Panel2.Visible = visibility != SplitPanelVisibility.Panel1 && !(collapsed && collapsePanel == SplitCollapsePanel.Panel2);
-            splitter.Visible = Panel1.Visible && Panel2.Visible;
+            // What is shown is worked out here: Visible reads false for every panel until the form shows.
+            bool show1 = visibility != SplitPanelVisibility.Panel2 && !(collapsed && collapsePanel == SplitCollapsePanel.Panel1);
+            bool show2 = visibility != SplitPanelVisibility.Panel1 && !(collapsed && collapsePanel == SplitCollapsePanel.Panel2);
+            Panel1.Visible = show1;
+            Panel2.Visible = show2;
+            splitter.Visible = show1 && show2;
             var side = horizontal ? (second ? DockStyle.Right : DockStyle.Left) : (second ? DockStyle.Bottom : DockStyle.Top);
-            fix.Dock = other.Visible ? side : DockStyle.Fill;
+            fix.Dock = (second ? show1 : show2) ? side : DockStyle.Fill;
             splitter.Dock = side;
             other.Dock = DockStyle.Fill;
             if (horizontal) fix.Width = position; else fix.Height = position;

@@ -293,12 +293,31 @@ namespace DevExpress.XtraGrid.Views.Base
 
         internal override void OnDataSourceChanged()
         {
+            if (rows is IBindingList old) old.ListChanged -= Rows_ListChanged;
             rows = GridControl?.GetSourceList();
+            if (rows is IBindingList list) list.ListChanged += Rows_ListChanged;
             baseFilter = (rows as DataView)?.RowFilter ?? "";
             props = rows == null ? null : ListBindingHelper.GetListItemProperties(rows);
             if (Columns.Count == 0) { UpdateLock++; PopulateColumns(); UpdateLock--; }
             if (rows is DataView) ApplyFilter(); else ResetFocus();
             RefreshView();
+        }
+
+        /// <summary>
+        /// Rows added to or taken from the list: once the grid's table has them, the focus stays on a row that is
+        /// there (the first when there was none) and the rows are drawn anew.
+        /// </summary>
+        void Rows_ListChanged(object sender, ListChangedEventArgs e)
+        {
+            if (syncing || GridControl == null) return;
+            if (GridControl.IsHandleCreated) GridControl.BeginInvoke(new Action(KeepFocus)); else KeepFocus();
+        }
+
+        void KeepFocus()
+        {
+            int row = RowCount == 0 ? GridControl.InvalidRowHandle : Math.Min(Math.Max(focused, 0), RowCount - 1);
+            if (row != focused) SetFocused(row, true); else PushState();
+            GridControl.Table.Invalidate();
         }
 
         void ResetFocus()
