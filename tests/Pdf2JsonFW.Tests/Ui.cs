@@ -104,14 +104,13 @@ namespace Pdf2JsonFW.Tests
         /// <summary>A workbench shown with its app, once its start-up has checked the connection (or failed).</summary>
         public static Workbench Open(__AppFW app) => Run(async () =>
         {
+            var alerts = Application.OpenForms.Cast<Form>().ToList();
             var f = new Workbench(app);
             f.Show();
-            await Until(() => F<Control>(f, "LCnxOK").Visible || F<Control>(f, "LCnxKO").Visible || AlertShown("Error"));
+            await Until(() => F<Control>(f, "LCnxOK").Visible || F<Control>(f, "LCnxKO").Visible
+                || Application.OpenForms.Cast<Form>().Any(x => x.Text == "Error" && !alerts.Contains(x)));
             return f;
         });
-
-        public static bool AlertShown(string caption, string text = "") =>
-            Application.OpenForms.Cast<Form>().Any(x => x.Text == caption && x.Controls.OfType<Label>().Any(l => l.Text.Contains(text)));
 
         /// <summary>A one-page PDF with the lines given; '|' puts the parts of a line in columns.</summary>
         public static string Pdf(string dir, params string[] lines)
