@@ -988,6 +988,7 @@ namespace Pdf2JsonFW
                     // Clearing the cached name makes the next GenerateLayoutControls rebuild the
                     // path and restore the layout just saved.
                     this._lastXmlLayoutFileName = String.Empty;
+                    Directory.CreateDirectory(Path.GetDirectoryName(xmlLayoutFile));
                     this.LayoutControlResults.SaveLayoutToXml(xmlLayoutFile);
                     DxFW.Control_.SetAndResetActionButton(this.SimpleButtonSaveLayout, true);
                     this.SimpleButtonSaveLayout.Visible = false;

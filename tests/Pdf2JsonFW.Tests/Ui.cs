@@ -32,8 +32,17 @@ namespace Pdf2JsonFW.Tests
     static class Ui
     {
         public const string Template = "{\"NUMERO\":\"\",\"TOTAL\":\"\",\"LINEAS\":[{\"CODIGO\":\"\",\"CANTIDAD\":\"\"}]}";
+        /// <summary>The user's data folder of the run (layouts, window positions, logs): a new one.</summary>
+        public static readonly string UserData = SetUserData();
         private static readonly Control _invoker = StartUiThread();
         private static string _key;
+
+        static string SetUserData()
+        {
+            string dir = Folder();
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", dir);
+            return dir;
+        }
 
         static Control StartUiThread()
         {

@@ -2,8 +2,10 @@ using System;
 using System.ComponentModel;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Threading.Tasks;
 using System.Windows.Forms;
+using DevExpress.XtraLayout;
 using Pdf2JsonClient.Models;
 using Xunit;
 using static Pdf2JsonFW.Tests.Ui;
@@ -107,6 +109,27 @@ namespace Pdf2JsonFW.Tests
             Assert.Equal("T-2", Field(f, "LINEAS[1].CODIGO").Text);
             Assert.Equal("20", Field(f, "LINEAS[1].CANTIDAD").Text);
             Run(async () => { f.Close(); return true; });
+        }
+
+        [Fact]
+        public void SavedLayoutIsRestoredForTheNextResultOfItsTemplate()
+        {
+            var f = WithInvoice(Folder());
+            var layout = F<LayoutControl>(f, "LayoutControlResults");
+            Run(async () =>
+            {
+                // What the customization form does: an item hidden, the save button shown.
+                layout.Items.Single(i => i.Name == "TOTAL").Visibility = LayoutVisibility.Never;
+                F<Control>(f, "SimpleButtonSaveLayout").Visible = true;
+                Click(f, "SimpleButtonSaveLayout");
+                Click(f, "SimpleButtonResultsRefresh");
+                await Task.Delay(500);
+                f.Close();
+                return true;
+            });
+            Assert.StartsWith(UserData, (string)typeof(FPdf2JsonMain).GetMethod("GetXmlLayoutFileName", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(f, new object[] { Template }));
+            Assert.Equal(LayoutVisibility.Never, layout.Items.Single(i => i.Name == "TOTAL").Visibility);
+            Assert.Equal(LayoutVisibility.Always, layout.Items.Single(i => i.Name == "NUMERO").Visibility);
         }
 
         [Fact]
