@@ -30,7 +30,7 @@ namespace Pdf2JsonClient
         }
 
         public string Endpoint { get; set; } = Environment.GetEnvironmentVariable("PDF2JSON_API_URL") ?? "https://pdf2json.example";
-        public string AiModel { get; set; } = "default";
+        public string AiModel { get; } = "default";
         public string ApiKey { get; }
         public string ProcessPdfMethod { get; set; } = "process_pdf";
 
