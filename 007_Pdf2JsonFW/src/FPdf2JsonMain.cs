@@ -320,6 +320,7 @@ namespace Pdf2JsonFW
                 this.TEndPoint.Text = this.App.Endpoint;
                 this.TAiModel.Text = this.App.AiModel;
                 this.TApiKey.Text = this.App.ApiKey;
+                this.TMethod.Text = this.App.ProcessPdfMethod;
                 TInputPath.Text = App.AppSetup.GetValue("InputPdfsPath", true, "");
                 TOutputPath.Text = App.AppSetup.GetValue("ProcessedPdfsPath", true, "");
                 CheckEditKeepOriginalPdfs.Checked = App.AppSetup.GetValue_bool("KeepOriginalPdfs", true);
@@ -987,6 +988,7 @@ namespace Pdf2JsonFW
                     // Clearing the cached name makes the next GenerateLayoutControls rebuild the
                     // path and restore the layout just saved.
                     this._lastXmlLayoutFileName = String.Empty;
+                    Directory.CreateDirectory(Path.GetDirectoryName(xmlLayoutFile));
                     this.LayoutControlResults.SaveLayoutToXml(xmlLayoutFile);
                     DxFW.Control_.SetAndResetActionButton(this.SimpleButtonSaveLayout, true);
                     this.SimpleButtonSaveLayout.Visible = false;
