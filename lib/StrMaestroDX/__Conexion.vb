@@ -10,7 +10,8 @@ Public Class __Conexion
     End Enum
 
     Private ReadOnly _app As __CurrentUserApp
-    Private _db As SW.__DB
+    Private ReadOnly _db As IDb
+    Private _dbSW As SW.__DB
 
     ''' <summary>DD: the description of a master used when one names none (Nothing: none); Usuario signs the rows the masters write.</summary>
     Public Sub New(App As __CurrentUserApp, DD As __Maestro.EstructuraDatosMaestros, Empresa As String, Usuario As String)
@@ -34,15 +35,20 @@ Public Class __Conexion
     ''' <summary>The older database object on the application's database.</summary>
     Public ReadOnly Property Db As SW.__DB
         Get
-            If _db Is Nothing Then _db = New SW.__DB(Db_Principal)
-            Return _db
+            If _dbSW Is Nothing Then _dbSW = New SW.__DB(Db_Principal)
+            Return _dbSW
         End Get
     End Property
+
+    ''' <summary>A connection on a database of its own, outside any application.</summary>
+    Public Sub New(Db As IDb)
+        _db = Db
+    End Sub
 
     ''' <summary>The application's database.</summary>
     Public ReadOnly Property Db_Principal As IDb
         Get
-            Return _app.AppDb
+            Return If(_db, _app.AppDb)
         End Get
     End Property
 

@@ -6,39 +6,17 @@ Imports VALRITO.Types
 ' values joined by commas ("OP1,PL1,2"), or given as an array.
 Partial Public Class __Maestro
 
-    ''' <summary>Describes a master table by the names of its columns, for masters not built on a __MasterTable.</summary>
-    Public Class EstructuraDatosMaestros
-        Public Tabla, AliasTabla, CampoId, CamposClave, CampoNombre As String
-        Public UsuarioCrea, FechaCrea, UsuarioModifica, FechaModifica, UsuarioAnulacion, FechaAnulacion, Observaciones As String
-    End Class
-
     Private _dd As EstructuraDatosMaestros
     Private _campoOrden As String = ""
-
-    Public Shared Function Crear_DD(Tabla As String, Optional AliasTabla As String = "", Optional CampoId As String = "", Optional CamposClave As String = "",
-                                    Optional CampoNombre As String = "", Optional UsuarioCrea As String = "", Optional FechaCrea As String = "",
-                                    Optional UsuarioModifica As String = "", Optional FechaModifica As String = "", Optional UsuarioAnulacion As String = "",
-                                    Optional FechaAnulacion As String = "", Optional Observaciones As String = "", Optional Auditar As Boolean = False,
-                                    Optional AnchoCodigo As Integer = 0, Optional Extra1 As String = "", Optional Extra2 As String = "",
-                                    Optional Extra3 As String = "", Optional Extra4 As String = "", Optional Extra5 As String = "") As EstructuraDatosMaestros
-        Return New EstructuraDatosMaestros With {.Tabla = Tabla, .AliasTabla = AliasTabla, .CampoId = CampoId, .CamposClave = CamposClave,
-            .CampoNombre = CampoNombre, .UsuarioCrea = UsuarioCrea, .FechaCrea = FechaCrea, .UsuarioModifica = UsuarioModifica,
-            .FechaModifica = FechaModifica, .UsuarioAnulacion = UsuarioAnulacion, .FechaAnulacion = FechaAnulacion, .Observaciones = Observaciones}
-    End Function
 
     ''' <summary>A master of the table DD describes; Titulo heads its windows.</summary>
     Public Sub New(Conexion As __Conexion, Nombre As String, DD As EstructuraDatosMaestros, Titulo As String,
                    Optional Nivel As Integer = 0, Optional BaseDatos As __Conexion.BasesDeDatos = __Conexion.BasesDeDatos.Principal)
-        Me.New(Conexion, New __MasterTable(Nombre, Conexion.Db_Principal, Definicion(DD, "", Conexion.Db_Principal), Titulo), 0)
+        Me.New(Conexion, New __MasterTable(Nombre, Conexion.Db_Principal, DD.Definicion(Conexion.Db_Principal), Titulo), 0)
         _dd = DD
         Me.Nombre = Nombre
         Me.Titulo = Titulo
     End Sub
-
-    Private Shared Function Definicion(DD As EstructuraDatosMaestros, CampoOrden As String, Db As IDb) As __TableDefinition
-        Return New __TableDefinition(DD.Tabla, DD.AliasTabla, DD.CampoId, DD.CamposClave, DD.CampoNombre, AddressOf Db.Schema.GetSchemaTable, CampoOrden, "",
-                                     DD.FechaCrea, DD.FechaModifica, DD.FechaAnulacion, DD.Observaciones, DD.UsuarioCrea, DD.UsuarioModifica, DD.UsuarioAnulacion)
-    End Function
 
     Public ReadOnly Property Nombre As String = ""
     Public ReadOnly Property Titulo As String = ""
@@ -94,7 +72,7 @@ Partial Public Class __Maestro
         End Get
         Set(value As String)
             _campoOrden = value
-            If _dd IsNot Nothing Then Table = New __MasterTable(Nombre, Db, Definicion(_dd, value, Db), Titulo)
+            If _dd IsNot Nothing Then Table = New __MasterTable(Nombre, Db, _dd.Definicion(Db, value), Titulo)
         End Set
     End Property
 

@@ -7,6 +7,36 @@ Imports VALRITO.Data
 ''' </summary>
 Partial Public Class __Maestro
 
+    ''' <summary>Describes a master table by the names of its columns, for masters not built on a __MasterTable (see Crear_DD).</summary>
+    Public Class EstructuraDatosMaestros
+        Public Tabla, Prefijo, CampoId, CamposCodigo, CampoNombre As String
+        Public CampoUsuarioCrea, CampoFechaCrea, CampoUsuarioModifica, CampoFechaModifica, CampoUsuarioAnulacion, CampoFechaAnulacion, CampoObservaciones As String
+
+        ''' <summary>The table's definition, its columns read from Db (CampoOrden: the column that orders its rows).</summary>
+        Public Function Definicion(Db As IDb, Optional CampoOrden As String = "") As __TableDefinition
+            Return New __TableDefinition(Tabla, Prefijo, CampoId, CamposCodigo, CampoNombre, AddressOf Db.Schema.GetSchemaTable, CampoOrden, "",
+                                         CampoFechaCrea, CampoFechaModifica, CampoFechaAnulacion, CampoObservaciones,
+                                         CampoUsuarioCrea, CampoUsuarioModifica, CampoUsuarioAnulacion)
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' The description of a master table: its name, prefix (alias), id column, code columns (comma separated), name column,
+    ''' and the columns of who and when created, modified and cancelled it and of its notes; an empty name means none.
+    ''' The options after CampoObservaciones (Opcion1 to Opcion7) are not used by this layer.
+    ''' </summary>
+    Public Shared Function Crear_DD(Tabla As String, Prefijo As String, Optional CampoId As String = "", Optional CamposCodigo As String = "", Optional CampoNombre As String = "",
+                                    Optional CampoUsuarioCrea As String = "", Optional CampoFechaCrea As String = "", Optional CampoUsuarioModifica As String = "",
+                                    Optional CampoFechaModifica As String = "", Optional CampoUsuarioAnulacion As String = "", Optional CampoFechaAnulacion As String = "",
+                                    Optional CampoObservaciones As String = "", Optional Opcion1 As Boolean = False, Optional Opcion2 As Integer = 0,
+                                    Optional Opcion3 As String = "", Optional Opcion4 As String = "", Optional Opcion5 As String = "",
+                                    Optional Opcion6 As String = "", Optional Opcion7 As String = "") As EstructuraDatosMaestros
+        Return New EstructuraDatosMaestros With {
+            .Tabla = Tabla, .Prefijo = Prefijo, .CampoId = CampoId, .CamposCodigo = CamposCodigo, .CampoNombre = CampoNombre,
+            .CampoUsuarioCrea = CampoUsuarioCrea, .CampoFechaCrea = CampoFechaCrea, .CampoUsuarioModifica = CampoUsuarioModifica,
+            .CampoFechaModifica = CampoFechaModifica, .CampoUsuarioAnulacion = CampoUsuarioAnulacion, .CampoFechaAnulacion = CampoFechaAnulacion,
+            .CampoObservaciones = CampoObservaciones}
+    End Function
 
     Private _fMaestro As FMaestro
 
@@ -40,6 +70,24 @@ Partial Public Class __Maestro
                   If(_dd IsNot Nothing AndAlso def.Alias <> "", " " & def.Alias, "") &
                   If(Filtro <> "", " WHERE " & Filtro, "") & If(Orden <> "", " ORDER BY " & Orden, "")
         Return Db.GetDataTable(sql)
+    End Function
+
+    ''' <summary>The first row of Filtro (SQL as given), or Nothing.</summary>
+    Public Function GetRow_C(Filtro As String) As IRow
+        Return Table.GetFirstRow(Filtro)
+    End Function
+
+    Public Function Existe(Id As Integer) As Boolean
+        Return GetRow(Id) IsNot Nothing
+    End Function
+
+    ''' <summary>Sets Campos of the row Id to Valores (its modification date too); the text "GETDATE()" puts the server's date and time.</summary>
+    Public Function Actualizar(Id As Integer, Campos As String(), Valores As Object()) As Boolean
+        Return Table.UpdateRow(Id, Campos, Valores.Select(Function(v) If(TypeOf v Is String AndAlso String.Equals(v, "GETDATE()", StringComparison.OrdinalIgnoreCase), Db.GetServerDateTime(), v)).ToArray())
+    End Function
+
+    Public Function Actualizar(Fila As IRow, Campos As String(), Valores As Object()) As Boolean
+        Return Actualizar(Fila.Id, Campos, Valores)
     End Function
 
     Public Function GetRow(Fila As DataRow, Optional Recargar As Boolean = False) As IRow
