@@ -191,11 +191,20 @@ Partial Public Class __Maestro
         Return If(Conexion.Usuario, "")
     End Function
 
+    Private _columnas As DataColumnCollection
+
+    ''' <summary>Whether the table has the column (the user columns are signed only where the table keeps them).</summary>
+    Private Function TieneColumna(Columna As String) As Boolean
+        If Columna = "" Then Return False
+        If _columnas Is Nothing Then _columnas = Table.TableDefinition.GetSchemaTable()?.Columns
+        Return _columnas IsNot Nothing AndAlso _columnas.Contains(Columna)
+    End Function
+
     ''' <summary>Adds a row (the creation date and user filled in); the row as stored.</summary>
     Public Function Nuevo(Campos As String(), Valores As Object(), Optional Log As Object = Nothing) As Object
         Dim def = Table.TableDefinition
         Dim c = Campos.ToList(), v = Valores.Select(AddressOf ValorSql).ToList()
-        If def.CreateUserColumn <> "" AndAlso Not c.Contains(def.CreateUserColumn, StringComparer.OrdinalIgnoreCase) Then c.Add(def.CreateUserColumn) : v.Add(Usuario())
+        If TieneColumna(def.CreateUserColumn) AndAlso Not c.Contains(def.CreateUserColumn, StringComparer.OrdinalIgnoreCase) Then c.Add(def.CreateUserColumn) : v.Add(Usuario())
         Dim fila = Table.InsertNewRow(c.ToArray(), v.ToArray(), True, _campoOrden <> "" AndAlso Not c.Contains(_campoOrden, StringComparer.OrdinalIgnoreCase), False)
         If def.IdColumn <> "" Then Return fila.GetDataRow
         Dim dr = fila.GetDataRow
@@ -210,7 +219,7 @@ Partial Public Class __Maestro
             Dim c = Campos.ToList(), v = Valores.Select(AddressOf ValorSql).ToList()
             If Not SinFechas Then
                 If def.UpdateDateColumn <> "" AndAlso Not c.Contains(def.UpdateDateColumn, StringComparer.OrdinalIgnoreCase) Then c.Add(def.UpdateDateColumn) : v.Add(Date.Now)
-                If def.UpdateUserColumn <> "" AndAlso Not c.Contains(def.UpdateUserColumn, StringComparer.OrdinalIgnoreCase) Then c.Add(def.UpdateUserColumn) : v.Add(Usuario())
+                If TieneColumna(def.UpdateUserColumn) AndAlso Not c.Contains(def.UpdateUserColumn, StringComparer.OrdinalIgnoreCase) Then c.Add(def.UpdateUserColumn) : v.Add(Usuario())
             End If
             Dim sets = String.Join(",", c.Select(Function(x, i) x & "=@p" & i))
             Return Db.ExecuteWithParameters("UPDATE " & Tabla & " SET " & sets & " WHERE " & Condicion(Codigo), v.ToArray()) > 0
