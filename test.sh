@@ -16,7 +16,7 @@ start() { dotnet "stubs/$1/bin/Release/$1.dll" "${@:2}" > ".data/$1.log" 2>&1 & 
 wait_port() { for _ in $(seq 1 100); do (echo > "/dev/tcp/127.0.0.1/$1") 2>/dev/null && return 0; sleep 0.2; done; echo "stand-in on port $1 did not start"; }
 # Ports may be moved (SQL_PORT, SATTY_PORT, PDF2JSON_PORT) so that two checkouts can test side by side.
 sql=${SQL_PORT:-1433}; satty=${SATTY_PORT:-5080}; pdf=${PDF2JSON_PORT:-5090}
-start SqlServer --port $sql --data .data/sql
+start SqlServer --port $sql --data .data/sql --script stubs/a3ERPActiveX/a3erp.sql
 start SattyApi --port $satty --data .data/satty-api.json
 start Pdf2JsonApi --port $pdf --data .data/pdf2json-api.json
 wait_port $sql; wait_port $satty; wait_port $pdf

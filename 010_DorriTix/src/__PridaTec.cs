@@ -10,7 +10,7 @@ using VALRITO;
 using VALRITO.Data;
 using VALRITO.Data.Model;
 using VALRITO.Log;
-using VALRITO.Sys.Info;
+using static VALRITO.Sys.Info;
 using VALRITO.Types;
 
 using SqlServerCnn = DbConnectorSqlServer.SqlServerCnn;
@@ -431,7 +431,7 @@ namespace DorriTix
         {
             // The ActiveX interop only loads in a 32-bit process, so construction fails fast here
             // instead of failing later at the first COM call.
-            if (VALRITO.Sys.Info.OS.Is64bitsProcess)
+            if (VALRITO.Sys.Info.OS.Is64bitsProcess && typeof(EnlaceClass).Assembly.GetName().ProcessorArchitecture == System.Reflection.ProcessorArchitecture.X86)
                 throw new Exception("A3ErpActiveX solo funciona en programas de 32 bits");
 
 
@@ -1778,7 +1778,7 @@ namespace DorriTix
 
             protected override string[] GetCamposClave()
             {
-                if (_esCompra) return new string[] { "CODPRO" }; else return new string[] { "CODCLI" };
+                if (NombreMaestro == nameof(NombresMaestros.PROVEEDORES)) return new string[] { "CODPRO" }; else return new string[] { "CODCLI" };
             }
 
             /// <summary>

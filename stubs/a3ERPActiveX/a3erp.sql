@@ -1,0 +1,200 @@
+-- Schema and seed of the ERP's databases for the a3ERPActiveX stand-in, in the SQL Server stand-in:
+-- the system database A3ERP (users, companies) and the company databases A3DEMO and A3PRUEBAS.
+-- Load: dotnet stubs/SqlServer/bin/Release/SqlServer.dll --port 1433 --data <folder> --script stubs/a3ERPActiveX/a3erp.sql
+-- (on a folder that already holds them, the first CREATE DATABASE fails and nothing is changed).
+CREATE DATABASE A3ERP;
+USE A3ERP;
+CREATE TABLE USUARIOS (USUARIO varchar(50) PRIMARY KEY, CLAVE varchar(50), NOMBRE varchar(100));
+CREATE TABLE EMPRESAS (IDEMPRESA int PRIMARY KEY, DESCRIPCION varchar(100), DATABASENAME varchar(100));
+CREATE TABLE __EMPRESASUSUARIO (IDEMP int, USUARIO varchar(50));
+INSERT INTO USUARIOS VALUES ('ADMIN', 'admin', 'Administrador');
+INSERT INTO EMPRESAS VALUES (1, 'DEMO', 'A3DEMO'), (2, 'PRUEBAS', 'A3PRUEBAS');
+INSERT INTO __EMPRESASUSUARIO VALUES (1, 'ADMIN'), (2, 'ADMIN');
+
+CREATE DATABASE A3DEMO;
+USE A3DEMO;
+CREATE TABLE DATOSEMP (IDDATEMP int PRIMARY KEY, GUIDEMPRESA varchar(40), NOMEMP varchar(100), ALIAS varchar(30), NIFEMP varchar(20));
+CREATE TABLE DATOSCONFIG (ACTMULTIEMPRESA bit);
+CREATE TABLE TIPOIVA (TIPIVA varchar(10) PRIMARY KEY, DESCIVA varchar(50), PORIVA decimal(5,2));
+CREATE TABLE PROVEED (CODPRO varchar(15) PRIMARY KEY, NOMPRO varchar(100), RAZON varchar(100), PROALIAS varchar(30), NIFPRO varchar(20), DIRPRO1 varchar(100),
+  TELPRO varchar(20), TEL2PRO varchar(20), FAXPRO varchar(20), E_MAIL varchar(100), PAGINAWEB varchar(100), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10),
+  TARIFA varchar(10), CODBAN varchar(10), DTOPRO decimal(5,2), CUENTA varchar(20));
+CREATE TABLE CLIENTES (CODCLI varchar(15) PRIMARY KEY, NOMCLI varchar(100), RAZON varchar(100), CLIALIAS varchar(30), NIFCLI varchar(20), DIRCLI1 varchar(100),
+  TELCLI varchar(20), TELCLI2 varchar(20), FAXCLI varchar(20), E_MAIL varchar(100), PAGINAWEB varchar(100), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10),
+  TARIFA varchar(10), CODBAN varchar(10), DTOCLI decimal(5,2), CUENTA varchar(20));
+CREATE TABLE ARTICULO (CODART varchar(15) PRIMARY KEY, DESCART varchar(100), PRCCOMPRA decimal(18,4), PRCVENTA decimal(18,4), TIPIVA varchar(10), BLOQUEADO bit DEFAULT 0);
+CREATE TABLE REFPRO (CODART varchar(15), CODPRO varchar(15), REFERENCIA varchar(30));
+CREATE TABLE CUENTAS (CUENTA varchar(20) PRIMARY KEY, DESCCUE varchar(100));
+CREATE TABLE BANCOS (CODBAN varchar(10) PRIMARY KEY, NOMBAN varchar(100), CUENTA varchar(20), CTARIESGO varchar(20));
+CREATE TABLE PROVINCI (ID int IDENTITY(1,1) PRIMARY KEY, CODPROVI varchar(5), NOMPROVI varchar(50));
+CREATE TABLE VINCULOS (ID int IDENTITY(1,1) PRIMARY KEY, TIPO varchar(20), IDENT varchar(50), TIPOHIJO varchar(20), IDENTHIJO varchar(255), DESCRIPCION varchar(100));
+CREATE TABLE CARTERA (NUMCARTERA int IDENTITY(1,1) PRIMARY KEY, IDFACC int, IDFACV int, CODPRO varchar(15), CODCLI varchar(15), FECHA datetime, IMPORTE decimal(18,2));
+CREATE TABLE CABEOFEC (IDOFEC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE CABEOFEV (IDOFEV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE LINEOFER (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDOFEC int, IDOFEV int, NUMLINOFE int, CODART varchar(15), DESCLIN varchar(100),
+  UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
+  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
+CREATE TABLE CABEPEDC (IDPEDC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE CABEPEDV (IDPEDV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE LINEPEDI (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDPEDC int, IDPEDV int, NUMLINPED int, CODART varchar(15), DESCLIN varchar(100),
+  UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
+  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
+CREATE TABLE CABEALBC (IDALBC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE CABEALBV (IDALBV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE LINEALBA (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDALBC int, IDALBV int, NUMLINALB int, CODART varchar(15), DESCLIN varchar(100),
+  UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
+  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
+CREATE TABLE CABEFACC (IDFACC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE CABEFACV (IDFACV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE LINEFACT (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDFACC int, IDFACV int, NUMLINFAC int, CODART varchar(15), DESCLIN varchar(100),
+  UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
+  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
+CREATE TABLE __CABEDEPC (IDDEPC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE __CABEDEPV (IDDEPV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE __LINEDEP (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDDEPC int, IDDEPV int, NUMLINDEP int, CODART varchar(15), DESCLIN varchar(100),
+  UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
+  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
+INSERT INTO DATOSCONFIG VALUES (0);
+INSERT INTO TIPOIVA VALUES ('ORD21', 'General 21%', 21), ('RED10', 'Reducido 10%', 10), ('SRE4', 'Superreducido 4%', 4), ('EXE', 'Exento', 0);
+INSERT INTO PROVINCI (CODPROVI, NOMPROVI) VALUES ('08', 'BARCELONA'), ('28', 'MADRID'), ('46', 'VALENCIA');
+INSERT INTO DATOSEMP VALUES (1, '5D2B8E10-0001-4C3A-9A61-DEMO00000001', 'DEMO DISTRIBUCIONES S.L.', 'DEMO', 'B99999999');
+INSERT INTO PROVEED (CODPRO, NOMPRO, RAZON, NIFPRO, DIRPRO1, TELPRO, E_MAIL, TIPIVA, FORPAG, DOCPAG, CODBAN, CUENTA) VALUES
+  ('1', 'SUMINISTROS NORTE S.L.', 'SUMINISTROS NORTE S.L.', 'B11111111', 'C/ Mayor 1, Bilbao', '944000001', 'pedidos@norte.example', 'ORD21', '1', '1', '1', '40000001'),
+  ('2', 'PAPELERIA CENTRAL S.A.', 'PAPELERIA CENTRAL S.A.', 'A22222222', 'Av. Central 22, Madrid', '910000002', 'ventas@central.example', 'ORD21', '1', '1', '1', '40000002'),
+  ('3', 'TRANSPORTES RAPIDOS S.L.', 'TRANSPORTES RAPIDOS S.L.', 'B33333333', 'Pol. Ind. Sur 3, Valencia', '960000003', 'info@rapidos.example', 'ORD21', '1', '1', '1', '40000003');
+INSERT INTO CLIENTES (CODCLI, NOMCLI, RAZON, NIFCLI, DIRCLI1, TELCLI, TIPIVA, FORPAG, DOCPAG, CODBAN, CUENTA) VALUES
+  ('1', 'COMERCIAL SUR S.L.', 'COMERCIAL SUR S.L.', 'B44444444', 'C/ Sol 4, Sevilla', '954000004', 'ORD21', '1', '1', '1', '43000001'),
+  ('2', 'HOSTELERIA ESTE S.A.', 'HOSTELERIA ESTE S.A.', 'A55555555', 'C/ Mar 5, Alicante', '965000005', 'ORD21', '1', '1', '1', '43000002');
+INSERT INTO ARTICULO (CODART, DESCART, PRCCOMPRA, PRCVENTA, TIPIVA) VALUES ('0', 'ARTICULO GENERICO', 0, 0, 'ORD21'),
+  ('PAP001', 'Papel A4 500 hojas', 3.5, 5, 'ORD21'), ('TON001', 'Toner negro', 45, 65, 'ORD21'), ('TRA001', 'Servicio de transporte', 60, 0, 'ORD21');
+INSERT INTO REFPRO VALUES ('PAP001', '2', 'A4-500'), ('TON001', '2', 'TN-100');
+INSERT INTO CUENTAS VALUES ('40000001', 'SUMINISTROS NORTE S.L.'), ('40000002', 'PAPELERIA CENTRAL S.A.'), ('40000003', 'TRANSPORTES RAPIDOS S.L.'),
+  ('43000001', 'COMERCIAL SUR S.L.'), ('43000002', 'HOSTELERIA ESTE S.A.'), ('52000001', 'Deudas a corto plazo con bancos'), ('57200001', 'BANCO PRINCIPAL');
+INSERT INTO BANCOS VALUES ('1', 'BANCO PRINCIPAL', '57200001', '52000001');
+INSERT INTO CABEFACC (SERIE, NUMDOC, FECHA, REFERENCIA, CODPRO, NOMPRO, NIFPRO, TIPIVA, FORPAG, DOCPAG, CODBAN, BASE, TOTIVA, TOTDOC) VALUES
+  ('1', 1, '2024-01-15', 'SN-2024-001', '1', 'SUMINISTROS NORTE S.L.', 'B11111111', 'ORD21', '1', '1', '1', 200, 42, 242),
+  ('1', 2, '2024-02-10', 'PC-7781', '2', 'PAPELERIA CENTRAL S.A.', 'A22222222', 'ORD21', '1', '1', '1', 90, 18.9, 108.9),
+  ('1', 3, '2024-03-05', 'TR-0042', '3', 'TRANSPORTES RAPIDOS S.L.', 'B33333333', 'ORD21', '1', '1', '1', 150, 31.5, 181.5);
+INSERT INTO LINEFACT (IDFACC, NUMLINFAC, CODART, DESCLIN, UNIDADES, PRECIO, PRCMONEDA, TIPIVA, BASELIN) VALUES
+  (1, 1, 'PAP001', 'Papel A4 500 hojas', 40, 3.5, 3.5, 'ORD21', 140), (1, 2, 'TRA001', 'Servicio de transporte', 1, 60, 60, 'ORD21', 60),
+  (2, 1, 'TON001', 'Toner negro', 2, 45, 45, 'ORD21', 90), (3, 1, 'TRA001', 'Servicio de transporte', 1, 150, 150, 'ORD21', 150);
+INSERT INTO CABEFACV (SERIE, NUMDOC, FECHA, REFERENCIA, CODCLI, NOMCLI, NIFCLI, TIPIVA, FORPAG, DOCPAG, CODBAN, BASE, TOTIVA, TOTDOC) VALUES
+  ('1', 1, '2024-02-20', 'V-2024-001', '1', 'COMERCIAL SUR S.L.', 'B44444444', 'ORD21', '1', '1', '1', 500, 105, 605);
+INSERT INTO LINEFACT (IDFACV, NUMLINFAC, CODART, DESCLIN, UNIDADES, PRECIO, PRCMONEDA, TIPIVA, BASELIN) VALUES (1, 1, 'PAP001', 'Papel A4 500 hojas', 100, 5, 5, 'ORD21', 500);
+INSERT INTO CABEPEDC (SERIE, NUMDOC, FECHA, REFERENCIA, CODPRO, NOMPRO, NIFPRO, TIPIVA, BASE, TOTIVA, TOTDOC) VALUES
+  ('1', 1, '2024-03-01', 'PED-001', '2', 'PAPELERIA CENTRAL S.A.', 'A22222222', 'ORD21', 70, 14.7, 84.7);
+INSERT INTO LINEPEDI (IDPEDC, NUMLINPED, CODART, DESCLIN, UNIDADES, PRECIO, PRCMONEDA, TIPIVA, BASELIN) VALUES (1, 1, 'PAP001', 'Papel A4 500 hojas', 20, 3.5, 3.5, 'ORD21', 70);
+
+CREATE DATABASE A3PRUEBAS;
+USE A3PRUEBAS;
+CREATE TABLE DATOSEMP (IDDATEMP int PRIMARY KEY, GUIDEMPRESA varchar(40), NOMEMP varchar(100), ALIAS varchar(30), NIFEMP varchar(20));
+CREATE TABLE DATOSCONFIG (ACTMULTIEMPRESA bit);
+CREATE TABLE TIPOIVA (TIPIVA varchar(10) PRIMARY KEY, DESCIVA varchar(50), PORIVA decimal(5,2));
+CREATE TABLE PROVEED (CODPRO varchar(15) PRIMARY KEY, NOMPRO varchar(100), RAZON varchar(100), PROALIAS varchar(30), NIFPRO varchar(20), DIRPRO1 varchar(100),
+  TELPRO varchar(20), TEL2PRO varchar(20), FAXPRO varchar(20), E_MAIL varchar(100), PAGINAWEB varchar(100), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10),
+  TARIFA varchar(10), CODBAN varchar(10), DTOPRO decimal(5,2), CUENTA varchar(20));
+CREATE TABLE CLIENTES (CODCLI varchar(15) PRIMARY KEY, NOMCLI varchar(100), RAZON varchar(100), CLIALIAS varchar(30), NIFCLI varchar(20), DIRCLI1 varchar(100),
+  TELCLI varchar(20), TELCLI2 varchar(20), FAXCLI varchar(20), E_MAIL varchar(100), PAGINAWEB varchar(100), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10),
+  TARIFA varchar(10), CODBAN varchar(10), DTOCLI decimal(5,2), CUENTA varchar(20));
+CREATE TABLE ARTICULO (CODART varchar(15) PRIMARY KEY, DESCART varchar(100), PRCCOMPRA decimal(18,4), PRCVENTA decimal(18,4), TIPIVA varchar(10), BLOQUEADO bit DEFAULT 0);
+CREATE TABLE REFPRO (CODART varchar(15), CODPRO varchar(15), REFERENCIA varchar(30));
+CREATE TABLE CUENTAS (CUENTA varchar(20) PRIMARY KEY, DESCCUE varchar(100));
+CREATE TABLE BANCOS (CODBAN varchar(10) PRIMARY KEY, NOMBAN varchar(100), CUENTA varchar(20), CTARIESGO varchar(20));
+CREATE TABLE PROVINCI (ID int IDENTITY(1,1) PRIMARY KEY, CODPROVI varchar(5), NOMPROVI varchar(50));
+CREATE TABLE VINCULOS (ID int IDENTITY(1,1) PRIMARY KEY, TIPO varchar(20), IDENT varchar(50), TIPOHIJO varchar(20), IDENTHIJO varchar(255), DESCRIPCION varchar(100));
+CREATE TABLE CARTERA (NUMCARTERA int IDENTITY(1,1) PRIMARY KEY, IDFACC int, IDFACV int, CODPRO varchar(15), CODCLI varchar(15), FECHA datetime, IMPORTE decimal(18,2));
+CREATE TABLE CABEOFEC (IDOFEC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE CABEOFEV (IDOFEV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE LINEOFER (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDOFEC int, IDOFEV int, NUMLINOFE int, CODART varchar(15), DESCLIN varchar(100),
+  UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
+  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
+CREATE TABLE CABEPEDC (IDPEDC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE CABEPEDV (IDPEDV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE LINEPEDI (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDPEDC int, IDPEDV int, NUMLINPED int, CODART varchar(15), DESCLIN varchar(100),
+  UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
+  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
+CREATE TABLE CABEALBC (IDALBC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE CABEALBV (IDALBV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE LINEALBA (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDALBC int, IDALBV int, NUMLINALB int, CODART varchar(15), DESCLIN varchar(100),
+  UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
+  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
+CREATE TABLE CABEFACC (IDFACC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE CABEFACV (IDFACV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE LINEFACT (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDFACC int, IDFACV int, NUMLINFAC int, CODART varchar(15), DESCLIN varchar(100),
+  UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
+  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
+CREATE TABLE __CABEDEPC (IDDEPC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE __CABEDEPV (IDDEPV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
+  PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
+CREATE TABLE __LINEDEP (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDDEPC int, IDDEPV int, NUMLINDEP int, CODART varchar(15), DESCLIN varchar(100),
+  UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
+  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
+INSERT INTO DATOSCONFIG VALUES (0);
+INSERT INTO TIPOIVA VALUES ('ORD21', 'General 21%', 21), ('RED10', 'Reducido 10%', 10), ('SRE4', 'Superreducido 4%', 4), ('EXE', 'Exento', 0);
+INSERT INTO PROVINCI (CODPROVI, NOMPROVI) VALUES ('08', 'BARCELONA'), ('28', 'MADRID'), ('46', 'VALENCIA');
+INSERT INTO DATOSEMP VALUES (1, '5D2B8E10-0002-4C3A-9A61-PRUEBAS00002', 'PRUEBAS INDUSTRIALES S.A.', 'PRUEBAS', 'A88888888');
+INSERT INTO PROVEED (CODPRO, NOMPRO, RAZON, NIFPRO, TIPIVA, FORPAG, DOCPAG) VALUES ('1', 'METALES OESTE S.L.', 'METALES OESTE S.L.', 'B66666666', 'ORD21', '1', '1');
+INSERT INTO CLIENTES (CODCLI, NOMCLI, RAZON, NIFCLI, TIPIVA, FORPAG, DOCPAG) VALUES ('1', 'TALLERES CENTRO S.L.', 'TALLERES CENTRO S.L.', 'B77777777', 'ORD21', '1', '1');
+INSERT INTO ARTICULO (CODART, DESCART, PRCCOMPRA, PRCVENTA, TIPIVA) VALUES ('0', 'ARTICULO GENERICO', 0, 0, 'ORD21'), ('CHA001', 'Chapa de acero 2 mm', 12, 18, 'ORD21');
+INSERT INTO CABEFACC (SERIE, NUMDOC, FECHA, REFERENCIA, CODPRO, NOMPRO, NIFPRO, TIPIVA, BASE, TOTIVA, TOTDOC) VALUES
+  ('1', 1, '2024-01-20', 'MO-118', '1', 'METALES OESTE S.L.', 'B66666666', 'ORD21', 120, 25.2, 145.2);
+INSERT INTO LINEFACT (IDFACC, NUMLINFAC, CODART, DESCLIN, UNIDADES, PRECIO, PRCMONEDA, TIPIVA, BASELIN) VALUES (1, 1, 'CHA001', 'Chapa de acero 2 mm', 10, 12, 12, 'ORD21', 120);
