@@ -207,7 +207,7 @@ Partial Public Class FrmDoc
 
     End Sub
 
-    Private Sub Empresa_Cambiada(sender As Object, e As DorriTix.__StrActiveX.EmpresaCambiadaEventArgs)
+    Private Sub Empresa_Cambiada(sender As Object, e As DorriTix.__PridaTec.EmpresaCambiadaEventArgs)
         Try
             TS_Ultimo.Visible = False
             RehacerCombos()

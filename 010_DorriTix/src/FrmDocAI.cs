@@ -22,7 +22,7 @@ namespace DorriTix
 {
     public class FrmDocAI : FPdf2JsonMain
     {
-        private __StrActiveX _activeX;
+        private __PridaTec _activeX;
         private string _apiKey;
         private DevExpress.XtraEditors.GroupControl GroupControlFraActions;
         private DevExpress.XtraEditors.CheckEdit CheckEditEsContable;
@@ -80,7 +80,7 @@ namespace DorriTix
         }
 
         // Constructor toma el proyecto a3a activo
-        public FrmDocAI(__StrActiveX activeX, string apiKey) : this()
+        public FrmDocAI(__PridaTec activeX, string apiKey) : this()
         {
             _activeX = activeX;
             _apiKey = apiKey;
@@ -458,10 +458,10 @@ namespace DorriTix
             bool generarLineas = CheckEditGenerarLineas.Checked;
 
             // Crear la factura
-            DateTime fecha = DateTime.Parse(fra.FechaFactura);
+            DateTime fecha = DateTime.Parse(fra.FechaFactura, new System.Globalization.CultureInfo("es-ES"));
             // The header must exist before any line is added. The line calls below all go through
             // f.Factura.
-            __StrActiveX.__Factura f = new __StrActiveX.__Factura(_activeX, _activeX.EmpresaActiva, esCompra, fecha, codPro, fra.NumeroFactura, camposCab, valoresCab, esContable,
+            __PridaTec.__Factura f = new __PridaTec.__Factura(_activeX, _activeX.EmpresaActiva, esCompra, fecha, codPro, fra.NumeroFactura, camposCab, valoresCab, esContable,
                                                         repercusionesContables, generarCartera, esBorrador);
             if (f == null)
             {
@@ -590,9 +590,9 @@ namespace DorriTix
         private int GetFraIdFromUlid(string ulid)
         {
             // Obtiene el idfacc de la factura convertida a partir del ULID vinculado
-            string sql = "SELECT IDFACC FROM CABEFACC WHERE PARAM1=" + DbEmpresa.ToSql(ulid);
-            // The query always reads PARAM1 and returns 0 when no row matches. OpenDoc treats 0 as
-            // not found.
+            string sql = "SELECT IDFACC FROM CABEFACC WHERE " + GetUlidParam() + "=" + DbEmpresa.ToSql(ulid);
+            // The query reads the configured ULID field and returns 0 when no row matches. OpenDoc
+            // treats 0 as not found.
             return DbEmpresa.GetQueryValue_int(sql);
         }
 

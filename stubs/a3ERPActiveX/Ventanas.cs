@@ -77,7 +77,7 @@ namespace a3ERPActiveX
                 var fields = new DataTable();
                 fields.Columns.Add("Campo");
                 fields.Columns.Add("Valor");
-                foreach (DataColumn c in row.Table.Columns) fields.Rows.Add(c.ColumnName, Convert.ToString(row[c]));
+                foreach (DataColumn c in row.Table.Columns) fields.Rows.Add(c.ColumnName, row[c] is DateTime d ? d.ToString("dd/MM/yyyy") : Convert.ToString(row[c]));
                 if (lines != null) w.Controls.Add(Grid(db.Table($"SELECT * FROM {lines} WHERE {keyCol}=@p0", key)));
                 var header = Grid(fields);
                 if (lines != null) { header.Dock = DockStyle.Left; header.Width = 320; }
