@@ -11,14 +11,14 @@ namespace DorriTix.Tests
         [Fact]
         public void LoginOpensTheDefaultCompanyAndAWrongPasswordIsRefused()
         {
-            using (var erp = new __PridaTec("ADMIN", "admin"))
+            using (var erp = Login())
             {
                 Assert.Equal("DEMO", erp.EmpresaActiva);
                 Assert.Equal(new[] { "DEMO", "PRUEBAS" }, erp.ListaEmpresas);
                 Assert.Equal("A3DEMO", erp.DbEmpresa.Database);
                 Assert.Equal("B99999999", erp.Tables.DatosEmpTable.NifEmpresa);
             }
-            var refused = Assert.Throws<Exception>(() => new __PridaTec("ADMIN", "wrong"));
+            var refused = Assert.Throws<Exception>(() => Login("wrong"));
             Assert.Contains("Login incorrecto", refused.Message);
         }
 

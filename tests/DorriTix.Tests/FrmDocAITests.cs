@@ -99,7 +99,12 @@ namespace DorriTix.Tests
             return r;
         }
 
-        static void Process(FrmDocAI f) => Run(() => Get<SimpleButton>(f, "SimpleButtonProcess").PerformClick());
+        /// <summary>Books the result shown and waits until it has moved to the processed list.</summary>
+        static void Process(FrmDocAI f)
+        {
+            Run(() => Get<SimpleButton>(f, "SimpleButtonProcess").PerformClick());
+            Until(() => { int n = 0; Run(() => n = Get<GridView>(f, "GridControlProcessedView").RowCount); return n == 1; }, 10000);
+        }
 
         [Fact]
         public void BooksTheInvoiceOfAKnownSupplierLinkedByItsUlidAndOpensIt()

@@ -36,8 +36,8 @@ namespace DorriTix.Tests
             _invoker = c;
         }
 
-        /// <summary>A session of the seeded user in that company.</summary>
-        public static __PridaTec Login(string empresa = "DEMO") => new __PridaTec("ADMIN", "admin", empresa);
+        /// <summary>A session of the seeded user in the default company of DorriTix.yml (DEMO).</summary>
+        public static __PridaTec Login(string password = "admin") => new __PridaTec("ADMIN", password);
 
         /// <summary>Runs a on the UI thread; its exception is the caller's.</summary>
         public static void Run(Action a)
