@@ -429,8 +429,8 @@ namespace DorriTix
         /// <param name="empresa">Empresa desde la que queremos trabajar</param>
         public __PridaTec(string usuario = "", string password = "[Preguntar]", string empresa = "[Default]")
         {
-            // The ActiveX interop only loads in a 32-bit process, so construction fails fast here
-            // instead of failing later at the first COM call.
+            // An x86-only ActiveX interop loads only in a 32-bit process, so construction fails fast
+            // here instead of failing later at the first COM call.
             if (VALRITO.Sys.Info.OS.Is64bitsProcess && typeof(EnlaceClass).Assembly.GetName().ProcessorArchitecture == System.Reflection.ProcessorArchitecture.X86)
                 throw new Exception("A3ErpActiveX solo funciona en programas de 32 bits");
 
