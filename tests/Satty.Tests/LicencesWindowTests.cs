@@ -18,22 +18,8 @@ namespace Satty.Tests
     /// <summary>FrmLicences and its "Nueva licencia" wizard, driven through their own controls and handlers.</summary>
     public class LicencesWindowTests
     {
-        const string SystemDb = "SattyTests$SISTEMA";
-
-        /// <summary>Test data: the ERP's company list (EMPRESAS) and each company's VAT ID (DATOSEMP) in the SQL stand-in.</summary>
-        static void CompaniesData()
-        {
-            Sql(SystemDb, "IF OBJECT_ID('EMPRESAS') IS NULL CREATE TABLE EMPRESAS (DESCRIPCION varchar(60), DATABASENAME varchar(60))");
-            Sql(SystemDb, "DELETE FROM EMPRESAS");
-            for (int i = 1; i <= 2; i++)
-            {
-                string db = "SattyTestsEmp" + i;
-                Sql(SystemDb, "INSERT INTO EMPRESAS (DESCRIPCION, DATABASENAME) VALUES (@p0, @p1)", "Empresa " + i, db);
-                Sql(db, "IF OBJECT_ID('DATOSEMP') IS NULL CREATE TABLE DATOSEMP (NIFEMP varchar(20))");
-                Sql(db, "DELETE FROM DATOSEMP");
-                Sql(db, "INSERT INTO DATOSEMP (NIFEMP) VALUES (@p0)", "B1000000" + i);
-            }
-        }
+        /// <summary>The ERP's system database of the seed that test.sh loads (stubs/a3ERPActiveX/a3erp.sql): companies DEMO and PRUEBAS.</summary>
+        const string SystemDb = "A3ERP";
 
         /// <summary>Goes through the wizard page by page as a user would and presses Finish.</summary>
         static async Task<DialogResult> OnboardAsync(FrmOnboardingAssistant f, string vat)
@@ -120,7 +106,6 @@ namespace Satty.Tests
         [Fact]
         public void NewLicenceFromTheWizardIsListedWithItsLinesAndApiKey()
         {
-            CompaniesData();
             string vat = "B" + Unique();
             string guid = __Satty.GetSqlServerGuid(SqlAddress, SystemDb, "sa", "test", out _);
             var admin = Admin;
@@ -143,7 +128,7 @@ namespace Satty.Tests
 
             Assert.Equal(DialogResult.OK, result);
             Assert.True(listed);
-            Assert.Equal(new[] { guid, "B10000001,B10000002" }, details.Select(d => d.ProductDetail));
+            Assert.Equal(new[] { guid, "B99999999,A88888888" }, details.Select(d => d.ProductDetail));
             Assert.StartsWith("p2j_", apiKey);
         }
 

@@ -1,5 +1,4 @@
 using System;
-using System.Data.SqlClient;
 using System.Linq;
 using System.Reflection;
 using System.Threading;
@@ -108,17 +107,5 @@ namespace Satty.Tests
 
         /// <summary>A fresh value for e-mails, nicknames and VAT IDs.</summary>
         public static string Unique() => Guid.NewGuid().ToString("N").Substring(0, 8).ToUpperInvariant();
-
-        /// <summary>Test data in the SQL Server stand-in: one SQL statement on database db, values as @p0, @p1...</summary>
-        public static void Sql(string db, string sql, params object[] values)
-        {
-            using (var cn = new SqlConnection($"Data Source={SqlAddress};Initial Catalog={db};User ID=sa;Password=test"))
-            using (var cmd = new SqlCommand(sql, cn))
-            {
-                for (int i = 0; i < values.Length; i++) cmd.Parameters.AddWithValue("@p" + i, values[i]);
-                cn.Open();
-                cmd.ExecuteNonQuery();
-            }
-        }
     }
 }
