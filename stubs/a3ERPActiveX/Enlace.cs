@@ -44,7 +44,7 @@ namespace a3ERPActiveX
     /// </summary>
     public class EnlaceClass : Enlace
     {
-        internal const string SystemDb = "A3ERP";
+        internal const string SystemDb = "A3ERP$SISTEMA";
         internal static string Server => Environment.GetEnvironmentVariable("A3ERP_SQL_SERVER") ?? "127.0.0.1,1433";
         internal static EnlaceClass Current;
         static string _lastCompany;

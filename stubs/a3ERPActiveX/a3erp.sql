@@ -1,9 +1,9 @@
 -- Schema and seed of the ERP's databases for the a3ERPActiveX stand-in, in the SQL Server stand-in:
--- the system database A3ERP (users, companies) and the company databases A3DEMO and A3PRUEBAS.
+-- the system database A3ERP$SISTEMA (the name the code gives it; users, companies) and the company databases A3DEMO and A3PRUEBAS.
 -- Load: dotnet stubs/SqlServer/bin/Release/SqlServer.dll --port 1433 --data <folder> --script stubs/a3ERPActiveX/a3erp.sql
 -- (on a folder that already holds them, the first CREATE DATABASE fails and nothing is changed).
-CREATE DATABASE A3ERP;
-USE A3ERP;
+CREATE DATABASE [A3ERP$SISTEMA];
+USE [A3ERP$SISTEMA];
 CREATE TABLE USUARIOS (USUARIO varchar(50) PRIMARY KEY, CLAVE varchar(50), NOMBRE varchar(100));
 CREATE TABLE EMPRESAS (IDEMPRESA int PRIMARY KEY, DESCRIPCION varchar(100), DATABASENAME varchar(100));
 CREATE TABLE __EMPRESASUSUARIO (IDEMP int, USUARIO varchar(50));

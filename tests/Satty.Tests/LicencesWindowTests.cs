@@ -19,7 +19,7 @@ namespace Satty.Tests
     public class LicencesWindowTests
     {
         /// <summary>The ERP's system database of the seed that test.sh loads (stubs/a3ERPActiveX/a3erp.sql): companies DEMO and PRUEBAS.</summary>
-        const string SystemDb = "A3ERP";
+        const string SystemDb = "A3ERP$SISTEMA";
 
         /// <summary>Goes through the wizard page by page as a user would and presses Finish.</summary>
         static async Task<DialogResult> OnboardAsync(FrmOnboardingAssistant f, string vat)
