@@ -1,5 +1,8 @@
 -- QuataVan's factory database: the tables and views the program reads and writes, then a small seed.
--- Load it (into a new database QuataVan of the SQL Server stand-in) with the command in the README.
+-- Load: dotnet stubs/SqlServer/bin/Release/SqlServer.dll --port 1433 --data <folder> --script 011_QuataVan/db/QuataVan.sql
+-- (on a folder that already holds it, the CREATE DATABASE fails and nothing is changed).
+CREATE DATABASE QuataVan
+USE QuataVan
 
 -- The tables of the production model (the model __QuataVan.DB_ComprobarEstructura checks), with the columns the code
 -- also reads and writes.

@@ -47,11 +47,9 @@ Public Module Ui
         Dim cs = "Data Source=" & Direccion & ";Initial Catalog=master;User ID=sa;Password=sa"
         Using cn As New SqlClient.SqlConnection(cs)
             cn.Open()
-            Using cmd As New SqlClient.SqlCommand("CREATE DATABASE " & BaseDatos, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-            cn.ChangeDatabase(BaseDatos)
-            Using cmd As New SqlClient.SqlCommand(File.ReadAllText(Path.Combine(d.FullName, "011_QuataVan", "db", "QuataVan.sql")), cn)
+            ' The script makes the database QuataVan: here one of the test's own.
+            Dim script = File.ReadAllText(Path.Combine(d.FullName, "011_QuataVan", "db", "QuataVan.sql"))
+            Using cmd As New SqlClient.SqlCommand(script.Replace("DATABASE QuataVan", "DATABASE " & BaseDatos).Replace("USE QuataVan", "USE " & BaseDatos), cn)
                 cmd.ExecuteNonQuery()
             End Using
         End Using
