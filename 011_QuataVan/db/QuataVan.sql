@@ -454,6 +454,7 @@ CREATE TABLE P_LotesEncolados (
     Observaciones TEXT,
     CodArticulo VARCHAR(15),
     FechaEnvio DATETIME,
+    TipoTercero VARCHAR(5),
     CONSTRAINT PK_P_LotesEncolados PRIMARY KEY (IdEncolado)
 )
 
@@ -642,6 +643,7 @@ CREATE TABLE P_PaletsAut (
     Picos BIT,
     CajasIncompletas BIT,
     CajasRecibeDePareja INT,
+    ProcGen VARCHAR(30),
     FechaActPlani DATETIME,
     UsuarioCrea VARCHAR(20),
     FechaCrea DATETIME,
@@ -673,6 +675,9 @@ CREATE TABLE P_PaletsAutLin (
     Observaciones TEXT,
     CONSTRAINT PK_P_PaletsAutLin PRIMARY KEY (IdLinea)
 )
+
+-- The boxes whose ID was read when packed, with the lot queued to the labeller they were packed in.
+CREATE TABLE P_EncajadoIdCaja (IdCaja VARCHAR(20) NOT NULL PRIMARY KEY, IdEncolado INT, FechaEncajado DATETIME, FechaEnvio DATETIME)
 
 -- Masters of the core (StrTrazaCore) and tables of the ERP the program reads.
 CREATE TABLE P_TiposPrevision (
@@ -908,6 +913,22 @@ INSERT INTO P_Lotes (Lote, TipoLote, Fecha, Testigo, CodArtFinal, PaisOri, PaisC
     VALUES ('L21001', 'CYE', CAST(GETDATE() AS DATE), 'T1', '1001', 'ES', 'ES', 'ES', 'OPC-0000001', 'OT-0000001', 'SALA1', 'C21', 'M', 0)
 INSERT INTO P_LotesEncolados (Encolado, Nombre, IdLote, LineaProdFinal, PVP, FechaEnvasado, CodArticulo)
     VALUES ('E21001', 'Lote L21001 a la etiquetadora', 1, 'C21', 5.95, CAST(GETDATE() AS DATE), '1001')
+
+-- Packing and automatic palletising: line 21 packs by hand or with its robot palletiser (number 1), its labeller polls
+-- the folder ArchivoDatos (stubs/BizerbaLabeller), the lot queued to it today, boxes packed with that lot, the towers'
+-- box reader (a PLC of kind S7), the customer's prices.
+UPDATE ParametrosConfiguracion SET Valor='1' WHERE Parametro='PaletizadoAutomatico'
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('RobotLimiteCajasP', '80')
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('PlcCajasPuntoID', 'S7')
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('PaletAutIniEncajado', '1')
+UPDATE P_LineasProduccion SET LineaRobotPaletizado=1 WHERE LineaProduccion='C21'
+UPDATE P_Maquinas SET ArchivoDatos='.data/quatavan/bizerba' WHERE Maquina='ET21'
+UPDATE P_LotesEncolados SET Nombre='L21001', FechaEnvio=GETDATE() WHERE Encolado='E21001'
+INSERT INTO P_EncajadoIdCaja (IdCaja, IdEncolado, FechaEncajado) VALUES ('72100001', 1, GETDATE())
+INSERT INTO P_EncajadoIdCaja (IdCaja, IdEncolado, FechaEncajado) VALUES ('72100002', 1, GETDATE())
+INSERT INTO TB_TARIFAS_CLIENTE (TipoCliente, Cliente, Tarifa) VALUES ('C', '00909', 'NORTE')
+INSERT INTO TB_TARIFAS (Tarifa, COD_ARTICULO, Precio) VALUES ('NORTE', '1001', 5.95)
+INSERT INTO TB_TARIFAS (Tarifa, COD_ARTICULO, Precio) VALUES ('NORTE', '1002', 3.49)
 
 INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, NumCajas, NumUnidades, NumPalets, Lote2, FECHA_PROD, FechaEnvasado,
                             DESTINO, OpOrigen, OtOrigen, LineaProduccion, COD_PEDIDO_VENTA, LIN_PEDIDO, COD_CLIENTE, COD_UBICACION, TipoRegistro, ESTADO)

@@ -57,7 +57,7 @@ Partial Public Class FEncajado
             ' Production orders in the started state are preferred. Orders in state 1 are used
             ' only when none is started.
             If _OP = "" Then
-                _OP = _StrP.OrdenesTrabajo.DimeOP_Activa(_LineaProd_Plan, esOp_Activa, EstadosOrdenesTrabajo.Iniciada)
+                _OP = _StrP.OrdenesTrabajo.DimeOP_Activa(_LineaProd_Plan, esOp_Activa, EstadosOrdenesTrabajo.Activa)
                 If _OP = "" Then 'SI NO HAY ACTIVAS, VBJOS EN PLANIFICACION
                     _OP = _StrP.OrdenesTrabajo.DimeOP_Activa(_LineaProd_Plan, esOp_Activa, 1) 'SI NO HAY ACTIVAS, VBJOS EN PLANIFICACION
                     If _OP = "" Then _StrP.Core.Utilidades.W_Ko("No hay ordenes de producción para la fecha actual", 0, False) : Close()

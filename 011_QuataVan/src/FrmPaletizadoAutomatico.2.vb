@@ -299,9 +299,9 @@ Partial Public Class FrmPaletizadoAutomatico
 
                 ' An active order takes precedence over a pending one. Pending orders are searched
                 ' only when the line has no active order.
-                _OP = _StrP.OrdenesTrabajo.DimeOP_Activa(linea, estado_rotura_Detalle, __Core.__Empresa.__Produccion.EstadosOrdenesTrabajo.Activo)
+                _OP = _StrP.OrdenesTrabajo.DimeOP_Activa(linea, estado_rotura_Detalle, __Core.__Empresa.__Produccion.EstadosOrdenesTrabajo.Activa)
                 If _OP = "" Then
-                    _OP = _StrP.OrdenesTrabajo.DimeOP_Activa(linea, estado_rotura_Detalle, __Core.__Empresa.__Produccion.EstadosOrdenesTrabajo.Pendiente)
+                    _OP = _StrP.OrdenesTrabajo.DimeOP_Activa(linea, estado_rotura_Detalle, __Core.__Empresa.__Produccion.EstadosOrdenesTrabajo.Secuenciada)
                     If _OP = "" Then
                         RegistrarLog("No hay ordenes de producción para la fecha actual en la línea" & linea, True)
                     Else

@@ -256,16 +256,16 @@ Partial Public Class FrmPaletizadoAutomatico
                            vbYesNo) = vbYes Then
                             Dim modoGeneracion As __PaletsAut.ProcedimientoGeneracionPalets
                             ' The combo text is uppercased and stripped of spaces to match the
-                            ' enum names, e.g. "Por Articulo" becomes "PORARTICULO".
+                            ' modes it offers, e.g. "Generar picos" becomes "GENERARPICOS".
                             Select Case CoModoGeneracionPalets.Text.ToUpper.Replace(" ", "")
 
-                                Case __PaletsAut.ProcedimientoGeneracionPalets.PorArticulo.ToString.ToUpper
+                                Case "EMPAREJARIMPARES"
                                     modoGeneracion = __PaletsAut.ProcedimientoGeneracionPalets.PorArticulo
 
-                                Case __PaletsAut.ProcedimientoGeneracionPalets.PorPedido.ToString.ToUpper
+                                Case "GENERARPICOS"
                                     modoGeneracion = __PaletsAut.ProcedimientoGeneracionPalets.PorPedido
 
-                                Case __PaletsAut.ProcedimientoGeneracionPalets.PorSegmentoPlanificacion.ToString.ToUpper
+                                Case "MANUAL"
                                     modoGeneracion = __PaletsAut.ProcedimientoGeneracionPalets.PorSegmentoPlanificacion
 
                                 ' An unknown mode aborts before any pallet is generated.

@@ -29,6 +29,7 @@ Public Class FrmPaletizadoAutomaticoVisor
         InitializeComponent()
         _frm = frm_
         _StrP = StrP_
+        _producto = New StrTrazaCore.__Core.__Empresa.__Producto(_StrP.Core, Nothing)
         _tipoPlc = tipoPlc_
         _op = op_
         _lineasProd = lineasProd_

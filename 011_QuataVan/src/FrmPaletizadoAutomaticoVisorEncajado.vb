@@ -70,11 +70,11 @@ Public Class FrmPaletizadoAutomaticoVisorEncajado
         Dim existeOt As Boolean
         Try
             Dim lineaPrd As String = LLinea.Text
-            ' An order in state Iniciada is preferred. PorArrancar is looked up only when none is
+            ' An order in state Activa is preferred. Secuenciada is looked up only when none is
             ' found.
-            _op = _strP.OrdenesTrabajo.DimeOP_Activa(lineaPrd, existeOt, StrTrazaCore.__Core.__Empresa.__Produccion.EstadosOrdenesTrabajo.Iniciada)
+            _op = _strP.OrdenesTrabajo.DimeOP_Activa(lineaPrd, existeOt, StrTrazaCore.__Core.__Empresa.__Produccion.EstadosOrdenesTrabajo.Activa)
             If _op = "" Then
-                _op = _strP.OrdenesTrabajo.DimeOP_Activa(lineaPrd, existeOt, StrTrazaCore.__Core.__Empresa.__Produccion.EstadosOrdenesTrabajo.PorArrancar)
+                _op = _strP.OrdenesTrabajo.DimeOP_Activa(lineaPrd, existeOt, StrTrazaCore.__Core.__Empresa.__Produccion.EstadosOrdenesTrabajo.Secuenciada)
                 If _op = "" Then
                     RegistrarLog("No hay ordenes de producción para la fecha actual", True)
                     Return False
@@ -442,14 +442,14 @@ Public Class FrmPaletizadoAutomaticoVisorEncajado
             LObs.Text = obs
 
             Dim estado As StrTrazaCore.__Core.__Empresa.__Produccion.__PaletsAut.EstadosPalet = _strP.PaletsAut.DimeEstadoPalet(idPalet)
-            If estado = StrTrazaCore.__Core.__Empresa.__Produccion.__PaletsAut.EstadosPalet.Preparando Then
+            If estado = StrTrazaCore.__Core.__Empresa.__Produccion.__PaletsAut.EstadosPalet.Iniciado Then
                 BFinalizarPalet.Enabled = True
             Else
                 BFinalizarPalet.Enabled = False
             End If
             ' Manual palet and line change are enabled only for states whose enum value lies from
-            ' 0 up to SinPreparar, so this depends on the order of EstadosPalet.
-            If estado >= 0 AndAlso estado <= StrTrazaCore.__Core.__Empresa.__Produccion.__PaletsAut.EstadosPalet.SinPreparar Then
+            ' 0 up to Iniciado, so this depends on the order of EstadosPalet.
+            If estado >= 0 AndAlso estado <= StrTrazaCore.__Core.__Empresa.__Produccion.__PaletsAut.EstadosPalet.Iniciado Then
                 BPaletManual.Enabled = True
                 BCambiarLinea.Enabled = True
             Else
@@ -507,7 +507,7 @@ Public Class FrmPaletizadoAutomaticoVisorEncajado
             ' When no boxes have been read yet, no confirmation or refusal is given for any state.
             If cajasLeidasPrev <> 0 Then
                 Select Case estado
-                    Case StrTrazaCore.__Core.__Empresa.__Produccion.__PaletsAut.EstadosPalet.Preparando
+                    Case StrTrazaCore.__Core.__Empresa.__Produccion.__PaletsAut.EstadosPalet.Iniciado
                         If MsgBox("El palet ya se ha empezado a preparar de forma automática. ¿Está seguro de que desea paletizarlo manualmente?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Return False
                     Case StrTrazaCore.__Core.__Empresa.__Produccion.__PaletsAut.EstadosPalet.Finalizado, StrTrazaCore.__Core.__Empresa.__Produccion.__PaletsAut.EstadosPalet.FinalizadoSinPareja
                         MsgBox("El palet indicado ya estaba preparado")
@@ -585,8 +585,8 @@ Public Class FrmPaletizadoAutomaticoVisorEncajado
 
             'Fin filtrado
             idPareja = _strP.PaletsAut.DimePareja(idPalet)
-            ' The partner warning appears only while the partner is still SinPreparar.
-            If idPareja <> 0 AndAlso _strP.PaletsAut.DimeEstadoPalet(idPareja) = StrTrazaCore.__Core.__Empresa.__Produccion.__PaletsAut.EstadosPalet.SinPreparar Then
+            ' The partner warning appears only while the partner is still Pendiente.
+            If idPareja <> 0 AndAlso _strP.PaletsAut.DimeEstadoPalet(idPareja) = StrTrazaCore.__Core.__Empresa.__Produccion.__PaletsAut.EstadosPalet.Pendiente Then
                 If MsgBox("El palet " & idPalet & " está EMPAREJADO" & vbCrLf &
                           "Si hace este palet manual, también debe hacer manual el palet " & idPareja, MsgBoxStyle.YesNo) = MsgBoxResult.No Then Return False
             End If

@@ -81,9 +81,9 @@ Partial Public Class __Maestro
         Return GetRow(Id) IsNot Nothing
     End Function
 
-    ''' <summary>Sets Campos of the row Id to Valores (its modification date too); the text "GETDATE()" puts the server's date and time.</summary>
+    ''' <summary>Sets Campos of the row Id to Valores (its modification date too); the texts "NULL" and "GETDATE()" stand for those SQL values.</summary>
     Public Function Actualizar(Id As Integer, Campos As String(), Valores As Object()) As Boolean
-        Return Table.UpdateRow(Id, Campos, Valores.Select(Function(v) If(TypeOf v Is String AndAlso String.Equals(v, "GETDATE()", StringComparison.OrdinalIgnoreCase), Db.GetServerDateTime(), v)).ToArray())
+        Return Table.UpdateRow(Id, Campos, Valores.Select(AddressOf ValorSql).ToArray())
     End Function
 
     Public Function Actualizar(Fila As IRow, Campos As String(), Valores As Object()) As Boolean

@@ -7,7 +7,7 @@ Partial Public Class __Core
     Partial Public Class __Empresa
 
         ''' <summary>The traceability elements (ELEM_RECEPCION): pallets, boxes and pieces, their lots, places and labels.</summary>
-        Public Class __ProduccionElementos
+        Partial Public Class __ProduccionElementos
             Inherits __MaestroCore
 
             Public Enum EnumDestinos
@@ -45,10 +45,6 @@ Partial Public Class __Core
                                            Optional b3 As Boolean = False, Optional b4 As Boolean = False, Optional s As String = "") As Boolean
                 Throw New NotImplementedException()
             End Function
-            Public Function CambiarUbicacion(Id As String, Ubicacion As String, Optional b As Boolean = False, Optional ByRef Mensaje As String = "",
-                                             Optional s1 As String = "", Optional s2 As String = "") As Boolean
-                Throw New NotImplementedException()
-            End Function
             Public Function CV_Logistica(Id As String, Logistica As __Logistica, ByRef Campos As String(), ByRef Valores As Object()) As Boolean
                 Throw New NotImplementedException()
             End Function
@@ -63,9 +59,6 @@ Partial Public Class __Core
             End Function
             Public Function DimePesoNeto(Id As String, ByRef Peso As Double, Optional n1 As Integer = 0, Optional n2 As Integer = 0, Optional n3 As Integer = 0,
                                          Optional n4 As Integer = 0, Optional x As Object = Nothing) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function EnfardadoSacarEtiquetaManual(CodArticulo As String, Cajas As Integer) As Boolean
                 Throw New NotImplementedException()
             End Function
             Public Function EnfardadoSacarEtiquetaManual(Ids As DataTable) As Boolean
@@ -95,10 +88,6 @@ Partial Public Class __Core
                 Throw New NotImplementedException()
             End Function
             Public Function IdDadoIdCorto(IdCorto As String) As String
-                Throw New NotImplementedException()
-            End Function
-            Public Function IdDadoPale(Codigo As String, Optional b As Boolean = False, Optional Tipo As __ProduccionAgrupaciones.TipoAgrupaciones = __ProduccionAgrupaciones.TipoAgrupaciones.Palet,
-                                       Optional ByRef Ids As DataTable = Nothing) As String
                 Throw New NotImplementedException()
             End Function
             Public Function Nuevo_PT(Logistica As __Logistica, FechaEnvasado As Date, FechaLote As Date, NumSerie As Integer, Lote As String, Lote2 As Object, Ubicacion As String,
@@ -142,7 +131,7 @@ Partial Public Class __Core
         End Class
 
         ''' <summary>An article as a customer's delivery point receives it: packaging, tares, labels, pallets of orders.</summary>
-        Public Class __Producto
+        Partial Public Class __Producto
             Private ReadOnly _core As __Core
             Private ReadOnly _info As Control
 
@@ -176,27 +165,7 @@ Partial Public Class __Core
             Public Function CalculaTara(Art As DefArticulo, Palets As Integer, Cajas As Integer, Unidades As Integer) As Decimal
                 Throw New NotImplementedException()
             End Function
-            Public Function DimeCondicionPT(OrdenProd As String, OrdenTrabajo As String, Art As DefArticulo, Exp As DefExpedicion, LineaProduccion As String) As String
-                Throw New NotImplementedException()
-            End Function
-            Public Function EnviarEtiqueta(Id As String, EstadoConservacion As String, s As String) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function EtiquetarPaletCYE(Id As String, Exp As DefExpedicion, Art As DefArticulo, Cajas As Integer, Unidades As Integer, OrdenProd As String,
-                                              OrdenTrabajo As String, Palet As String) As Boolean
-                Throw New NotImplementedException()
-            End Function
             Public Function Expedicion(CodPedido As String, LineaPedido As Integer) As DefExpedicion
-                Throw New NotImplementedException()
-            End Function
-            Public Function GrabarRegistroPaletParcialCYE(Palet As String, LineaProduccion As String, Fecha As Date, Exp As DefExpedicion, Art As DefArticulo, n As Integer,
-                                                          Cajas As Integer, Unidades As Integer, OrdenProd As String, OrdenTrabajo As String, Lote As String,
-                                                          Ubicacion As String, b As Boolean) As String
-                Throw New NotImplementedException()
-            End Function
-            Public Function NuevoPaletCYE(LineaProduccion As String, Fecha As Date, Exp As DefExpedicion, Art As DefArticulo, Cajas As Integer, Unidades As Integer,
-                                          OrdenProd As String, OrdenTrabajo As String, Lotes As String(), CajasLote As Integer(), Ubicacion As String, Manual As Boolean,
-                                          NumEnfardado As String, SSCC As String, b As Boolean, n As Integer) As String()
                 Throw New NotImplementedException()
             End Function
             Public Function PreguntarLote(CodArticulo As String, ByRef Lote As String, ByRef FechaEnvasado As Date, FechaProduccion As Date, Optional b As Boolean = False) As Boolean

@@ -256,7 +256,7 @@ Partial Public Class __Core
             ''' <summary>The article whose EAN-13 is Ean ("" when none); Nombre gets its name.</summary>
             Public Function DimeArticuloEan(Ean As String, Optional ByRef Nombre As String = "", Optional Cliente As String = "",
                                             Optional SoloActivos As Boolean = False, Optional Avisar As Boolean = False) As String
-                Dim dr = get_Registro_C("EAN13=" & Db.ToSql(Ean) & If(SoloActivos, " AND FECHA_BLOQUEO IS NULL", ""))
+                Dim dr = get_Registro_C("COD_EAN=" & Db.ToSql(Ean) & If(SoloActivos, " AND FECHA_BLOQUEO IS NULL", ""))
                 If dr Is Nothing Then
                     If Avisar Then MessageBox.Show("No hay ningún artículo con EAN " & Ean, Titulo)
                     Return ""

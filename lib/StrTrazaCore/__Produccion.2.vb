@@ -9,7 +9,7 @@ Partial Public Class __Core
         Partial Public Class __Produccion
 
             ''' <summary>The product lines of the production orders (P_OrdenProdPt), found by OrdenProd,Plantilla,Fase,Linea,Detalle.</summary>
-            Public Class __OrdenProdPt
+            Partial Public Class __OrdenProdPt
                 Inherits __MaestroCore
 
                 ''' <summary>The states of a line, in the order they are reached (a lower one is less advanced).</summary>
@@ -49,18 +49,6 @@ Partial Public Class __Core
                 Public Function CambiarOrden(Codigo As String, Reducir As Boolean, Orden As Integer) As Boolean
                     Throw New NotImplementedException()
                 End Function
-                Public Function ComprobarOrden(OrdenProd As String, OrdenTrabajo As String) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-                Public Function DimePedidoOT_Activa(OrdenProd As String, OrdenTrabajo As String, LineaProduccion As String, CodArticulo As String, ByRef LineaPedido As Integer,
-                                                    ByRef Nombre As String, ByRef Nombre2 As String, ByRef Calle As String, ByRef Orden As Integer) As String
-                    Throw New NotImplementedException()
-                End Function
-                Public Function DimePedidoOT_Siguiente(OrdenProd As String, OrdenTrabajo As String, Orden As Integer, Anterior As Boolean, LineaProduccion As String,
-                                                       ByRef CodPedido As String, ByRef LineaPedido As Integer, ByRef Nombre As String, ByRef Nombre2 As String,
-                                                       ByRef Calle As String, ByRef OrdenNuevo As Integer, VerFinalizados As Boolean) As String
-                    Throw New NotImplementedException()
-                End Function
                 Public Function Dividir_PT(Codigo As String) As String
                     Throw New NotImplementedException()
                 End Function
@@ -81,7 +69,7 @@ Partial Public Class __Core
             End Class
 
             ''' <summary>The lots (P_Lotes), the lot labels queued to the labellers, and the rules that change a line's lot.</summary>
-            Public Class __Lotes
+            Partial Public Class __Lotes
                 Inherits __MaestroCore
 
                 Public Sub New(Core As __Core)
@@ -106,9 +94,6 @@ Partial Public Class __Core
                 End Function
 
                 ''' <summary>The traceability data of the lot with this number.</summary>
-                Public Function DimeDatosTrazabilidad(Lote As String) As DatosTrazabilidad
-                    Throw New NotImplementedException()
-                End Function
 
                 Public Function DimeLoteLinea(LoteOrigen As String, LineaProduccion As String, Optional ByRef Fila As DataRow = Nothing) As String
                     Throw New NotImplementedException()
@@ -119,27 +104,18 @@ Partial Public Class __Core
                     Throw New NotImplementedException()
                 End Function
 
-                Public Class __LotesEncolados
+                Partial Public Class __LotesEncolados
                     Inherits __MaestroCore
 
                     Public Sub New(Core As __Core)
-                        MyBase.New(Core, "P_LotesEncolados", "LE", "IdEncolado", "Lote", "Lotes encolados", True, "IdEncolado")
+                        MyBase.New(Core, "P_LotesEncolados", "LE", "IdEncolado", "Nombre", "Lotes encolados", True, "IdEncolado")
                     End Sub
 
                     Public Function DimeValor(IdEncolado As Object, Campo As String) As Object
                         Return ValorCampo(IdEncolado, Campo)
                     End Function
                     Public Function DimeIdEncolado(Lote As String) As Integer
-                        Return DataRow_.GetValue_int(Db.GetQueryValueWithParameters("SELECT MAX(IdEncolado) FROM P_LotesEncolados WHERE Lote=@p0", Lote))
-                    End Function
-                    Public Function DimeCodTipoTercero(IdEncolado As Object) As String
-                        Throw New NotImplementedException()
-                    End Function
-                    Public Function EncolarLote(LineaPlan As String, LineaReal As String, Testigo As String, CodPedido As String, CodArticulo As String) As Integer
-                        Throw New NotImplementedException()
-                    End Function
-                    Public Function ImprimirEncolado(IdEncolado As Integer, Optional SoloLeidos As Boolean = False) As Boolean
-                        Throw New NotImplementedException()
+                        Return DataRow_.GetValue_int(Db.GetQueryValueWithParameters("SELECT MAX(IdEncolado) FROM P_LotesEncolados WHERE Nombre=@p0", Lote))
                     End Function
                 End Class
 
@@ -166,7 +142,7 @@ Partial Public Class __Core
             End Class
 
             ''' <summary>The pallets the robot palletiser makes (P_PaletsAut) and their lines.</summary>
-            Public Class __PaletsAut
+            Partial Public Class __PaletsAut
                 Inherits __MaestroCore
 
                 Public Enum EstadosPalet
@@ -212,43 +188,6 @@ Partial Public Class __Core
                 End Function
                 Public Function CambiarEstadoPalet(IdPalet As Integer, Estado As EstadosPalet) As Boolean
                     Return Actualizar(IdPalet, {"Estado"}, {Estado.ToString()})
-                End Function
-                Public Function CambiarLineaProduccion(Palets As DataTable, LineaProduccion As String) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-                Public Function CambiarLineaProduccion(IdPalet As Integer, LineaProduccion As String) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-                Public Function CajasLeidas(OrdenProd As String, OrdenTrabajo As String, LineaProduccion As String, CodArticulo As String, ByRef Total As Integer, Optional n As Integer = 0) As Integer
-                    Throw New NotImplementedException()
-                End Function
-                Public Function DimePalet(OrdenProd As String, CodArticulo As String, LineaProduccion As String, Lineas As String, SoloPendientes As Boolean) As DataRow
-                    Throw New NotImplementedException()
-                End Function
-                Public Function DimePareja(IdPalet As Integer) As Integer
-                    Throw New NotImplementedException()
-                End Function
-                Public Function IncrementarPalet(IdPalet As Integer, Datamatrix As String, IdCaja1 As String, IdCaja2 As String, IdCaja3 As String, Nombre As String,
-                                                 ByRef Aviso As String, ByRef Errores As String) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-                Public Function FinalizarLecturasPalet(IdPalet As Integer, Etiquetar As Boolean, Cajas As Integer, Unidades As Integer, Fecha As Date, Lote As String, Log As Object) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-                Public Function FinalizarLecturasPaletIniciado(IdPalet As Integer, ByRef Cancelado As Boolean, ByRef Cajas As Integer) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-                Public Function FinalizarOT(IdPalet As Integer) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-                Public Function GenerarPaletGemelo(IdPalet As Integer, Cajas As Integer, b As Boolean, ByRef IdNuevo As Integer) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-                Public Function GenerarPalets(Modo As ProcedimientoGeneracionPalets, OrdenProd As String, OrdenTrabajo As String, Lineas As String, MinimoTorres As Integer, MinimoCajas As Integer) As Integer
-                    Throw New NotImplementedException()
-                End Function
-                Public Function WinClonar_(IdPalet As Integer) As IRow
-                    Throw New NotImplementedException()
                 End Function
             End Class
 
@@ -335,28 +274,18 @@ Partial Public Class __Core
             End Class
 
             ''' <summary>Reads GS1-128 codes (the boxes' labels).</summary>
-            Public Class __Ean128
+            Partial Public Class __Ean128
                 Private ReadOnly _core As __Core
                 Public Sub New(Core As __Core)
                     _core = Core
                 End Sub
-                Public Function DimeDatos(Codigo As String, s1 As String, s2 As String, ByRef Articulo As String, ByRef Lote As String, s3 As String, s4 As String, s5 As String,
-                                          d1 As Decimal, d2 As Double, ParamArray Resto As Object()) As Boolean
-                    Throw New NotImplementedException()
-                End Function
             End Class
 
-            Public Class __EncajadoIdCaja
+            Partial Public Class __EncajadoIdCaja
                 Private ReadOnly _core As __Core
                 Public Sub New(Core As __Core)
                     _core = Core
                 End Sub
-                Public Function DimeEncolado(Codigo1 As String, Codigo2 As String, Codigo3 As String) As Integer
-                    Throw New NotImplementedException()
-                End Function
-                Public Function RegistrarEnvioAsync(IdCaja As String) As Threading.Tasks.Task
-                    Throw New NotImplementedException()
-                End Function
             End Class
 
             Public Class __InventarioCajas

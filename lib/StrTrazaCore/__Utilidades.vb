@@ -62,9 +62,32 @@ Partial Public Class __Core
             Return True
         End Function
 
+        ''' <summary>
+        ''' Asks for the code of a box of the article (its GS1 DataMatrix, or GS1 Digital Link) and checks it is of that article:
+        ''' Lote and FechaCaducidad get the box's lot and expiry date. False when cancelled, of another article or without a lot.
+        ''' </summary>
         Public Function ComprobarDatamatrix(CodArticulo As String, Fecha As Date, s1 As String, ByRef Lote As String, s2 As String, Fecha2 As Date, ByRef FechaCaducidad As Date,
                                             Cliente As String, Centro As String) As Boolean
-            Throw New NotImplementedException()
+            Dim codigo = ""
+            If Not SW.Util.StrInputBox("Datamatrix de una caja del artículo " & CodArticulo, codigo) Then Return False
+            Dim gtin = "", caducidad = ""
+            If codigo.Trim().ToUpper().StartsWith("HTTP") Then
+                Dim q As New VALRITO.Tools.__GS1DigitalLink(codigo)
+                gtin = q.Ean13 : Lote = q.Lote : caducidad = q.FechaCaducidad
+            Else
+                Dim ai = __Empresa.__Produccion.__Ean128.Leer(codigo)
+                gtin = If(ai.ContainsKey("01"), ai("01"), If(ai.ContainsKey("02"), ai("02"), ""))
+                Lote = If(ai.ContainsKey("10"), ai("10"), "")
+                caducidad = If(ai.ContainsKey("17"), ai("17"), "")
+            End If
+            Dim f As Date
+            If Date.TryParseExact(caducidad, "yyMMdd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, f) Then FechaCaducidad = f
+            Dim articulo = _core.Empresa.Produccion.Ean128.DimeArticuloGtin(gtin)
+            If articulo <> CodArticulo Then
+                W_Ko("El datamatrix es del artículo " & articulo & ", no del " & CodArticulo, 0, False)
+                Return False
+            End If
+            Return Lote <> ""
         End Function
 
         Public Function ProcesarDatamatrix(Codigo As String, ByRef Articulo As String, ByRef Lote As String, ByRef Fecha As Date, ByRef Cantidad As Decimal,
