@@ -929,7 +929,8 @@ INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('PlcCajasPuntoID'
 INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('PaletAutIniEncajado', '1')
 UPDATE P_LineasProduccion SET LineaRobotPaletizado=1 WHERE LineaProduccion='C21'
 UPDATE P_Maquinas SET ArchivoDatos='.data/quatavan/bizerba' WHERE Maquina='ET21'
-UPDATE P_LotesEncolados SET Nombre='L21001', FechaEnvio=GETDATE() WHERE Encolado='E21001'
+UPDATE P_Lotes SET Testigo='TL21001' WHERE Lote='L21001'
+UPDATE P_LotesEncolados SET Nombre='L21001', FechaEnvio=GETDATE(), FechaCrea=GETDATE() WHERE Encolado='E21001'
 INSERT INTO P_EncajadoIdCaja (IdCaja, IdEncolado, FechaEncajado) VALUES ('72100001', 1, GETDATE())
 INSERT INTO P_EncajadoIdCaja (IdCaja, IdEncolado, FechaEncajado) VALUES ('72100002', 1, GETDATE())
 INSERT INTO TB_TARIFAS_CLIENTE (TipoCliente, Cliente, Tarifa) VALUES ('C', '00909', 'NORTE')

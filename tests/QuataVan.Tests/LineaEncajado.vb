@@ -1,0 +1,192 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Text.RegularExpressions
+Imports System.Threading
+Imports DevExpress.XtraEditors
+
+''' <summary>
+''' A packing line on stand-ins for the tests of its windows: the S7 PLC stand-in (the robot palletiser's block DB101,
+''' the towers' reader's DB102) and the label printer stand-in on free ports, named in the program's setup file and in
+''' line 21's labeller (P_Maquinas), whose Bizerba folder is a folder of the test's; the windows run in Spanish, as at
+''' the plant. Helpers to write the PLC's block as the PLC does, and to answer the windows that show one after another.
+''' </summary>
+Public Class LineaEncajado
+    Implements IDisposable
+
+    Public Const DB_ROBOT = 101, DB_CAJAS = 102
+    Public ReadOnly PuertoPlc As Integer = PuertoLibre()
+    Public ReadOnly Etiquetas As String = Path.Combine(Path.GetTempPath(), "qv-etiquetas-" & Guid.NewGuid().ToString("N"))
+    Public ReadOnly Bizerba As String = Path.Combine(Path.GetTempPath(), "qv-bizerba-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _procesos As New List(Of Process)
+    Private ReadOnly _cultura As Globalization.CultureInfo
+    Private _dc As libnodave.daveConnection
+
+    Public Sub New()
+        Dim puertoEtiquetas = PuertoLibre()
+        _procesos.Add(Iniciar("S7Plc", "--port " & PuertoPlc))
+        _procesos.Add(Iniciar("LabelPrinter", "--port " & puertoEtiquetas & " --dir """ & Etiquetas & """"))
+        Esperar(PuertoPlc) : Esperar(puertoEtiquetas)
+        Dim yml = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StrTraza.yml")
+        File.WriteAllLines(yml, File.ReadAllLines(yml).Where(Function(l) Not l.StartsWith("PlcPaletizador1:") AndAlso Not l.StartsWith("PlcCajasS7:")).
+                           Concat({$"PlcPaletizador1: 127.0.0.1:{PuertoPlc},0,2,{DB_ROBOT}", $"PlcCajasS7: 127.0.0.1:{PuertoPlc},0,2,{DB_CAJAS}"}))
+        Assert.NotNull(Principal)
+        QV.Core.Db.ExecuteWithParameters("UPDATE P_Maquinas SET IP=@p0, ArchivoDatos=@p1 WHERE Maquina='ET21'", "127.0.0.1:" & puertoEtiquetas, Bizerba)
+        _cultura = Run(Function() Thread.CurrentThread.CurrentCulture)
+        Run(Sub() Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES"))
+        Dim fds As libnodave.daveOSserialType
+        fds.rfd = libnodave.openSocket(PuertoPlc, "127.0.0.1")
+        fds.wfd = fds.rfd
+        _dc = New libnodave.daveConnection(New libnodave.daveInterface(fds, "test", 0, libnodave.daveProtoISOTCP, libnodave.daveSpeed187k), 0, 0, 2)
+        Assert.Equal(0, _dc.connectPLC())
+    End Sub
+
+    Public Shared Function PuertoLibre() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        Dim p = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+        Return p
+    End Function
+
+    Private Shared Function Iniciar(Nombre As String, Argumentos As String) As Process
+        Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While Not Directory.Exists(Path.Combine(d.FullName, "stubs", Nombre))
+            d = d.Parent
+        End While
+        Dim dll = New DirectoryInfo(Path.Combine(d.FullName, "stubs", Nombre, "bin")).GetFiles(Nombre & ".dll", SearchOption.AllDirectories).
+            OrderByDescending(Function(f) f.LastWriteTimeUtc).First()
+        Return Process.Start(New ProcessStartInfo("dotnet", """" & dll.FullName & """ " & Argumentos) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+    End Function
+
+    Private Shared Sub Esperar(Puerto As Integer)
+        For i = 1 To 150
+            Try
+                Using c As New TcpClient()
+                    c.Connect(IPAddress.Loopback, Puerto)
+                    Return
+                End Using
+            Catch ex As SocketException
+                Thread.Sleep(200)
+            End Try
+        Next
+        Throw New TimeoutException("stand-in not listening on port " & Puerto)
+    End Sub
+
+    ' The PLC's block as the PLC sees it: INT high byte first, CHAR[n] padded with NUL.
+    Public Sub EscribirInt(DB As Integer, Desde As Integer, Valor As Integer)
+        Assert.Equal(0, _dc.writeBytes(libnodave.daveDB, DB, Desde, 2, {CByte((Valor >> 8) And 255), CByte(Valor And 255)}))
+    End Sub
+
+    Public Sub EscribirTexto(DB As Integer, Desde As Integer, Largo As Integer, Texto As String)
+        Dim b(Largo - 1) As Byte
+        Text.Encoding.ASCII.GetBytes(Texto).CopyTo(b, 0)
+        Assert.Equal(0, _dc.writeManyBytes(libnodave.daveDB, DB, Desde, Largo, b))
+    End Sub
+
+    Public Function LeerInt(DB As Integer, Desde As Integer) As Integer
+        Dim b(1) As Byte
+        Assert.Equal(0, _dc.readBytes(libnodave.daveDB, DB, Desde, 2, b))
+        Return b(0) * 256 + b(1)
+    End Function
+
+    Public Function LeerTexto(DB As Integer, Desde As Integer, Largo As Integer) As String
+        Dim b(Largo - 1) As Byte
+        Assert.Equal(0, _dc.readManyBytes(libnodave.daveDB, DB, Desde, Largo, b))
+        Return Text.Encoding.ASCII.GetString(b).TrimEnd(ChrW(0))
+    End Function
+
+    ''' <summary>The labels printed (files of the printer stand-in), oldest first.</summary>
+    Public Function EtiquetasImpresas() As String()
+        Return Directory.GetFiles(Etiquetas, "label-*.prn").OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)).ToArray()
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Run(Sub() Thread.CurrentThread.CurrentCulture = _cultura)
+        For Each p In _procesos
+            Try
+                p.Kill()
+            Catch ex As InvalidOperationException
+            End Try
+        Next
+    End Sub
+
+    ''' <summary>Runs a on the UI thread without waiting (it may open a modal window).</summary>
+    Public Shared Sub Lanzar(a As Action)
+        Principal.BeginInvoke(a)
+    End Sub
+
+    ''' <summary>Waits from the test's thread until cond (run on the UI thread) holds.</summary>
+    Public Shared Sub Esperar(cond As Func(Of Boolean), Optional ms As Integer = 15000)
+        Dim fin = Date.Now.AddMilliseconds(ms)
+        While Not Run(cond)
+            If Date.Now > fin Then Throw New TimeoutException("la condición no se cumplió")
+            Thread.Sleep(50)
+        End While
+    End Sub
+
+    ''' <summary>The open window of type T (the last one).</summary>
+    Public Shared Function Ventana(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().LastOrDefault(Function(f) f.Visible)
+    End Function
+
+    ''' <summary>
+    ''' Answers the modal windows that show from now on, each with the next of the actions, in order (call it on the UI thread,
+    ''' before what opens them).
+    ''' </summary>
+    Public Shared Sub Contestar(ParamArray acciones As Action(Of Form)())
+        Dim conocidas = Application.OpenForms.Cast(Of Form)().ToList()
+        Dim cola As New Queue(Of Action(Of Form))(acciones)
+        Dim reloj As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler reloj.Tick, Sub()
+                                   If cola.Count = 0 Then reloj.Stop() : Return
+                                   Dim f = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso Not conocidas.Contains(x))
+                                   If f Is Nothing Then Return
+                                   conocidas.Add(f)
+                                   cola.Dequeue()(f)
+                               End Sub
+        reloj.Start()
+    End Sub
+
+    ''' <summary>The text of a message box, or the question of an input box.</summary>
+    Public Shared Function Texto(f As Form) As String
+        If f.GetType().Name = "MessageBoxForm" Then Return Obtener(Of String)(f, "msgbox_text")
+        Return String.Join(" ", f.Controls.OfType(Of Label)().Select(Function(l) l.Text))
+    End Function
+
+    ''' <summary>The button of result r of a message box (Visto gets its text).</summary>
+    Public Shared Function Boton(r As DialogResult, Optional visto As List(Of String) = Nothing) As Action(Of Form)
+        Return Sub(f)
+                   visto?.Add(Texto(f))
+                   f.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = r OrElse b.Text.Replace("&", "") = r.ToString()).PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Types the answer into an input box (SW.Util.StrInputBox) and accepts it; "{n}" is the number its question asks for.</summary>
+    Public Shared Function Escribir(valor As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim pregunta = Texto(f)
+                   f.Controls.Find("TValor", True).OfType(Of TextBox)().First().Text = valor.Replace("{n}", Regex.Match(pregunta, "nº (\d+)").Groups(1).Value)
+                   f.Controls.Find("BAceptar", True).OfType(Of Control)().OfType(Of IButtonControl)().First().PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Chooses the row whose column holds valor in the list of a selection window and accepts it.</summary>
+    Public Shared Function Elegir(columna As String, valor As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim g = f.Controls.Find("GridSeleccion", True).Concat(f.Controls.Find("GridLista", True)).First()
+                   If TypeOf g Is DataGridView Then
+                       Dim d = CType(g, DataGridView)
+                       d.CurrentCell = d.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(columna).Value.ToString() = valor).Cells(0)
+                       GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                           Invoke(d, {New DataGridViewCellEventArgs(0, d.CurrentCell.RowIndex)})
+                       Return
+                   End If
+                   Dim v = CType(CType(g, DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+                   v.FocusedRowHandle = Enumerable.Range(0, v.RowCount).First(Function(i) v.GetDataRow(i)(columna).ToString() = valor)
+                   v.SelectRow(v.FocusedRowHandle)
+                   f.Controls.Find("BAceptar", True).OfType(Of SimpleButton)().First().PerformClick()
+               End Sub
+    End Function
+
+End Class
