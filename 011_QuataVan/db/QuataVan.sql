@@ -930,6 +930,8 @@ INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('PaletAutIniEncaj
 UPDATE P_LineasProduccion SET LineaRobotPaletizado=1 WHERE LineaProduccion='C21'
 UPDATE P_Maquinas SET ArchivoDatos='.data/quatavan/bizerba' WHERE Maquina='ET21'
 UPDATE P_Lotes SET Testigo='TL21001' WHERE Lote='L21001'
+UPDATE ARTICULOS SET COD_EAN='8436020010019' WHERE COD_ARTICULO='1001'
+UPDATE ARTICULOS SET COD_EAN='8436020010026' WHERE COD_ARTICULO='1002'
 UPDATE P_LotesEncolados SET Nombre='L21001', FechaEnvio=GETDATE(), FechaCrea=GETDATE() WHERE Encolado='E21001'
 INSERT INTO P_EncajadoIdCaja (IdCaja, IdEncolado, FechaEncajado) VALUES ('72100001', 1, GETDATE())
 INSERT INTO P_EncajadoIdCaja (IdCaja, IdEncolado, FechaEncajado) VALUES ('72100002', 1, GETDATE())

@@ -33,7 +33,7 @@ Public Class EncajadoTests
     End Function
 
     ''' <summary>Presses the button; its windows are answered in order.</summary>
-    Private Shared Sub Pulsar(f As Form, boton As String, ParamArray respuestas As Action(Of Form)())
+    Private Shared Sub Apretar(f As Form, boton As String, ParamArray respuestas As Action(Of Form)())
         Run(Sub()
                 LineaEncajado.Contestar(respuestas)
                 Obtener(Of SimpleButton)(f, boton).PerformClick()
@@ -44,13 +44,13 @@ Public Class EncajadoTests
     Public Sub PaletManualConSusCajasLoteYEtiqueta()
         Dim f = Abrir(False)
         ' The lot: the witness's lot sent anew to line 21's labeller (after typing the second shown).
-        Pulsar(f, "BBuscarLote", LineaEncajado.Escribir("{n}"), LineaEncajado.Elegir("Lote", "L21001"), LineaEncajado.Boton(DialogResult.OK), LineaEncajado.Boton(DialogResult.OK))
+        Apretar(f, "BBuscarLote", LineaEncajado.Escribir("{n}"), LineaEncajado.Elegir("Lote", "L21001"), LineaEncajado.Boton(DialogResult.OK), LineaEncajado.Boton(DialogResult.OK))
         Assert.Equal("L21001", Texto(f, "TLote"))
         Dim envio = Directory.GetFiles(_l.Bizerba).Select(Function(a) File.ReadAllLines(a)(1)).Last()
         Assert.StartsWith(Texto(f, "LEncoladoStr") & ";", envio)
-        Assert.Contains(";L21001;1001;Lomo fileteado 500 g;8436020010014;" & Format(Date.Today, "dd/MM/yyyy") & ";", envio)
+        Assert.Contains(";L21001;1001;Lomo fileteado 500 g;8436020010019;" & Format(Date.Today, "dd/MM/yyyy") & ";", envio)
         ' F3: a pallet of 10 boxes and 80 units.
-        Pulsar(f, "BFinalizarPale", LineaEncajado.Escribir("10"), LineaEncajado.Escribir("80"))
+        Apretar(f, "BFinalizarPale", LineaEncajado.Escribir("10"), LineaEncajado.Escribir("80"))
         Dim palet = Texto(f, "LPaletStr")
         Dim e = QV.Core.Db.GetDataTableWithParameters("SELECT NUM_BULTOS, CONT_ET, Lote2, COD_UBICACION, OtOrigen, USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET=@p0", palet).Rows.Cast(Of DataRow)().Single()
         Assert.Equal({"10", "80", "L21001", "PT01", "OT-0000001", ""}, e.ItemArray.Select(Function(x) x.ToString()).ToArray())
@@ -62,8 +62,8 @@ Public Class EncajadoTests
     Public Sub PaletDelRobotSeFinalizaCuandoElPlcLoDice()
         _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
         Dim f = Abrir(True)
-        Pulsar(f, "BUltimoEncolado")
-        Pulsar(f, "BFinalizarPale", LineaEncajado.Escribir("12"), LineaEncajado.Escribir("96"))
+        Apretar(f, "BUltimoEncolado")
+        Apretar(f, "BFinalizarPale", LineaEncajado.Escribir("12"), LineaEncajado.Escribir("96"))
         ' Queued to the robot: order 1, the pallet's code, its boxes, the robot's box number, article and lot.
         Dim palet = _l.LeerTexto(LineaEncajado.DB_ROBOT, 162, 20)
         Assert.Equal(palet, Texto(f, "LPaletStr"))
@@ -94,7 +94,7 @@ Public Class EncajadoTests
         _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
         Dim f = Abrir(True)
         ' A GS1-128 code as the camera reads it: symbology mark, GTIN of the unit, lot, GS, line of the labeller.
-        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 56, 100, "]C10108436020010014" & "10L21001" & ChrW(29) & "91C21")
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 56, 100, "]C10108436020010019" & "10L21001" & ChrW(29) & "91C21")
         _l.EscribirInt(LineaEncajado.DB_ROBOT, 54, 0)
         _l.EscribirInt(LineaEncajado.DB_ROBOT, 52, 1)
         LineaEncajado.Esperar(Function() Obtener(Of ListBoxControl)(f, "ListLotesPalet").Items.Count > 0)
@@ -142,12 +142,12 @@ Public Class EncajadoTests
     <Fact>
     Public Sub CodigoGs1SeLeeIgualConParentesisQueEnBruto()
         Dim ean = QV.Core.Empresa.Produccion.Ean128
-        Dim crudo = __Core.__Empresa.__Produccion.__Ean128.Leer("]d2" & "0118436020010011" & "17261231" & "10L21001" & ChrW(29) & "3103000500" & "91C22")
-        Assert.Equal(crudo, __Core.__Empresa.__Produccion.__Ean128.Leer("(01)18436020010011(17)261231(10)L21001(3103)000500(91)C22"))
+        Dim crudo = __Core.__Empresa.__Produccion.__Ean128.Leer("]d2" & "0118436020010016" & "17261231" & "10L21001" & ChrW(29) & "3103000500" & "91C22")
+        Assert.Equal(crudo, __Core.__Empresa.__Produccion.__Ean128.Leer("(01)18436020010016(17)261231(10)L21001(3103)000500(91)C22"))
         Assert.Equal("L21001", crudo("10"))
         ' The box's GTIN (indicator 1) is the article of the unit's EAN-13.
         Dim articulo = "", lote = "", errores = "", linea = ""
-        Assert.True(ean.DimeDatos("(01)18436020010011(10)L21001(91)C22", "", "", articulo, lote, errores, "", "", 0D, 0.0, "", "", "", "", "", "", "", "", "", "", "", linea, "", ""))
+        Assert.True(ean.DimeDatos("(01)18436020010016(10)L21001(91)C22", "", "", articulo, lote, errores, "", "", 0D, 0.0, "", "", "", "", "", "", "", "", "", "", "", linea, "", ""))
         Assert.Equal({"1001", "L21001", "C22"}, {articulo, lote, linea})
         Assert.False(ean.DimeDatos("(10)L21001", "", "", articulo, lote, errores, "", "", 0D, 0.0, "", "", "", "", "", "", "", "", "", "", "", linea, "", ""))
         Assert.Contains("GTIN", errores)

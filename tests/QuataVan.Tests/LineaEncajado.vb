@@ -27,10 +27,10 @@ Public Class LineaEncajado
         _procesos.Add(Iniciar("S7Plc", "--port " & PuertoPlc))
         _procesos.Add(Iniciar("LabelPrinter", "--port " & puertoEtiquetas & " --dir """ & Etiquetas & """"))
         Esperar(PuertoPlc) : Esperar(puertoEtiquetas)
+        Assert.NotNull(Principal)
         Dim yml = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StrTraza.yml")
         File.WriteAllLines(yml, File.ReadAllLines(yml).Where(Function(l) Not l.StartsWith("PlcPaletizador1:") AndAlso Not l.StartsWith("PlcCajasS7:")).
                            Concat({$"PlcPaletizador1: 127.0.0.1:{PuertoPlc},0,2,{DB_ROBOT}", $"PlcCajasS7: 127.0.0.1:{PuertoPlc},0,2,{DB_CAJAS}"}))
-        Assert.NotNull(Principal)
         QV.Core.Db.ExecuteWithParameters("UPDATE P_Maquinas SET IP=@p0, ArchivoDatos=@p1 WHERE Maquina='ET21'", "127.0.0.1:" & puertoEtiquetas, Bizerba)
         _cultura = Run(Function() Thread.CurrentThread.CurrentCulture)
         Run(Sub() Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES"))
@@ -120,7 +120,8 @@ Public Class LineaEncajado
     Public Shared Sub Esperar(cond As Func(Of Boolean), Optional ms As Integer = 15000)
         Dim fin = Date.Now.AddMilliseconds(ms)
         While Not Run(cond)
-            If Date.Now > fin Then Throw New TimeoutException("la condición no se cumplió")
+            If Date.Now > fin Then Throw New TimeoutException("la condición no se cumplió; ventanas: " &
+                Run(Function() String.Join(" | ", Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).Select(Function(f) f.Text & ": " & Texto(f)))))
             Thread.Sleep(50)
         End While
     End Sub

@@ -26,17 +26,19 @@ Public Class PaletizadoAutomaticoTests
         _pa = Run(Function() LineaEncajado.Ventana(Of FrmPaletizadoAutomatico)())
     End Sub
 
-    Private Sub Pulsar(f As Form, boton As String, ParamArray respuestas As Action(Of Form)())
+    Private Sub Apretar(f As Form, boton As String, ParamArray respuestas As Action(Of Form)())
         Run(Sub()
                 LineaEncajado.Contestar(respuestas)
                 Obtener(Of SimpleButton)(f, boton).PerformClick()
             End Sub)
     End Sub
 
-    ''' <summary>Generar palets (the second shown typed, Yes), closing the message that says how many; that message.</summary>
+    ''' <summary>All the lines and no work order chosen, then Generar palets (the second shown typed, Yes), closing the message that says how many; that message.</summary>
     Private Function Generar() As String
         Dim visto As New List(Of String)
-        Pulsar(_pa, "BGenerarPalets", LineaEncajado.Escribir("{n}"), LineaEncajado.Boton(DialogResult.Yes), LineaEncajado.Boton(DialogResult.OK, visto))
+        Apretar(_pa, "BTodas")
+        Run(Sub() Obtener(Of ComboBoxEdit)(_pa, "CoOT").EditValue = "")
+        Apretar(_pa, "BGenerarPalets", LineaEncajado.Escribir("{n}"), LineaEncajado.Boton(DialogResult.Yes), LineaEncajado.Boton(DialogResult.OK, visto))
         Return visto.Single()
     End Function
 
@@ -51,20 +53,22 @@ Public Class PaletizadoAutomaticoTests
     <Fact>
     Public Sub PaletsGeneradosDelPlanYUnoAnulado()
         Dim pendiente21 = QV.Core.Db.GetQueryValue_int("SELECT CAST(Cajas-COALESCE(CajasProd,0) AS INT) FROM P_OrdenProdPt WHERE LineaProduccion='C21'")
-        Assert.Equal("2 palets generados", Generar())
+        Dim generados = Generar()
         ' Line 22: 60 boxes, a full pallet of 1002; line 21: what is left of 1001, a peak.
         Dim p = Palets()
         Assert.Equal({"C21 1001 " & pendiente21 & " " & pendiente21 * 8 & " True Pendiente", "C22 1002 60 600 False Pendiente"},
                      p.Select(Function(r) $"{r(1)} {r(2)} {r(3)} {r(4)} {CBool(r(5))} {r(6)}").OrderBy(Function(x) x).ToArray())
+        Assert.Equal("2 palets generados", generados)
+        ' The list by pallet (not grouped), to cancel the peak: Yes, and SI typed.
+        Run(Sub() Obtener(Of CheckEdit)(_pa, "ChAgrupado").Checked = False)
         Dim grid = Obtener(Of GridControl)(_pa, "GridPalets")
         Assert.Equal(2, Run(Function() Filas(grid).Length))
-        ' Cancel the peak: Yes, and SI typed.
         Dim id = p.First(Function(r) r(1).ToString() = "C21")(0)
         Run(Sub()
                 Dim v = CType(grid.MainView, GridView)
                 v.FocusedRowHandle = Enumerable.Range(0, v.RowCount).First(Function(i) v.GetDataRow(i)("IdPalet").Equals(id))
             End Sub)
-        Pulsar(_pa, "BBorrarPalet", LineaEncajado.Boton(DialogResult.Yes), LineaEncajado.Escribir("SI"))
+        Apretar(_pa, "BBorrarPalet", LineaEncajado.Boton(DialogResult.Yes), LineaEncajado.Escribir("SI"))
         Assert.False(IsDBNull(Palets().First(Function(r) r(0).Equals(id))("FechaAnulacion")))
         Assert.Equal({"C22"}, Run(Function() Filas(grid).Select(Function(r) r("LineaProduccion").ToString()).ToArray()))
         Cerrar()
@@ -74,12 +78,12 @@ Public Class PaletizadoAutomaticoTests
     Public Sub LectorDeTorresRegistraLaCajaEnElPaletDeSuArticulo()
         Generar()
         ' Iniciar lecturas: the reader of the towers (PLC of kind S7) and the packing viewers of the lines (two messages).
-        Pulsar(_pa, "BIniciarLecturas", LineaEncajado.Boton(DialogResult.OK), LineaEncajado.Boton(DialogResult.OK))
+        Apretar(_pa, "BIniciarLecturas", LineaEncajado.Boton(DialogResult.OK), LineaEncajado.Boton(DialogResult.OK))
         LineaEncajado.Esperar(Function() LineaEncajado.Ventana(Of FrmPaletizadoAutomaticoVisor)()?.Enabled)
         ' A tower of one box read, its DataMatrix from line 21's labeller.
         _l.EscribirInt(LineaEncajado.DB_CAJAS, 2, 1)
         _l.EscribirTexto(LineaEncajado.DB_CAJAS, 4, 20, "10000001")
-        _l.EscribirTexto(LineaEncajado.DB_CAJAS, 64, 100, "(01)08436020010014(10)L21001(91)C21")
+        _l.EscribirTexto(LineaEncajado.DB_CAJAS, 64, 100, "(01)08436020010019(10)L21001(91)C21")
         _l.EscribirInt(LineaEncajado.DB_CAJAS, 170, 0)
         _l.EscribirInt(LineaEncajado.DB_CAJAS, 0, 1)
         LineaEncajado.Esperar(Function() _l.LeerInt(LineaEncajado.DB_CAJAS, 170) <> 0)
@@ -95,7 +99,7 @@ Public Class PaletizadoAutomaticoTests
     <Fact>
     Public Sub VisorDeEncajadoMuestraLosPaletsPendientesDeLaLinea()
         Generar()
-        Pulsar(_pa, "BIniciarLecturas", LineaEncajado.Boton(DialogResult.OK), LineaEncajado.Boton(DialogResult.OK))
+        Apretar(_pa, "BIniciarLecturas", LineaEncajado.Boton(DialogResult.OK), LineaEncajado.Boton(DialogResult.OK))
         Dim v = Run(Function() Application.OpenForms.OfType(Of FrmPaletizadoAutomaticoVisorEncajado)().Single(Function(f) Obtener(Of Control)(f, "LLinea").Text = "C21"))
         Run(Sub() Obtener(Of ComboBoxEdit)(v, "CoCodArticulo").EditValue = "1001")
         Dim palet = Palets().Single(Function(r) r(1).ToString() = "C21")

@@ -55,7 +55,7 @@ Public Module Ui
         End Using
         File.WriteAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StrTraza.yml"),
             {"Server: " & Direccion, "Database: " & BaseDatos, "User: sa", "Password: sa", "Company: CYE", "CompanyBranch: 01",
-             "WorkStation: PUESTO1", "AppProfile: PRODUCCION", "Proceso: CYE", "LineaProduccion: C21"})
+             "WorkStation: PUESTO1", "AppProfile: PRODUCCION", "Proceso: CYE", "LineaProduccion: C21", "LineasProduccionPosibles: C21;C22"})
     End Sub
 
     ''' <summary>Runs a on the UI thread; its exception is the caller's.</summary>
