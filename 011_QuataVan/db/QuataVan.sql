@@ -416,6 +416,7 @@ CREATE TABLE P_Lotes (
     FechaDes DATETIME,
     LoteDes VARCHAR(15),
     IdOri VARCHAR(20),
+    IdMpCambioLote VARCHAR(20),
     OrdenProd VARCHAR(15),
     OrdenTrabajo VARCHAR(15),
     ZonaProd VARCHAR(15),
@@ -740,7 +741,7 @@ CREATE TABLE TB_TARIFAS_CLIENTE (TipoCliente VARCHAR(5), Cliente VARCHAR(15), Ce
 CREATE TABLE TB_PEDIDOS (
     COD_PEDIDO VARCHAR(20) NOT NULL PRIMARY KEY, TIPO_TERCERO VARCHAR(5), COD_TERCERO VARCHAR(15), NOMBRE_TERCERO VARCHAR(60),
     COD_CENTRO VARCHAR(15), NOMBRE_CENTRO VARCHAR(60), FECHA_PEDIDO DATETIME, FECHA_ENTREGA DATETIME, FECHA_CIERRE DATETIME,
-    COD_RUTA VARCHAR(15), SIGES_CDDELEGA VARCHAR(15), ESTADO VARCHAR(15)
+    COD_RUTA VARCHAR(15), SIGES_CDDELEGA VARCHAR(15), ESTADO VARCHAR(15), FECHA_ANULACION DATETIME, COD_PEDIDO_ORI VARCHAR(20)
 )
 
 CREATE TABLE TB_ELEM_PEDIDO (
@@ -764,7 +765,7 @@ CREATE TABLE ELEM_RECEPCION (
     LIN_PEDIDO INT, COD_CLIENTE VARCHAR(15), COD_UBICACION VARCHAR(15), IdCaja VARCHAR(20), TipoRegistro VARCHAR(20),
     PAIS_ORIGEN VARCHAR(3), PAIS_CRIANZA VARCHAR(3), PAIS_SACRIFICIO VARCHAR(3), PAIS_DESPIECE VARCHAR(3),
     NRS_MATADERO VARCHAR(20), NRS_DESPIECE VARCHAR(20), ObsDesglose VARCHAR(255), PartidaT VARCHAR(20),
-    ESTADO VARCHAR(15), PROVEEDOR VARCHAR(15), Marca VARCHAR(15), CodPedidoCompra VARCHAR(20), FECHACREA DATETIME
+    ESTADO VARCHAR(15), PROVEEDOR VARCHAR(15), Marca VARCHAR(15), CodPedidoCompra VARCHAR(20), FECHACREA DATETIME, DestinoDetalle VARCHAR(60)
 )
 
 CREATE TABLE ELEM_AUX (
@@ -772,16 +773,22 @@ CREATE TABLE ELEM_AUX (
     TARA DECIMAL(12,3), NUM_BULTOS INT, NumCajas INT, NumUnidades INT, Lote2 VARCHAR(20), Lote2Origen VARCHAR(20),
     LoteOrigen VARCHAR(20), FECHA_PROD DATETIME, FECHA_ENTRADA DATETIME, FechaEnvasado DATETIME, DESTINO VARCHAR(20),
     OpOrigen VARCHAR(15), OtOrigen VARCHAR(15), OpDestino VARCHAR(15), OtDestino VARCHAR(15), LineaProduccion VARCHAR(15),
-    USUBLOQUEO VARCHAR(20), TipoRegistro VARCHAR(20), ESTADO VARCHAR(15)
+    USUBLOQUEO VARCHAR(20), TipoRegistro VARCHAR(20), ESTADO VARCHAR(15), Lote2Destino VARCHAR(20), LineaProdDestino VARCHAR(15),
+    CodArticuloFinal VARCHAR(15)
 )
 
-CREATE TABLE MRP_Formulas (Formula VARCHAR(15) NOT NULL, Version INT, TipoFormula VARCHAR(20), Estado VARCHAR(15), CodArticulo VARCHAR(15), FechaDesde DATETIME)
+CREATE TABLE MRP_Formulas (Formula VARCHAR(15) NOT NULL, Version INT, TipoFormula VARCHAR(20), Estado VARCHAR(15), CodArticulo VARCHAR(15), FechaDesde DATETIME, Cantidad DECIMAL(12,4))
 CREATE TABLE MRP_FormulasLin (Formula VARCHAR(15) NOT NULL, Version INT, TipoFormula VARCHAR(20), TipoLinea VARCHAR(10), CodArticulo VARCHAR(15), Cantidad_OUT DECIMAL(12,4))
-CREATE TABLE Personal (CODIGO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60), CH_DESHUESADOR BIT)
+CREATE TABLE Personal (COD_Personal VARCHAR(15) NOT NULL PRIMARY KEY, Nombre VARCHAR(60), CH_DESHUESADOR BIT, FechaAnulacion DATETIME)
 CREATE TABLE MV_PartidasLin (Id INT NOT NULL, Linea INT NOT NULL, NumeroPelo VARCHAR(20), FECHA_SACRIFICIO DATETIME, FechaMatanza DATETIME)
 CREATE TABLE MV_PartidasLinPlan (Id INT NOT NULL, Linea INT NOT NULL, OrdenProd VARCHAR(15) NOT NULL)
 CREATE TABLE MV_Razas (Raza VARCHAR(15) NOT NULL PRIMARY KEY, Descripcion VARCHAR(60))
 CREATE TABLE UT_GruposLin (TipoGrupo VARCHAR(15), Grupo VARCHAR(15), Codigo VARCHAR(15))
+-- Labels in the printers' language ({COLUMN}: a value of the data printed), blocked lots, and the restrictions (SQL on the
+-- element, {Key}: a value given) on what enters a process.
+CREATE TABLE P_Etiquetas (Etiqueta VARCHAR(20) NOT NULL PRIMARY KEY, Nombre VARCHAR(60), Plantilla TEXT)
+CREATE TABLE LotesBloqueados (Lote VARCHAR(20) NOT NULL, CodArticulo VARCHAR(15), Motivo VARCHAR(255), UsuBloqueo VARCHAR(20), FechaBloqueo DATETIME)
+CREATE TABLE P_Restricciones (Tipo VARCHAR(15) NOT NULL, Nombre VARCHAR(60), Condicion TEXT)
 
 -- The workstation's configuration, the audit log, code equivalences, counters and the users of the application.
 CREATE TABLE ParametrosConfiguracion (Parametro VARCHAR(60) NOT NULL PRIMARY KEY, Valor VARCHAR(255), Observaciones TEXT)
@@ -917,3 +924,49 @@ INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_B
                             DESTINO, OpDestino, OtDestino, LineaProdDestino, COD_UBICACION, TipoRegistro, ESTADO)
     VALUES ('0000000000002', '384360200000000025', '9001', 620, 20, 1, 1, 100, 1, 'LM0101', GETDATE() - 2, GETDATE(),
             'Transformacion', 'OPC-0000001', 'OT-0000001', 'C21', 'MP01', 'MateriaPrima', 'Correcto')
+
+-- Transformation entry and pallet weighing: the staff who lead the lines, raw material in the store (one pallet of one
+-- element, one of two, one of a blocked lot), the formulas and the restriction of what may enter, the criterion that
+-- changes a line's lot, a waste article, the labels and the counters of IDs and SSCCs past the seed's.
+INSERT INTO Personal (COD_Personal, Nombre, CH_DESHUESADOR) VALUES ('M01', 'Ana Ruiz', 1)
+INSERT INTO Personal (COD_Personal, Nombre, CH_DESHUESADOR) VALUES ('M02', 'Luis Gil', 1)
+UPDATE ARTICULOS SET TipoEscPT='PRINCIPAL', Dias_Caducidad_Fresco=12 WHERE COD_ARTICULO IN ('1001', '1002')
+INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, UDS_CAJA, PESO_MEDIO, TipoEscPT) VALUES ('9901', 'Recortes de lomo (merma)', 'LOMO', 'MP', 'LOMO', 1, 1, 'MERMA')
+INSERT INTO TB_ART_TIPOS_ESCANDALLO (TipoEsc, Principal) VALUES ('PRINCIPAL', 1)
+INSERT INTO TB_ART_TIPOS_ESCANDALLO (TipoEsc, Principal) VALUES ('MERMA', 0)
+UPDATE P_Lotes SET LoteDes='LD0101' WHERE Lote='L21001'
+UPDATE TB_PEDIDOS SET SIGES_CDDELEGA='01'
+UPDATE ELEM_RECEPCION SET CodArticuloFinal='1001', Lote2Destino='L21001' WHERE ID='0000000000002'
+INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, NumCajas, NumUnidades, NumPalets, Lote2Origen, FECHA_PROD, FECHA_CAD, FECHA_MATANZA,
+                            PAIS_ORIGEN, PAIS_CRIANZA, PAIS_SACRIFICIO, PAIS_DESPIECE, NRS_MATADERO, NRS_DESPIECE, DESTINO, COD_UBICACION, TipoRegistro, ESTADO, FECHACREA)
+    VALUES ('0000000000003', '384360200000000035', '9001', 25.4, 1.2, 1, 1, 1, 0, 'LD0101', GETDATE() - 1, GETDATE() + 6, GETDATE() - 3,
+            'ES', 'ES', 'ES', 'ES', '10.20735/V', '10.20735/V', 'Almacen', 'MP01', 'MateriaPrima', 'Correcto', GETDATE() - 1)
+INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, NumCajas, NumUnidades, NumPalets, Lote2Origen, FECHA_PROD, FECHA_CAD, FECHA_MATANZA,
+                            PAIS_ORIGEN, PAIS_CRIANZA, PAIS_SACRIFICIO, PAIS_DESPIECE, NRS_MATADERO, NRS_DESPIECE, DESTINO, COD_UBICACION, TipoRegistro, ESTADO, FECHACREA)
+    VALUES ('0000000000004', '384360200000000042', '9001', 24.8, 1.2, 1, 1, 1, 0, 'LD0102', GETDATE() - 1, GETDATE() + 6, GETDATE() - 3,
+            'ES', 'ES', 'ES', 'ES', '10.20735/V', '10.20735/V', 'Almacen', 'MP01', 'MateriaPrima', 'Correcto', GETDATE() - 1)
+INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, NumCajas, NumUnidades, NumPalets, Lote2Origen, FECHA_PROD, FECHA_CAD, FECHA_MATANZA,
+                            PAIS_ORIGEN, PAIS_CRIANZA, PAIS_SACRIFICIO, PAIS_DESPIECE, NRS_MATADERO, NRS_DESPIECE, DESTINO, COD_UBICACION, TipoRegistro, ESTADO, FECHACREA)
+    VALUES ('0000000000005', '384360200000000042', '9001', 26.1, 1.2, 1, 1, 1, 0, 'LD0102', GETDATE() - 1, GETDATE() + 6, GETDATE() - 3,
+            'ES', 'ES', 'ES', 'ES', '10.20735/V', '10.20735/V', 'Almacen', 'MP01', 'MateriaPrima', 'Correcto', GETDATE() - 1)
+INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, NumCajas, NumUnidades, NumPalets, Lote2Origen, FECHA_PROD, FECHA_CAD, FECHA_MATANZA,
+                            PAIS_ORIGEN, PAIS_CRIANZA, PAIS_SACRIFICIO, PAIS_DESPIECE, NRS_MATADERO, NRS_DESPIECE, DESTINO, COD_UBICACION, TipoRegistro, ESTADO, FECHACREA)
+    VALUES ('0000000000006', '384360200000000059', '9001', 25.0, 1.2, 1, 1, 1, 0, 'LD0666', GETDATE() - 1, GETDATE() + 6, GETDATE() - 3,
+            'ES', 'ES', 'ES', 'ES', '10.20735/V', '10.20735/V', 'Almacen', 'MP01', 'MateriaPrima', 'Correcto', GETDATE() - 1)
+INSERT INTO LotesBloqueados (Lote, Motivo, UsuBloqueo, FechaBloqueo) VALUES ('LD0666', 'Pendiente de análisis', 'CALIDAD', GETDATE() - 1)
+INSERT INTO MRP_Formulas (Formula, Version, TipoFormula, Estado, CodArticulo, Cantidad) VALUES ('1001', 1, 'CORTE\ENVASA', 'Activa', '1001', 100)
+INSERT INTO MRP_FormulasLin (Formula, Version, TipoFormula, TipoLinea, CodArticulo, Cantidad_OUT) VALUES ('1001', 1, 'CORTE\ENVASA', 'IN', '9001', 0)
+INSERT INTO MRP_FormulasLin (Formula, Version, TipoFormula, TipoLinea, CodArticulo, Cantidad_OUT) VALUES ('1001', 1, 'CORTE\ENVASA', 'OUT', '1001', 85)
+INSERT INTO MRP_Formulas (Formula, Version, TipoFormula, Estado, CodArticulo, Cantidad) VALUES ('1002', 1, 'CORTE\ENVASA', 'Activa', '1002', 100)
+INSERT INTO MRP_FormulasLin (Formula, Version, TipoFormula, TipoLinea, CodArticulo, Cantidad_OUT) VALUES ('1002', 1, 'CORTE\ENVASA', 'IN', '9001', 0)
+INSERT INTO MRP_FormulasLin (Formula, Version, TipoFormula, TipoLinea, CodArticulo, Cantidad_OUT) VALUES ('1002', 1, 'CORTE\ENVASA', 'OUT', '1002', 80)
+INSERT INTO P_Restricciones (Tipo, Nombre, Condicion) VALUES ('CYE_ET', 'La fórmula de la PLU lleva la materia prima',
+    'EXISTS (SELECT 1 FROM MRP_Formulas F JOIN MRP_FormulasLin L ON L.Formula=F.Formula AND L.Version=F.Version WHERE F.CodArticulo={PLU} AND L.TipoLinea=''IN'' AND L.CodArticulo={CodArticuloMP})')
+INSERT INTO P_LotesCriterios (Criterio, Nombre, CamposIguales, CondicionCambiarLote)
+    VALUES ('DESPIECE', 'Mismo despiece y orígenes', 'LoteDes,PaisOri,PaisCri,PaisMat', 'CAST(Fecha AS DATE)<CAST(GETDATE() AS DATE)')
+INSERT INTO P_Etiquetas (Etiqueta, Nombre, Plantilla) VALUES ('ZEBRA', 'Palet (Zebra)',
+    '^XA^CI28^CF0,40^FO30,30^FD{NombreArticulo}^FS^CF0,28^FO30,85^FDArt: {COD_ARTICULO}  Lote: {Lote2}^FS^FO30,120^FDCajas: {NumCajas}  Uds: {NumUnidades}^FS^FO30,155^FDNeto: {PesoNeto} kg  Bruto: {PESO_BRUTO} kg^FS^FO30,190^FDEnvasado: {FechaEnvasado}  Cad: {FECHA_CAD}^FS^FO30,225^FDPedido: {COD_PEDIDO_VENTA}  Cliente: {COD_CLIENTE}^FS^FO30,270^BY3^BCN,110,Y,N,N^FD>;>800{COD_PALET}^FS^XZ')
+INSERT INTO P_Etiquetas (Etiqueta, Nombre, Plantilla) VALUES ('Elemento', 'Elemento (Zebra)',
+    '^XA^CI28^CF0,36^FO30,30^FD{NombreArticulo}^FS^CF0,26^FO30,80^FDID: {ID}  Lote: {Lote2Origen}^FS^FO30,115^FDNeto: {PesoNeto} kg^FS^FO30,150^FDProd: {FECHA_PROD}  Cad: {FECHA_CAD}^FS^FO30,195^BY2^BCN,90,Y,N,N^FD{ID}^FS^XZ')
+INSERT INTO Contadores (Tipo, Clave, Numero) VALUES ('Elementos', 'ID', 6)
+INSERT INTO Contadores (Tipo, Clave, Numero) VALUES ('SSCC', '843602', 5)

@@ -285,8 +285,8 @@ Partial Public Class FEntradaTransformacion
             sql &= ",LT.OrdenProd,LT.OrdenTrabajo,LT.IdMpCambioLote"
             ' The count and the weight only take entries from ELEM_RECEPCION whose Lote2Destino is
             ' this lot.
-            sql &= ",(SELECT COUNT(ID) FROM ELEM_RECEPCION WHERE FECHA_ENTRADA>=" & _StrP.Db.ToSql(Now, False) & " AND Lote2Destino=LT.Lote) N_Registros"
-            sql &= ",(SELECT SUM(PESO_BRUTO-TARA) FROM ELEM_RECEPCION WHERE FECHA_ENTRADA>=" & _StrP.Db.ToSql(Now, False) & " AND Lote2Destino=LT.Lote) kgMatPrima"
+            sql &= ",(SELECT COUNT(ID) FROM ELEM_RECEPCION WHERE FECHA_ENTRADA>=" & _StrP.Db.ToSql(Now.Date, False) & " AND Lote2Destino=LT.Lote) N_Registros"
+            sql &= ",(SELECT SUM(PESO_BRUTO-TARA) FROM ELEM_RECEPCION WHERE FECHA_ENTRADA>=" & _StrP.Db.ToSql(Now.Date, False) & " AND Lote2Destino=LT.Lote) kgMatPrima"
 
             sql &= " FROM P_Lotes LT"
             ' This is an inner join, so lots whose final article is missing from ARTICULOS are not

@@ -7,7 +7,7 @@ Partial Public Class __Core
     Partial Public Class __Empresa
 
         ''' <summary>The traceability elements (ELEM_RECEPCION): pallets, boxes and pieces, their lots, places and labels.</summary>
-        Public Class __ProduccionElementos
+        Partial Public Class __ProduccionElementos
             Inherits __MaestroCore
 
             Public Enum EnumDestinos
@@ -41,24 +41,8 @@ Partial Public Class __Core
                 Return Actualizar(Id, {"PESO_BRUTO"}, {PesoBruto})
             End Function
 
-            Public Function BorrarElemento(Id As String, Preguntar As Boolean, Motivo As String, Optional b1 As Boolean = False, Optional b2 As Boolean = False,
-                                           Optional b3 As Boolean = False, Optional b4 As Boolean = False, Optional s As String = "") As Boolean
-                Throw New NotImplementedException()
-            End Function
             Public Function CambiarUbicacion(Id As String, Ubicacion As String, Optional b As Boolean = False, Optional ByRef Mensaje As String = "",
                                              Optional s1 As String = "", Optional s2 As String = "") As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function CV_Logistica(Id As String, Logistica As __Logistica, ByRef Campos As String(), ByRef Valores As Object()) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function DesasignarEntradaTransformacion(Id As String, Texto As String) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function DimeDatosTrazabilidad_Origen(Id As String, ByRef Datos As DatosTrazabilidad, Optional b As Boolean = False) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function DimePaletDefinitivo(Codigo As String) As String
                 Throw New NotImplementedException()
             End Function
             Public Function DimePesoNeto(Id As String, ByRef Peso As Double, Optional n1 As Integer = 0, Optional n2 As Integer = 0, Optional n3 As Integer = 0,
@@ -74,44 +58,14 @@ Partial Public Class __Core
             Public Function EnfardadoSacarEtiquetaManual(Ids As String()) As Boolean
                 Throw New NotImplementedException()
             End Function
-            Public Function EntradaEnTransformacion(Id As String, IdLote As Integer, Optional LineaProduccion As String = "", Optional Fecha As Date = Nothing, Optional Serie As String = "",
-                                                    Optional b As Boolean = False, Optional s1 As String = "", Optional s2 As String = "", Optional s3 As String = "") As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function EntradaEnTransformacion_obsoleto_(Id As String, Fecha As Date, Optional IdLote As Long = 0, Optional Lote As String = "", Optional Lote2 As String = "",
-                                                              Optional CodPersonal As String = "", Optional Serie As String = "", Optional OrdenProd As String = "", Optional OrdenTrabajo As String = "",
-                                                              Optional OrdenTrabajo2 As String = "", Optional LineaProduccion As String = "", Optional n1 As Integer = 0, Optional s1 As String = "",
-                                                              Optional b1 As Boolean = False, Optional s2 As String = "", Optional n2 As Integer = 0, Optional n3 As Integer = 0,
-                                                              Optional s3 As String = "", Optional CodArticulo As String = "", Optional s4 As String = "", Optional b2 As Boolean = False) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function EnviarEtiqueta(s As String, Id As String, Plantilla As String, Info As Control, Optional Palet As String = "", Optional Impresora As Integer = 0) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function EstaLoteBloqueado(s As String, Lote As String, CodArticulo As String, Avisar As Boolean, PorEmpresa As Boolean) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function EstaBloqueado(Fila As DataRow, Avisar As Boolean) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function IdDadoIdCorto(IdCorto As String) As String
-                Throw New NotImplementedException()
-            End Function
             Public Function IdDadoPale(Codigo As String, Optional b As Boolean = False, Optional Tipo As __ProduccionAgrupaciones.TipoAgrupaciones = __ProduccionAgrupaciones.TipoAgrupaciones.Palet,
                                        Optional ByRef Ids As DataTable = Nothing) As String
-                Throw New NotImplementedException()
-            End Function
-            Public Function Nuevo_PT(Logistica As __Logistica, FechaEnvasado As Date, FechaLote As Date, NumSerie As Integer, Lote As String, Lote2 As Object, Ubicacion As String,
-                                     s As String, Campos As String(), Valores As Object(), Optional s2 As String = "") As String
-                Throw New NotImplementedException()
-            End Function
-            Public Function SacarEtiqueta(Tipo As __Utilidades.__Etiquetado.TiposEtiqueta, Id As String, Impresora As String, s As String) As Boolean
                 Throw New NotImplementedException()
             End Function
         End Class
 
         ''' <summary>Groups of elements (pallets by SSCC).</summary>
-        Public Class __ProduccionAgrupaciones
+        Partial Public Class __ProduccionAgrupaciones
             Private ReadOnly _core As __Core
 
             Public Enum TipoAgrupaciones
@@ -127,22 +81,10 @@ Partial Public Class __Core
             Public Function AsignarPesoBrutoPaletConVariosIds(Ids As DataTable, Peso As Decimal, Etiquetado As Boolean) As Boolean
                 Throw New NotImplementedException()
             End Function
-            Public Function DatoComun(Id As String, Campo As String, ByRef Valor As String, Optional n As Integer = 0, Optional x As Object = Nothing) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function DimeElementos(Codigo As String, Tipo As TipoAgrupaciones, Optional Filtro As String = "", Optional Campos As String = "ID", Optional n As Integer = 0) As DataTable
-                Throw New NotImplementedException()
-            End Function
-            Public Function DimeNuevoSSCC(b As Boolean, Optional CodPedido As String = "") As String
-                Throw New NotImplementedException()
-            End Function
-            Public Function SacarEtiquetaAgrupacion(Id As String, CodPedido As String, b As Boolean, Optional s As String = "", Optional Etiqueta As String = "", Optional b2 As Boolean = False) As Boolean
-                Throw New NotImplementedException()
-            End Function
         End Class
 
         ''' <summary>An article as a customer's delivery point receives it: packaging, tares, labels, pallets of orders.</summary>
-        Public Class __Producto
+        Partial Public Class __Producto
             Private ReadOnly _core As __Core
             Private ReadOnly _info As Control
 
@@ -167,15 +109,6 @@ Partial Public Class __Core
 
             Public Property UltimoIdEtiquetado As String = ""
 
-            Public Function Articulo(CodArticulo As String, Optional Cliente As String = "", Optional Centro As String = "") As DefArticulo
-                Throw New NotImplementedException()
-            End Function
-            Public Function CalculaPesoNeto(Art As DefArticulo, Unidades As Integer) As Double
-                Throw New NotImplementedException()
-            End Function
-            Public Function CalculaTara(Art As DefArticulo, Palets As Integer, Cajas As Integer, Unidades As Integer) As Decimal
-                Throw New NotImplementedException()
-            End Function
             Public Function DimeCondicionPT(OrdenProd As String, OrdenTrabajo As String, Art As DefArticulo, Exp As DefExpedicion, LineaProduccion As String) As String
                 Throw New NotImplementedException()
             End Function
@@ -184,9 +117,6 @@ Partial Public Class __Core
             End Function
             Public Function EtiquetarPaletCYE(Id As String, Exp As DefExpedicion, Art As DefArticulo, Cajas As Integer, Unidades As Integer, OrdenProd As String,
                                               OrdenTrabajo As String, Palet As String) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function Expedicion(CodPedido As String, LineaPedido As Integer) As DefExpedicion
                 Throw New NotImplementedException()
             End Function
             Public Function GrabarRegistroPaletParcialCYE(Palet As String, LineaProduccion As String, Fecha As Date, Exp As DefExpedicion, Art As DefArticulo, n As Integer,
@@ -199,28 +129,8 @@ Partial Public Class __Core
                                           NumEnfardado As String, SSCC As String, b As Boolean, n As Integer) As String()
                 Throw New NotImplementedException()
             End Function
-            Public Function PreguntarLote(CodArticulo As String, ByRef Lote As String, ByRef FechaEnvasado As Date, FechaProduccion As Date, Optional b As Boolean = False) As Boolean
-                Throw New NotImplementedException()
-            End Function
         End Class
 
     End Class
 
-End Class
-
-''' <summary>The packaging of a product as registered: pallets, boxes, units and their tares.</summary>
-Public Class __Logistica
-
-    Public Sub New(Core As __Core, Tipo As __Core.__Empresa.__Produccion.__TiposRegistros.tiposRegistro, CodArticulo As String, Cantidad As Decimal,
-                   Optional Palets As Integer = 0, Optional Cajas As Integer = 0, Optional b As Boolean = False, Optional Unidades As Integer = 0, Optional s As String = "")
-        Throw New NotImplementedException()
-    End Sub
-
-    Public Property TipoPalet As String = ""
-    Public Property TipoCaja As String = ""
-    Public Property NumeroPalets As Integer
-    Public Property UnidadesCaja As Integer
-    Public Property CajasPalet As Integer
-    Public Property TaraUnidad As Decimal
-    Public Property Tara As Decimal
 End Class

@@ -110,13 +110,46 @@ Partial Public Class __Core
                     Throw New NotImplementedException()
                 End Function
 
+                ''' <summary>The current lot of the line for the work order (its latest one, "" when none); Fila gets its row.</summary>
                 Public Function DimeLoteLinea(LoteOrigen As String, LineaProduccion As String, Optional ByRef Fila As DataRow = Nothing) As String
-                    Throw New NotImplementedException()
+                    Fila = Db.GetDataTableWithParameters("SELECT * FROM P_Lotes WHERE LineaProduccion=@p0 AND COALESCE(OrdenTrabajo,'')=@p1 AND FechaAnulacion IS NULL ORDER BY IdLote DESC",
+                                                         LineaProduccion, If(LoteOrigen, "")).Rows.Cast(Of DataRow)().FirstOrDefault()
+                    Return If(Fila Is Nothing, "", DataRow_.GetValue_s(Fila("Lote")))
                 End Function
 
+                ''' <summary>The columns of a lot that its traceability data give.</summary>
+                Friend Shared Function ValoresLote(Datos As DatosTrazabilidad) As Dictionary(Of String, Object)
+                    Return New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase) From {
+                        {"CodArtFinal", Datos.CodArtFinal}, {"Halal", Datos.Halal}, {"PaisOri", Datos.PaisOrigen}, {"PaisCri", Datos.PaisCrianza},
+                        {"PaisMat", Datos.PaisSacrificio}, {"NrsMat", Datos.NrsMatadero}, {"FechaMat", Datos.FechaMatanza}, {"PaisDes", Datos.PaisDespiece},
+                        {"NrsDes", Datos.NrsDespiece}, {"FechaDes", Datos.FechaProd}, {"LoteDes", Datos.Lote}, {"IdMpCambioLote", Datos.IdMP}}
+                End Function
+
+                ''' <summary>
+                ''' A new lot of the line for the order and work order, with the traceability data given: its number the last digit
+                ''' of the year, the day of the year and the lot of the day (two digits). Lote and IdLote get it.
+                ''' </summary>
                 Public Function GenerarNuevoLote(Proceso As String, s1 As String, LineaProduccion As String, Datos As DatosTrazabilidad, OrdenProd As String, OrdenTrabajo As String,
                                                  s2 As String, ByRef Lote As String, ByRef IdLote As Integer) As Boolean
-                    Throw New NotImplementedException()
+                    Dim hoy = Date.Today
+                    Dim op = _core.Empresa.Produccion.OP.DataRow(OrdenProd)
+                    Dim v = ValoresLote(Datos)
+                    For Each k In v.Keys.ToList()
+                        If TypeOf v(k) Is Date AndAlso CDate(v(k)) = Nothing Then v(k) = "NULL"
+                    Next
+                    v("Lote") = Right(hoy.Year.ToString(), 1) & SL.Datos.Fecha.DiaJuliano_s(hoy) & Format(_core.Empresa.Contadores.DimeNumero("Lotes", Format(hoy, "yyyyMMdd")), "00")
+                    v("TipoLote") = Proceso
+                    v("Fecha") = Date.Now
+                    v("OrdenProd") = OrdenProd
+                    v("OrdenTrabajo") = OrdenTrabajo
+                    v("LineaProduccion") = LineaProduccion
+                    v("ZonaProd") = If(op Is Nothing, _core.ZonaProd, DataRow_.GetValue_s(op("ZonaProd")))
+                    v("TurnoProd") = If(op Is Nothing, "NULL", op("TurnoProd"))
+                    Dim fila = CType(Nuevo(v.Keys.ToArray(), v.Values.ToArray()), DataRow)
+                    If fila Is Nothing Then Return False
+                    Lote = DataRow_.GetValue_s(fila("Lote"))
+                    IdLote = DataRow_.GetValue_int(fila("IdLote"))
+                    Return True
                 End Function
 
                 Public Class __LotesEncolados
@@ -148,19 +181,55 @@ Partial Public Class __Core
                     Public Sub New(Core As __Core)
                         _core = Core
                     End Sub
+
+                    ''' <summary>
+                    ''' The lots of the list ("lot xBoxes" each) with their boxes and units (full boxes, the last lot the units
+                    ''' left); Traza tells when their boxes are not the pallet's.
+                    ''' </summary>
                     Public Function CalcularArrayLotes(Lista As DevExpress.XtraEditors.ListBoxControl, Cajas As Integer, Unidades As Integer, ByRef Lotes As String(),
                                                        ByRef CajasLote As Integer(), ByRef UnidadesLote As Integer(), UnidadesCaja As Integer, ByRef Traza As String) As Boolean
-                        Throw New NotImplementedException()
+                        Dim items = Enumerable.Range(0, Lista.Items.Count).Select(Function(i) Lista.Items(i).ToString()).ToArray()
+                        Lotes = items.Select(Function(t) SL.Datos.VCad(t, " x")).ToArray()
+                        CajasLote = items.Select(Function(t) CInt(Val(t.Substring(Math.Max(0, t.LastIndexOf(" x") + 2))))).ToArray()
+                        UnidadesLote = CajasLote.Select(Function(c) c * UnidadesCaja).ToArray()
+                        If UnidadesLote.Length > 0 Then UnidadesLote(UnidadesLote.Length - 1) = Unidades - UnidadesLote.Take(UnidadesLote.Length - 1).Sum()
+                        Traza = If(Lotes.Length = 0 OrElse CajasLote.Sum() = Cajas, "", "Las cajas de los lotes (" & CajasLote.Sum() & ") no son las del palet (" & Cajas & ")")
+                        Return Traza = ""
                     End Function
                 End Class
 
+                ''' <summary>
+                ''' The criteria that change the lot of a line (P_LotesCriterios): a new lot when the raw material differs from the
+                ''' lot in a column of CamposIguales or the lot meets CondicionCambiarLote, unless it meets CondicionMantenerLote
+                ''' (conditions in SQL on the lot's row).
+                ''' </summary>
                 Public Class __CriteriosCambioLote
                     Private ReadOnly _core As __Core
                     Public Sub New(Core As __Core)
                         _core = Core
                     End Sub
+
+                    ''' <summary>Whether the raw material of Datos needs a new lot on the line for the work order LoteOrigen; Lote and Fila get the current one.</summary>
                     Public Function HayCambioLote(LoteOrigen As String, LineaProduccion As String, Datos As DatosTrazabilidad, ByRef Lote As String, ByRef Fila As DataRow) As Boolean
-                        Throw New NotImplementedException()
+                        Lote = _core.Empresa.Produccion.Lotes.DimeLoteLinea(LoteOrigen, LineaProduccion, Fila)
+                        If Fila Is Nothing Then Return True
+                        Dim actual = Fila
+                        Dim nuevo = __Lotes.ValoresLote(Datos)
+                        Dim cumple = Function(c As String) c.Trim() <> "" AndAlso DataRow_.GetValue_int(_core.Db.GetQueryValueWithParameters(
+                                         "SELECT COUNT(*) FROM P_Lotes WHERE IdLote=@p0 AND (" & c & ")", actual("IdLote"))) > 0
+                        For Each c As DataRow In _core.Db.GetDataTable("SELECT CamposIguales, CondicionMantenerLote, CondicionCambiarLote FROM P_LotesCriterios WHERE FechaAnulacion IS NULL").Rows
+                            Dim distinto = DataRow_.GetValue_s(c(0)).Split({","c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(x) x.Trim()).
+                                Any(Function(k) Not Igual(actual(k), If(nuevo.ContainsKey(k), nuevo(k), Nothing)))
+                            If (distinto OrElse cumple(DataRow_.GetValue_s(c(2)))) AndAlso Not cumple(DataRow_.GetValue_s(c(1))) Then Return True
+                        Next
+                        Return False
+                    End Function
+
+                    ''' <summary>A lot's value and the raw material's: no value, "" and an empty date are the same; dates by their day.</summary>
+                    Private Shared Function Igual(a As Object, b As Object) As Boolean
+                        If TypeOf b Is Date OrElse IsDate(a) Then Return If(IsDate(a), CDate(a).Date, Nothing) = If(IsDate(b), CDate(b).Date, Nothing)
+                        If TypeOf b Is Boolean Then Return DataRow_.GetValue_bool(a) = CBool(b)
+                        Return DataRow_.GetValue_s(a).Trim() = DataRow_.GetValue_s(b).Trim()
                     End Function
                 End Class
             End Class
@@ -324,13 +393,32 @@ Partial Public Class __Core
                 End Class
             End Class
 
+            ''' <summary>
+            ''' The restrictions on what may enter a process (P_Restricciones): SQL conditions on the element that each must meet,
+            ''' where {Key} takes the value of the line Key=value of the texts given (values as SQL literals).
+            ''' </summary>
             Public Class __Restricciones
                 Private ReadOnly _core As __Core
                 Public Sub New(Core As __Core)
                     _core = Core
                 End Sub
+
+                ''' <summary>Whether the element Id meets every restriction of the type Tipo.</summary>
                 Public Function ComprobarRestricciones(Tipo As String, Id As String, ByRef Ristras As String) As Boolean
-                    Throw New NotImplementedException()
+                    Dim claves As New List(Of String), valores As New List(Of Object) From {Id}
+                    For Each l In If(Ristras, "").Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                        Dim v = l
+                        claves.Add(SL.Datos.VCad(v, "="))
+                        valores.Add(If(v.StartsWith("'") AndAlso v.EndsWith("'") AndAlso v.Length > 1, v.Substring(1, v.Length - 2).Replace("''", "'"), v))
+                    Next
+                    For Each r As DataRow In _core.Db.GetDataTableWithParameters("SELECT Condicion FROM P_Restricciones WHERE Tipo=@p0", Tipo).Rows
+                        Dim c = DataRow_.GetValue_s(r(0))
+                        For i = 0 To claves.Count - 1
+                            c = c.Replace("{" & claves(i) & "}", "@p" & (i + 1))
+                        Next
+                        If DataRow_.GetValue_int(_core.Db.GetQueryValueWithParameters("SELECT COUNT(*) FROM ELEM_RECEPCION WHERE ID=@p0 AND (" & c & ")", valores.ToArray())) = 0 Then Return False
+                    Next
+                    Return True
                 End Function
             End Class
 

@@ -78,7 +78,7 @@ Partial Public Class __Core
             Throw New NotImplementedException()
         End Function
 
-        ''' <summary>The scales of the workstations.</summary>
+        ''' <summary>The scales of the workstation: the setting "Bascula" of the setup file, addresses host:port separated by ";".</summary>
         Public Class __Basculas
             Private ReadOnly _core As __Core
             Public Sub New(Core As __Core)
@@ -88,19 +88,74 @@ Partial Public Class __Core
             ''' <summary>The scale of the workstation (Nothing before CargarBasculaActual).</summary>
             Public Property BasculaActual As __Bascula
 
+            ''' <summary>
+            ''' Lists the workstation's scales in Basculas and takes the first as the current one, tied to the controls of the
+            ''' window: BotonPeso reads it into Peso, the clock keeps Neto as Peso less the tare of Taras, Recibido tells when
+            ''' the last weight came (or that none did). False when the workstation has no scale.
+            ''' </summary>
             Public Function CargarBasculaActual(Basculas As ComboBox, Taras As ComboBox, Peso As TextBox, Neto As Label, x As Object, Reloj As Timer,
                                                 BotonPeso As Button, Recibido As Label, Tara As Label) As Boolean
-                Throw New NotImplementedException()
+                Dim direcciones = _core.AppSetup.GetValue("Bascula", "").Split({";"c}, StringSplitOptions.RemoveEmptyEntries)
+                Basculas.Items.Clear()
+                Basculas.Items.AddRange(direcciones)
+                BasculaActual = New __Bascula(_core, If(direcciones.FirstOrDefault(), ""), Peso, Neto, Taras, Recibido)
+                If Basculas.Items.Count > 0 Then Basculas.SelectedIndex = 0
+                AddHandler Basculas.SelectedIndexChanged, Sub() BasculaActual.Direccion = Basculas.Text
+                AddHandler BotonPeso.Click, Sub() BasculaActual.LeerPeso()
+                AddHandler Reloj.Tick, Sub() BasculaActual.MostrarNeto()
+                Reloj.Start()
+                Return direcciones.Length > 0
             End Function
 
+            ''' <summary>A Bizerba scale on TCP: asked with SOH "q%" CR LF, it answers STX "@&lt;" weight "kg&gt;" ETX.</summary>
             Public Class __Bascula
+                Private ReadOnly _core As __Core
+                Private ReadOnly _peso As TextBox
+                Private ReadOnly _neto As Label
+                Private ReadOnly _taras As ComboBox
+                Private ReadOnly _recibido As Label
+
+                Public Sub New(Core As __Core, Direccion As String, Peso As TextBox, Neto As Label, Taras As ComboBox, Recibido As Label)
+                    _core = Core
+                    Me.Direccion = Direccion
+                    _peso = Peso
+                    _neto = Neto
+                    _taras = Taras
+                    _recibido = Recibido
+                End Sub
+
+                Public Property Direccion As String
+
+                ''' <summary>The gross weight on the scale, also put in the window's weight box; 0 (the box left as it was) when the scale does not answer.</summary>
                 Public Function LeerPeso() As Decimal
-                    Throw New NotImplementedException()
+                    Dim puerto = Direccion, respuesta = "", mensaje = ""
+                    Dim host = SL.Datos.VCad(puerto, ":")
+                    Dim peso As Decimal
+                    If host = "" OrElse Not StrL.Utils.TcpIp.ClienteTcp.sh_EnviarDatos("Báscula", host, CInt(Val(puerto)), Chr(1) & "q%" & vbCrLf, 1, "@<", ">", respuesta, "", mensaje, False) _
+                       OrElse Not Decimal.TryParse(respuesta.Replace("kg", "").Replace(" ", ""), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, peso) Then
+                        _recibido.Text = "Sin respuesta de la báscula " & Direccion
+                        _recibido.BackColor = Color.Red
+                        Return 0
+                    End If
+                    _recibido.Text = Format(Now, "HH:mm:ss") & " " & Format(peso, _core.WeightFormat) & " kg"
+                    _recibido.BackColor = Color.FromArgb(192, 255, 255)
+                    _peso.Text = Format(peso, _core.WeightFormat)
+                    MostrarNeto()
+                    Return peso
                 End Function
+
+                ''' <summary>The net weight shown: the weight in the box less the tare.</summary>
+                Public Sub MostrarNeto()
+                    _neto.Text = Format(StrExtensiones.A_Decimal(_peso.Text) - StrExtensiones.A_Decimal(_taras.Text), _core.WeightFormat)
+                End Sub
             End Class
         End Class
 
-        ''' <summary>The label printers.</summary>
+        ''' <summary>
+        ''' The label printers: the machines of type "Etiquetadora" of the workstation's line (P_Maquinas, in their order), each
+        ''' at the address of its column IP (host or host:port; the raw printing port 9100 when none), and the labels they print
+        ''' (P_Etiquetas: a label in the printer's language whose {COLUMN} marks take the values of the data printed).
+        ''' </summary>
         Public Class __Etiquetado
             Private ReadOnly _core As __Core
 
@@ -113,8 +168,49 @@ Partial Public Class __Core
                 _core = Core
             End Sub
 
+            ''' <summary>The label printers of the workstation (Maquina, Nombre, IP), in their order.</summary>
+            Public Function Etiquetadoras() As DataTable
+                Return _core.Db.GetDataTableWithParameters("SELECT Maquina, Nombre, IP FROM P_Maquinas WHERE TipoMaquina='Etiquetadora' AND LineaProduccion=@p0 AND FechaAnulacion IS NULL ORDER BY Orden, Maquina",
+                                                           _core.Empresa.LineaProduccion)
+            End Function
+
+            ''' <summary>The printer that prints this kind of label at the workstation (its code): the first one; "" when it has none.</summary>
             Public Function EtiquetaPorDefecto(Tipo As TiposEtiqueta) As String
-                Throw New NotImplementedException()
+                Return SL.Datos.A_Array(Etiquetadoras()).FirstOrDefault()
+            End Function
+
+            ''' <summary>Prints the label Etiqueta with the values of Datos on the printer Maquina (a code, or the number of the workstation's printer: 0 the first); Info tells how it went.</summary>
+            Public Function Imprimir(Etiqueta As String, Datos As DataRow, Maquina As Object, Optional Info As Control = Nothing) As Boolean
+                Dim mensaje = "", texto = ""
+                Dim dt = Etiquetadoras()
+                Dim fila = If(TypeOf Maquina Is String, dt.Rows.Cast(Of DataRow)().FirstOrDefault(Function(r) r("Maquina").ToString() = CStr(Maquina)),
+                              dt.Rows.Cast(Of DataRow)().ElementAtOrDefault(Math.Max(0, CInt(Maquina) - 1)))
+                If TypeOf Maquina Is String AndAlso fila Is Nothing Then fila = _core.Empresa.Produccion.Maquinas.DataRow(Maquina)
+                Dim plantilla = _core.Db.GetQueryValueWithParameters("SELECT Plantilla FROM P_Etiquetas WHERE Etiqueta=@p0", Etiqueta)
+                If Datos Is Nothing Then
+                    mensaje = "Sin datos para la etiqueta " & Etiqueta
+                ElseIf fila Is Nothing Then
+                    mensaje = "No hay etiquetadora " & Maquina.ToString()
+                ElseIf plantilla Is Nothing OrElse plantilla Is DBNull.Value Then
+                    mensaje = "No existe la etiqueta " & Etiqueta
+                Else
+                    texto = plantilla.ToString()
+                    For Each c As DataColumn In Datos.Table.Columns
+                        Dim v = Datos(c)
+                        texto = texto.Replace("{" & c.ColumnName & "}", If(TypeOf v Is Date, Format(v, "dd/MM/yyyy"),
+                                              If(TypeOf v Is Decimal OrElse TypeOf v Is Double, Format(v, "0.00"), SL.Datos.A_Texto(v))))
+                    Next
+                    Dim puerto = fila("IP").ToString()
+                    Dim host = SL.Datos.VCad(puerto, ":")
+                    If StrL.Utils.TcpIp.ClienteTcp.sh_EnviarDatos(fila("Maquina").ToString(), host, If(puerto = "", 9100, CInt(Val(puerto))), texto, 2, "", "", "", "", mensaje, True) Then
+                        mensaje = "Etiqueta " & Etiqueta & " enviada a " & fila("Maquina").ToString()
+                        If Info IsNot Nothing Then Info.Text = mensaje
+                        Return True
+                    End If
+                End If
+                If Info IsNot Nothing Then Info.Text = mensaje
+                VALRITO.Log.Logger.Info(mensaje)
+                Return False
             End Function
         End Class
     End Class
