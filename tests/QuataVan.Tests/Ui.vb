@@ -10,7 +10,8 @@ Imports StrMaestroDX
 
 ''' <summary>
 ''' One UI thread for every test, a factory database made from 011_QuataVan/db/QuataVan.sql on the SQL Server
-''' stand-in (SQLSERVER_TEST_ADDRESS, default 127.0.0.1,1433), the core's setup file pointing at it, and
+''' stand-in (SQLSERVER_TEST_ADDRESS, default 127.0.0.1,1433), the core's setup file pointing at it and at the scales
+''' and label printer of Dispositivos, and
 ''' QuataVan started as the program starts (ModSubs.Main).
 ''' </summary>
 Public Module Ui
@@ -52,10 +53,15 @@ Public Module Ui
             Using cmd As New SqlClient.SqlCommand(script.Replace("DATABASE QuataVan", "DATABASE " & BaseDatos).Replace("USE QuataVan", "USE " & BaseDatos), cn)
                 cmd.ExecuteNonQuery()
             End Using
+            ' The workstation's label printer: the printer stand-in.
+            Using cmd As New SqlClient.SqlCommand("UPDATE " & BaseDatos & ".dbo.P_Maquinas SET IP='127.0.0.1:" & PuertoEtiquetadora & "' WHERE Maquina='ET21'", cn)
+                cmd.ExecuteNonQuery()
+            End Using
         End Using
         File.WriteAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StrTraza.yml"),
             {"Server: " & Direccion, "Database: " & BaseDatos, "User: sa", "Password: sa", "Company: CYE", "CompanyBranch: 01",
-             "WorkStation: PUESTO1", "AppProfile: PRODUCCION", "Proceso: CYE", "LineaProduccion: C21"})
+             "WorkStation: PUESTO1", "AppProfile: PRODUCCION", "Proceso: CYE", "LineaProduccion: C21", "ZonaProd: SALA1",
+             "Bascula: 127.0.0.1:" & PuertoBascula & ";127.0.0.1:" & PuertoSinBascula})
     End Sub
 
     ''' <summary>Runs a on the UI thread; its exception is the caller's.</summary>

@@ -398,6 +398,12 @@ namespace DevExpress.XtraEditors
         public event EventHandler SelectedIndexChanged;
         public int SelectedIndex { get => Combo.SelectedIndex; set => Combo.SelectedIndex = value; }
         public object SelectedItem { get => Combo.SelectedItem; set => Combo.SelectedItem = value; }
+        /// <summary>A text other than the selected item's leaves no item selected (Mono keeps the selection under a new text).</summary>
+        public override string Text
+        {
+            get => base.Text;
+            set { if (Combo.SelectedIndex >= 0 && value != Convert.ToString(Combo.SelectedItem)) Combo.SelectedIndex = -1; base.Text = value; }
+        }
         void FillItems()
         {
             var v = EditValue;
