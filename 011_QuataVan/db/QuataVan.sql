@@ -927,7 +927,8 @@ INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_B
 
 -- Transformation entry and pallet weighing: the staff who lead the lines, raw material in the store (one pallet of one
 -- element, one of two, one of a blocked lot), the formulas and the restriction of what may enter, the criterion that
--- changes a line's lot, a waste article, the labels and the counters of IDs and SSCCs past the seed's.
+-- changes a line's lot, a waste article, the labels, the counters of IDs and SSCCs past the seed's, and the stand-in of
+-- the external label program.
 INSERT INTO Personal (COD_Personal, Nombre, CH_DESHUESADOR) VALUES ('M01', 'Ana Ruiz', 1)
 INSERT INTO Personal (COD_Personal, Nombre, CH_DESHUESADOR) VALUES ('M02', 'Luis Gil', 1)
 UPDATE ARTICULOS SET TipoEscPT='PRINCIPAL', Dias_Caducidad_Fresco=12 WHERE COD_ARTICULO IN ('1001', '1002')
@@ -970,3 +971,4 @@ INSERT INTO P_Etiquetas (Etiqueta, Nombre, Plantilla) VALUES ('Elemento', 'Eleme
     '^XA^CI28^CF0,36^FO30,30^FD{NombreArticulo}^FS^CF0,26^FO30,80^FDID: {ID}  Lote: {Lote2Origen}^FS^FO30,115^FDNeto: {PesoNeto} kg^FS^FO30,150^FDProd: {FECHA_PROD}  Cad: {FECHA_CAD}^FS^FO30,195^BY2^BCN,90,Y,N,N^FD{ID}^FS^XZ')
 INSERT INTO Contadores (Tipo, Clave, Numero) VALUES ('Elementos', 'ID', 6)
 INSERT INTO Contadores (Tipo, Clave, Numero) VALUES ('SSCC', '843602', 5)
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('CmdEtiPalet', 'stubs/StrTrazabilidad/StrTrazabilidad.sh')
