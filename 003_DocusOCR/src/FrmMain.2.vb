@@ -31,7 +31,6 @@ Partial Public Class FrmMain
 
 #Region " Shared "
 
-    Public Delegate Sub EmpresaCambiadaEventHandler()
 
 #End Region
 

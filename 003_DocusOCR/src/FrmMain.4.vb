@@ -53,7 +53,7 @@ Partial Public Class FrmMain
 
             'Comprobamos la Licencia
             Try
-                If Not _d.SattyLicence?.AppLicence?.IsValid Then
+                If Not If(_d.SattyLicence?.AppLicence?.IsValid, False) Then
                     MsgBox($"Error comprobando licencia {_d.LicenceULID}")
                     End
                 End If

@@ -1,5 +1,6 @@
 // Stands in for the a3ERP automation component (see Enlace.cs). This file: the masters (suppliers, customers,
-// articles, accounts, banks), read and written row by row in the active company's database.
+// articles, accounts, banks, payment methods and documents, journal entries), read and written row by row in the
+// active company's database.
 using System;
 using System.Collections.Generic;
 using System.Data;
@@ -53,6 +54,7 @@ namespace a3ERPActiveX
         {
             { "ARTICULOS", ("ARTICULO", "CODART") }, { "CUENTAS", ("CUENTAS", "CUENTA") }, { "CLIENTES", ("CLIENTES", "CODCLI") },
             { "PROVEEDORES", ("PROVEED", "CODPRO") }, { "BANCOS", ("BANCOS", "CODBAN") },
+            { "FORMASPAGO", ("FORMAPAG", "FORPAG") }, { "DOCUMENTOSPAGO", ("DOCPAGO", "DOCPAG") }, { "ASIENTOS", ("APUNTES", "IDAPUNTE") },
         };
 
         string _table, _key;
