@@ -84,7 +84,7 @@ Partial Public Class FrmMain
                 LSatty.Caption = $"Docus: {_d.SattyLicence.AppVersionInfo.Version} {_d.SattyLicence.AppVersionInfo.Description}"
                 Return True
             Else
-                LSatty.Caption = $"Docus ERROR: {_d.SattyLicence.AppVersionInfo.Version} {_d.SattyLicence.AppVersionInfo.Description}"
+                LSatty.Caption = $"Docus ERROR: {_d.SattyLicence.AppVersionInfo?.Version} {_d.SattyLicence.AppVersionInfo?.Description}"
                 Return False
             End If
         Catch ex As Exception

@@ -198,6 +198,7 @@ namespace DevExpress.XtraBars
                 b.TextChanged += (s, e) => EditValue = b.Text;
                 t = b;
             }
+            t.AutoSize = false;
             t.Width = EditWidth > 0 ? EditWidth : 100;
             t.Click += (s, e) => OnClick(link);
             to.Add(Track(t));
