@@ -109,14 +109,37 @@ Public Module Ui
             End Sub)
     End Sub
 
-    ''' <summary>Answers the next message box with its first button; what it said is returned by the task.</summary>
+    ''' <summary>Answers the next n message boxes (with boton); what they said is the result of the task.</summary>
+    Public Function Mensajes(n As Integer, Optional boton As DialogResult = DialogResult.OK) As Tasks.Task(Of String())
+        Dim textos As New List(Of String)
+        Dim hecho As New Tasks.TaskCompletionSource(Of String())()
+        Run(Sub()
+                Dim vistas = Application.OpenForms.Cast(Of Form)().ToList()
+                Dim reloj As New Windows.Forms.Timer With {.Interval = 50}
+                AddHandler reloj.Tick, Sub()
+                                           For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "MessageBoxForm" AndAlso Not vistas.Contains(x)).ToList()
+                                               vistas.Add(f)
+                                               textos.Add(Obtener(Of String)(f, "msgbox_text"))
+                                               f.DialogResult = boton
+                                           Next
+                                           If textos.Count < n Then Return
+                                           reloj.Dispose()
+                                           hecho.SetResult(textos.ToArray())
+                                       End Sub
+                reloj.Start()
+            End Sub)
+        Return hecho.Task
+    End Function
+
+    ''' <summary>The text of the next message box, answered with boton.</summary>
     Public Function Mensaje(Optional boton As DialogResult = DialogResult.OK) As Tasks.Task(Of String)
-        Dim texto As New Tasks.TaskCompletionSource(Of String)()
-        Responder(Of Form)(Sub(f)
-                               texto.SetResult(CStr(Obtener(Of Object)(f, "msgbox_text")))
-                               f.DialogResult = boton
-                           End Sub, Function(f) f.GetType().Name = "MessageBoxForm")
-        Return texto.Task
+        Return Mensajes(1, boton).ContinueWith(Function(t) t.Result(0))
+    End Function
+
+    ''' <summary>What the task gives, once it is done (at most ms).</summary>
+    Public Function Esperar(Of T)(tarea As Tasks.Task(Of T), Optional ms As Integer = 15000) As T
+        Assert.True(tarea.Wait(ms), "No apareció lo esperado")
+        Return tarea.Result
     End Function
 
     ''' <summary>The text of an alert window (DxFW.Alerts) showing now whose text holds parte.</summary>
@@ -143,9 +166,9 @@ Public Module Ui
     ''' <summary>The rows of the first grid of the window (a DataGridView or a grid bound to a DataTable).</summary>
     Public Function Filas(f As Form) As DataRow()
         Return Run(Function()
-                       Dim dgv = Buscar(Of DataGridView)(f)
-                       Dim t = If(dgv IsNot Nothing, CType(dgv.DataSource, DataTable), CType(Buscar(Of DevExpress.XtraGrid.GridControl)(f).DataSource, DataTable))
-                       Return t.Rows.Cast(Of DataRow)().ToArray()
+                       Dim grid = Buscar(Of DevExpress.XtraGrid.GridControl)(f)
+                       Dim t = CType(If(grid IsNot Nothing, grid.DataSource, Buscar(Of DataGridView)(f).DataSource), DataTable)
+                       Return If(t?.Rows.Cast(Of DataRow)().ToArray(), {})
                    End Function)
     End Function
 
