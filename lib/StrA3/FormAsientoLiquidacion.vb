@@ -22,7 +22,7 @@ Friend Class FormAsientoLiquidacion
         FormBorderStyle = FormBorderStyle.FixedDialog
         StartPosition = FormStartPosition.CenterParent
         ' The quarter of today.
-        Dim inicio As New Date(Date.Today.Year, (Date.Today.Month - 1) \ 3 * 3 + 1, 1)
+        Dim inicio As New Date(Date.Today.Year, ((Date.Today.Month - 1) \ 3) * 3 + 1, 1)
         FDesde.Value = inicio
         FHasta.Value = inicio.AddMonths(3).AddDays(-1)
         Controls.AddRange({New Label With {.Text = "Desde", .Location = New Point(12, 16), .AutoSize = True}, FDesde,

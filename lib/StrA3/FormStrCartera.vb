@@ -12,6 +12,7 @@ Public Class FormStrCartera
         _db = Db
         Text = "Cartera de " & Nax.StrActiveX.EmpresaActiva
         Size = New Size(800, 500)
+        GridCartera.MainView = New DevExpress.XtraGrid.Views.Grid.GridView()
         Controls.Add(GridCartera)
     End Sub
 

@@ -44,7 +44,7 @@ Public Module Ui
     ''' the session) without that Load, which ends the program at the gate.
     ''' </summary>
     Public Function Principal() As FrmMain
-        Dim d = __StrDocus.CreateAsync().Result
+        Dim d = Ajustes()
         Dim f As FrmMain = Nothing
         Run(Sub()
                 f = New FrmMain()
@@ -55,6 +55,11 @@ Public Module Ui
                 Invocar(f, "ConectarTodo", d.A3Erp_Company)
             End Sub)
         Return f
+    End Function
+
+    ''' <summary>The settings as the start reads them (on the UI thread, where a refused licence shows its message).</summary>
+    Public Function Ajustes() As __StrDocus
+        Return Esperar(Run(Function() __StrDocus.CreateAsync()))
     End Function
 
     ''' <summary>Closes the window as the user does (its closing handler ends the session).</summary>

@@ -200,6 +200,9 @@ namespace DevExpress.XtraBars
             }
             t.AutoSize = false;
             t.Width = EditWidth > 0 ? EditWidth : 100;
+            // Mono's tool strip host disposes its control from its finalizer, on the finalizer thread, which fails when the
+            // program ends; the host is disposed with its strip.
+            GC.SuppressFinalize(t);
             t.Click += (s, e) => OnClick(link);
             to.Add(Track(t));
         }
