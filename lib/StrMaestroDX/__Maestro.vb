@@ -5,16 +5,16 @@ Imports VALRITO.Data
 ''' A master: one table of the database shown in a grid window (FMaestro) with new, edit and delete,
 ''' and its new/edit dialog (DataForms.FMaestroEditar).
 ''' </summary>
-Public Class __Maestro
+Partial Public Class __Maestro
 
     ''' <summary>Describes a master table by the names of its columns, for masters not built on a __MasterTable (see Crear_DD).</summary>
     Public Class EstructuraDatosMaestros
         Public Tabla, Prefijo, CampoId, CamposCodigo, CampoNombre As String
         Public CampoUsuarioCrea, CampoFechaCrea, CampoUsuarioModifica, CampoFechaModifica, CampoUsuarioAnulacion, CampoFechaAnulacion, CampoObservaciones As String
 
-        ''' <summary>The table's definition, its columns read from Db.</summary>
-        Public Function Definicion(Db As IDb) As __TableDefinition
-            Return New __TableDefinition(Tabla, Prefijo, CampoId, CamposCodigo, CampoNombre, AddressOf Db.Schema.GetSchemaTable, "", "",
+        ''' <summary>The table's definition, its columns read from Db (CampoOrden: the column that orders its rows).</summary>
+        Public Function Definicion(Db As IDb, Optional CampoOrden As String = "") As __TableDefinition
+            Return New __TableDefinition(Tabla, Prefijo, CampoId, CamposCodigo, CampoNombre, AddressOf Db.Schema.GetSchemaTable, CampoOrden, "",
                                          CampoFechaCrea, CampoFechaModifica, CampoFechaAnulacion, CampoObservaciones,
                                          CampoUsuarioCrea, CampoUsuarioModifica, CampoUsuarioAnulacion)
         End Function
@@ -47,13 +47,8 @@ Public Class __Maestro
         Me.MaxRegistros = MaxRegistros
     End Sub
 
-    ''' <summary>A master on the table that DD describes, in the connection's database; Nombre and Descripcion name it.</summary>
-    Public Sub New(Conexion As __Conexion, Nombre As String, DD As EstructuraDatosMaestros, Descripcion As String)
-        Me.New(Conexion, New __MasterTable(Nombre, Conexion.Db_Principal, DD.Definicion(Conexion.Db_Principal), Descripcion), 0)
-    End Sub
-
     Public ReadOnly Property Conexion As __Conexion
-    Public ReadOnly Property Table As __MasterTable
+    Public Property Table As __MasterTable
     Public ReadOnly Property MaxRegistros As Integer
 
     Public ReadOnly Property Db As IDb
@@ -63,16 +58,18 @@ Public Class __Maestro
     End Property
 
     ''' <summary>Columnas of the rows of Filtro (SQL as given; empty: every row), in Orden (empty: the table's order, then codes, then id).</summary>
-    Public Function DataTable(Columnas As String, Filtro As String, Optional Orden As String = "") As DataTable
+    Public Function DataTable(Optional Columnas As String = "*", Optional Filtro As String = "", Optional Orden As String = "",
+                              Optional OmitirAnulados As Boolean = False, Optional SinMaximo As Boolean = False) As DataTable
         Dim def = Table.TableDefinition
+        Columnas = Marcas(If(Columnas = "", "*", Columnas))
+        Filtro = Marcas(Filtro)
+        If OmitirAnulados AndAlso def.CancelDateColumn <> "" Then Filtro = If(Filtro = "", "", "(" & Filtro & ") AND ") & def.CancelDateColumn & " IS NULL"
+        Orden = Marcas(Orden)
         If Orden = "" Then Orden = String.Join(",", {def.OrderColumn}.Concat(def.CodeColumnsArray).Concat({def.IdColumn}).Where(Function(c) c <> "").Distinct())
-        Dim sql = "SELECT " & If(MaxRegistros > 0, "TOP " & MaxRegistros & " ", "") & Columnas & " FROM " & def.TableName &
+        Dim sql = "SELECT " & If(MaxRegistros > 0 AndAlso Not SinMaximo, "TOP " & MaxRegistros & " ", "") & Columnas & " FROM " & def.TableName &
+                  If(_dd IsNot Nothing AndAlso def.Alias <> "", " " & def.Alias, "") &
                   If(Filtro <> "", " WHERE " & Filtro, "") & If(Orden <> "", " ORDER BY " & Orden, "")
         Return Db.GetDataTable(sql)
-    End Function
-
-    Public Function NumeroRegistros(Filtro As String) As Integer
-        Return Db.GetQueryValue_int("SELECT COUNT(*) FROM " & Table.TableDefinition.TableName & " WHERE " & Filtro)
     End Function
 
     ''' <summary>The first row of Filtro (SQL as given), or Nothing.</summary>
@@ -84,11 +81,6 @@ Public Class __Maestro
         Return GetRow(Id) IsNot Nothing
     End Function
 
-    ''' <summary>Adds a row with Valores in Campos (its creation date set); the row added.</summary>
-    Public Function Nuevo(Campos As String(), Valores As Object()) As IRow
-        Return Table.InsertNewRow(Campos, Valores)
-    End Function
-
     ''' <summary>Sets Campos of the row Id to Valores (its modification date too); the text "GETDATE()" puts the server's date and time.</summary>
     Public Function Actualizar(Id As Integer, Campos As String(), Valores As Object()) As Boolean
         Return Table.UpdateRow(Id, Campos, Valores.Select(Function(v) If(TypeOf v Is String AndAlso String.Equals(v, "GETDATE()", StringComparison.OrdinalIgnoreCase), Db.GetServerDateTime(), v)).ToArray())
@@ -96,11 +88,6 @@ Public Class __Maestro
 
     Public Function Actualizar(Fila As IRow, Campos As String(), Valores As Object()) As Boolean
         Return Actualizar(Fila.Id, Campos, Valores)
-    End Function
-
-    ''' <summary>Deletes the rows of Filtro (SQL as given); whether there were any.</summary>
-    Public Overridable Function Borrar_C(Filtro As String) As Boolean
-        Return Db.Execute("DELETE FROM " & Table.TableDefinition.TableName & " WHERE " & Filtro) > 0
     End Function
 
     Public Function GetRow(Fila As DataRow, Optional Recargar As Boolean = False) As IRow
@@ -119,19 +106,15 @@ Public Class __Maestro
     ''' </summary>
     Public Overridable Function WinPantallaMaestro(Optional FormPadre As Form = Nothing, Optional Filtro As String = "", Optional ForzarRecarga As Boolean = False) As Form
         Dim f = WinForm_Maestro(FormPadre, Filtro, ForzarRecarga)
-        If FormPadre Is Nothing Then
-            f.ShowDialog()
-        Else
-            f.MdiParent = FormPadre
-            f.Show()
-        End If
+        f.Mostrar()
         Return f
     End Function
 
     ''' <summary>The master's grid window, not shown: FormularioRecienCreado says whether it is a new one.</summary>
-    Public Function WinForm_Maestro(FormPadre As Form, Filtro As String, ForzarRecarga As Boolean) As FMaestro
+    Public Function WinForm_Maestro(FormPadre As Form, Filtro As String, Optional ForzarRecarga As Boolean = False) As FMaestro
         If _fMaestro Is Nothing OrElse _fMaestro.IsDisposed Then
             _fMaestro = New FMaestro(Me, Filtro)
+            If FormPadre IsNot Nothing Then _fMaestro.MdiParent = FormPadre
         Else
             _fMaestro.FormularioRecienCreado = False
             If ForzarRecarga Then _fMaestro.Cargar(Filtro)
@@ -153,10 +136,11 @@ Public Class __Maestro
     End Function
 
     Public Overridable Function WinPantallaEditar(Fila As DataRow) As DialogResult
+        If _dd IsNot Nothing AndAlso CamposClave.Length > 0 Then Return WinPantallaEditar(DimeCodigo(Fila))
         Return WinPantallaEditar(GetRow(Fila))
     End Function
 
-    Private Function WinEditor(ByRef Fila As IRow, Editar As IRow, Valores As Dictionary(Of String, Object)) As DialogResult
+    Protected Function WinEditor(ByRef Fila As IRow, Editar As IRow, Valores As Dictionary(Of String, Object)) As DialogResult
         Using f As New DataForms.FMaestroEditar(Me, Editar, Valores)
             Dim r = f.ShowDialog()
             If r = DialogResult.OK Then Fila = f.Fila

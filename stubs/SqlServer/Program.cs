@@ -1,6 +1,6 @@
 // Stands in for Microsoft SQL Server: a TDS server on loopback (127.0.0.1) that hands the work to SQLite,
-// one SQLite file per database in a data folder. Usage: SqlServer [--port 1433] [--data ./data] [--script file.sql]
-// (--script runs a T-SQL script before listening, such as a schema and its seed; its first error ends it.)
+// one SQLite file per database in a data folder. Usage: SqlServer [--port 1433] [--data ./data] [--script file.sql ...]
+// (--script runs a T-SQL script before listening, such as a schema and its seed; its first error ends it. It may be given more than once.)
 using System;
 using System.IO;
 using System.Net;
@@ -8,15 +8,16 @@ using System.Net.Sockets;
 using System.Threading;
 
 int port = 1433;
-string data = "data", script = null;
+string data = "data";
+var scripts = new System.Collections.Generic.List<string>();
 for (int i = 0; i + 1 < args.Length; i++)
 {
     if (args[i] == "--port") port = int.Parse(args[++i]);
     else if (args[i] == "--data") data = args[++i];
-    else if (args[i] == "--script") script = args[++i];
+    else if (args[i] == "--script") scripts.Add(args[++i]);
 }
 Directory.CreateDirectory(data);
-if (script != null)
+foreach (var script in scripts)
     using (var engine = new Engine(data))
     {
         var o = new TdsOut();

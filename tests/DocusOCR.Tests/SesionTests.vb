@@ -34,7 +34,7 @@ Public Class SesionTests
             Pulsar(f, "BSI_Nax")
             Dim texto = Esperar(informe)
             Assert.StartsWith("Conectado a la empresa DEMO", texto)
-            Assert.Contains("BaseDatos sistema: A3ERP", texto)
+            Assert.Contains("BaseDatos sistema: A3ERP$SISTEMA", texto)
             Assert.Contains("BaseDatosEmpresa: A3DEMO", texto)
             Assert.Contains("Usuario: ADMIN", texto)
             Assert.Contains("Cnx Empresa: Data Source=" & ServidorSql & ";Initial Catalog=A3DEMO", texto)
