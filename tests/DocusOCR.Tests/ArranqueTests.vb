@@ -27,7 +27,7 @@ Public Class ArranqueTests
         Dim salida = Arrancar("LicenceULID: 01JD0C05CR000000000000TEST", "a3Erp_User: ADMIN", Password, "a3Erp_Company: DEMO")
         Dim gate = Array.FindIndex(salida, Function(l) l.StartsWith("Mensaje: Error comprobando licencia 01JD0C05CR000000000000TEST"))
         Assert.True(gate >= 0, String.Join(vbLf, salida))
-        Assert.EndsWith(" - DEMO", salida(gate))
+        Assert.True(salida(gate).EndsWith(" - DEMO"), String.Join(vbLf, salida))
         Assert.Equal(gate, salida.Length - 1)
     End Sub
 
