@@ -275,22 +275,22 @@ Partial Public Class FrmDoc
         End Try
     End Sub
 
-    Private Sub TFecha_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TFecha_KeyDown(sender As Object, e As KeyEventArgs) Handles TFecha.KeyDown
         InputText.UseArrowsForDates(DirectCast(sender, TextBox), e.KeyCode)
     End Sub
 
-    Private Sub TFecha_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TFecha_TextChanged(sender As Object, e As EventArgs) Handles TFecha.TextChanged
         Control_.ValidateDate(TFecha, LFecha, "d", False, Nothing, Nothing)
         LanzaTimer(TFecha)
         ColocaTipIva(LTipIva.Text)
     End Sub
 
-    Private Sub TReferencia_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TReferencia_TextChanged(sender As Object, e As EventArgs) Handles TReferencia.TextChanged
         ComprobarReferencia()
         LanzaTimer(TReferencia)
     End Sub
 
-    Private Sub TProveedor_Gotfocus(sender As Object, e As EventArgs)
+    Private Sub TProveedor_Gotfocus(sender As Object, e As EventArgs) Handles TProveedor.GotFocus
         Try
             CambiaGramatica()
 
@@ -299,7 +299,7 @@ Partial Public Class FrmDoc
         End Try
     End Sub
 
-    Private Sub TProveedor_Enter(sender As Object, e As EventArgs)
+    Private Sub TProveedor_Enter(sender As Object, e As EventArgs) Handles TProveedor.Enter
         Try
             CambiaGramatica()
             CType(sender, TextBox).SelectAll()
@@ -307,7 +307,7 @@ Partial Public Class FrmDoc
         End Try
     End Sub
 
-    Private Sub TTotal_Enter(sender As Object, e As EventArgs)
+    Private Sub TTotal_Enter(sender As Object, e As EventArgs) Handles TTotal.Enter
         Try
             ' Hints are shown only while nothing has been entered and the document cannot yet be
             ' processed.
@@ -331,7 +331,7 @@ Partial Public Class FrmDoc
         End Try
     End Sub
 
-    Private Sub TProveedor_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TProveedor_TextChanged(sender As Object, e As EventArgs) Handles TProveedor.TextChanged
         ComprobarProveedor("")
         LanzaTimer(TProveedor)
     End Sub
@@ -507,7 +507,7 @@ Partial Public Class FrmDoc
         End Try
     End Function
 
-    Private Sub TTotal_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TTotal_KeyDown(sender As Object, e As KeyEventArgs) Handles TTotal.KeyDown
         Try
             ' Enter on an empty total goes straight to the lines.
             If Me.TTotal.Text = "" Then 'Si no hay texto
@@ -521,14 +521,14 @@ Partial Public Class FrmDoc
 
         End Try
     End Sub
-    Private Sub TTotal_Leave(sender As Object, e As EventArgs)
+    Private Sub TTotal_Leave(sender As Object, e As EventArgs) Handles TTotal.Leave
         Try
             LInfoT1.Visible = False
             LInfoT2.Visible = False
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub TTotal_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TTotal_TextChanged(sender As Object, e As EventArgs) Handles TTotal.TextChanged
         Try
             ' Without a valid supplier no total is accepted.
             If LProveedor.Text = "" Then

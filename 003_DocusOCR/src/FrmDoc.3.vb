@@ -31,19 +31,19 @@ Partial Public Class FrmDoc
             SW.Util.MostrarError(ex, "")
         End Try
     End Function
-    Private Sub AbrirEnNexusMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AbrirEnNexusMenuItem_Click(sender As Object, e As EventArgs) Handles AbrirEnNexusMenuItem.Click
         Try
             My.Settings.AbrirEnNexusAlGrabar = AbrirEnNexusMenuItem.Checked
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub VerAsientoMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub VerAsientoMenuItem_Click(sender As Object, e As EventArgs) Handles VerAsientoMenuItem.Click
         Try
             My.Settings.VerAsiento = VerAsientoMenuItem.Checked
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub VerCarteraMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub VerCarteraMenuItem_Click(sender As Object, e As EventArgs) Handles VerCarteraMenuItem.Click
         Try
             My.Settings.VerCartera = VerCarteraMenuItem.Checked
         Catch ex As Exception
@@ -92,15 +92,15 @@ Partial Public Class FrmDoc
             SW.Util.MostrarError(ex, "")
         End Try
     End Function
-    Private Sub TFechaPago_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TFechaPago_KeyDown(sender As Object, e As KeyEventArgs) Handles TFechaPago.KeyDown
         SW.Form.Control.Text.UsarFlechasParaFecha(CType(sender, TextBox), e.KeyCode)
     End Sub
-    Private Sub TFechaPago_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TFechaPago_TextChanged(sender As Object, e As EventArgs) Handles TFechaPago.TextChanged
         DxFW.Control_.ValidateDate(TFechaPago, LFechaPago, "d", True, Nothing, Nothing)
         ' An empty date is allowed, and the normal background is restored after validation.
         If TFechaPago.Text = "" Then TFechaPago.BackColor = Color.FromKnownColor(KnownColor.Window)
     End Sub
-    Private Sub FACTURAMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub FACTURAMenuItem_Click(sender As Object, e As EventArgs) Handles FACTURAMenuItem.Click
         Try
             GrDatosDocumento.Text = "Datos de la factura de compra"
 
@@ -113,7 +113,7 @@ Partial Public Class FrmDoc
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ALBARANMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ALBARANMenuItem_Click(sender As Object, e As EventArgs) Handles ALBARANMenuItem.Click
         Try
             GrDatosDocumento.Text = "Datos del albarán de compra"
 
@@ -137,11 +137,11 @@ Partial Public Class FrmDoc
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub PictDoc_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub PictDoc_MouseDown(sender As Object, e As MouseEventArgs) Handles PictDoc.MouseDown
         ' Any mouse button opens the document type menu at the click point.
         SW.Form.Control.Menu.PopUp(PictDoc, TipoDocMenuItem, e.X, e.Y)
     End Sub
-    Private Sub PictDoc_Paint(sender As Object, e As PaintEventArgs)
+    Private Sub PictDoc_Paint(sender As Object, e As PaintEventArgs) Handles PictDoc.Paint
         Try
             ' The Rectangle is widened to RectangleF for the gradient fill.
             Dim Rectangulo As RectangleF = New Rectangle(0, 0, PictDoc.Width, PictDoc.Height)
@@ -164,7 +164,7 @@ Partial Public Class FrmDoc
         End Try
     End Sub
 
-    Private Sub TSB_VerDoc_Click(sender As Object, e As EventArgs)
+    Private Sub TSB_VerDoc_Click(sender As Object, e As EventArgs) Handles TSB_VerDoc.Click
         Try
             Dim Empresa As String = ""
             Dim TipoDoc As String = ""
@@ -212,7 +212,7 @@ Partial Public Class FrmDoc
         End Try
     End Function
 
-    Private Sub TSB_VerAsiento_Click(sender As Object, e As EventArgs)
+    Private Sub TSB_VerAsiento_Click(sender As Object, e As EventArgs) Handles TSB_VerAsiento.Click
         Try
             Dim Empresa As String = ""
             Dim TipoDoc As String = ""
@@ -234,7 +234,7 @@ Partial Public Class FrmDoc
         End Try
     End Sub
 
-    Private Sub TSB_VerCartera_Click(sender As Object, e As EventArgs)
+    Private Sub TSB_VerCartera_Click(sender As Object, e As EventArgs) Handles TSB_VerCartera.Click
         Try
             Dim Empresa As String = ""
             Dim TipoDoc As String = ""
@@ -252,7 +252,7 @@ Partial Public Class FrmDoc
             SW.Util.MostrarError(ex, "")
         End Try
     End Sub
-    Private Sub LvLog_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub LvLog_SelectedIndexChanged(sender As Object, e As EventArgs) Handles LvLog.SelectedIndexChanged
         Try
             If LvLog.SelectedItems.Count = 0 Then
                 TSB_VerDoc.Enabled = False
@@ -276,16 +276,16 @@ Partial Public Class FrmDoc
             SW.Util.MostrarError(ex, "")
         End Try
     End Sub
-    Private Sub BAbrirDoc_Click(sender As Object, e As EventArgs)
+    Private Sub BAbrirDoc_Click(sender As Object, e As EventArgs) Handles BAbrirDoc.Click
         AbrirUltimoDocumento()
     End Sub
-    Private Sub BVerAsiento_Click(sender As Object, e As EventArgs)
+    Private Sub BVerAsiento_Click(sender As Object, e As EventArgs) Handles BVerAsiento.Click
         VerAsiento()
     End Sub
     Private Sub BVerCartera_Click(sender As Object, e As EventArgs) Handles BVerCartera.Click
         VerCartera()
     End Sub
-    Private Sub LProveedor_Click(sender As Object, e As EventArgs)
+    Private Sub LProveedor_Click(sender As Object, e As EventArgs) Handles LProveedor.Click
         Try
             If LProveedor.Text = "" Then Exit Sub
             NXE?.StrNax?.ProveedorNexusEditar(LProveedor.Text)

@@ -155,7 +155,7 @@ Partial Public Class FrmDoc
         End Try
     End Sub
 
-    Private Sub LTotal_TextChanged(sender As Object, e As EventArgs)
+    Private Sub LTotal_TextChanged(sender As Object, e As EventArgs) Handles LTotal.TextChanged
         Try
             Try
                 ' Green means a numeric, non-zero total. Empty, non-numeric and zero all show
@@ -180,7 +180,7 @@ Partial Public Class FrmDoc
         My.Settings.PedirDescripcionArticuloCero = PedirDescripcionArticuloCeroMenuItem.Checked
     End Sub
 
-    Private Sub PictDoc_Click(sender As Object, e As EventArgs)
+    Private Sub PictDoc_Click(sender As Object, e As EventArgs) Handles PictDoc.Click
 
     End Sub
 
@@ -476,7 +476,7 @@ Partial Public Class FrmDoc
         End Try
     End Sub
 
-    Private Sub LProveedorNombre_TextChanged(sender As Object, e As EventArgs)
+    Private Sub LProveedorNombre_TextChanged(sender As Object, e As EventArgs) Handles LProveedorNombre.TextChanged
         ' Lines belong to one supplier, so any change of supplier name empties the grid.
         VaciarGridLineas()
     End Sub

@@ -203,12 +203,12 @@ Partial Public Class FrmDoc
 
                 Dim CodPro As String = IdTercero.Codigo
                 Dim nPro As String = IdTercero.Nombre
-                Dim TipIva As String = IdTercero.TipIva
-                Dim ForPag As String = IdTercero.ForPag
+                Dim TipIva As String = IdTercero.VatType
+                Dim ForPag As String = IdTercero.PaymentMethod
                 Dim DocPag As String = IdTercero.DocPag
                 Dim Tar As String = IdTercero.Tarifa
                 Dim Banco As String = IdTercero.Banco
-                Dim Nif As String = IdTercero.Nif
+                Dim Nif As String = IdTercero.TaxId
 
                 ' VAT type is placed before the default article is written, so it applies to the
                 ' lines already in the grid.
@@ -369,7 +369,7 @@ Partial Public Class FrmDoc
         RehacerCombos()
     End Sub
 
-    Private Sub TSB_Copiar_Click(sender As Object, e As EventArgs)
+    Private Sub TSB_Copiar_Click(sender As Object, e As EventArgs) Handles TSB_Copiar.Click
         SW.Form.Control.LV.Copiar(Me.LvLog, True, False)
     End Sub
 
@@ -392,11 +392,11 @@ Partial Public Class FrmDoc
         End Try
     End Function
 
-    Private Sub TSB_Borrar_Click(sender As Object, e As EventArgs)
+    Private Sub TSB_Borrar_Click(sender As Object, e As EventArgs) Handles TSB_Borrar.Click
         BorrarLog()
     End Sub
 
-    Private Sub BProcesar_Click(sender As Object, e As EventArgs)
+    Private Sub BProcesar_Click(sender As Object, e As EventArgs) Handles BProcesar.Click
         Procesar()
     End Sub
 

@@ -4,12 +4,13 @@ Imports System.Runtime.CompilerServices
 Public Module Datos
 
     ''' <summary>
-    ''' Returns the text before the first Separador and leaves the text after it in Cadena. Without
-    ''' Separador in Cadena, returns all of Cadena and leaves it empty.
+    ''' Returns the text before the first Separador (a space when "") and leaves the text after it in Cadena.
+    ''' Without Separador in Cadena, returns all of Cadena and leaves it empty.
     ''' </summary>
     Public Function VCad(ByRef Cadena As String, Separador As String) As String
         If Cadena Is Nothing Then Cadena = ""
-        Dim i As Integer = If(String.IsNullOrEmpty(Separador), -1, Cadena.IndexOf(Separador, StringComparison.Ordinal))
+        If String.IsNullOrEmpty(Separador) Then Separador = " "
+        Dim i As Integer = Cadena.IndexOf(Separador, StringComparison.Ordinal)
         Dim Valor As String
         If i < 0 Then
             Valor = Cadena

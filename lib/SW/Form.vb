@@ -17,6 +17,12 @@ Namespace Form
             Return DxFW.Forms.Position.Save(Ventana, Clave, Controles, Propiedades, Valores)
         End Function
 
+        ''' <summary>The window keeps its place and size: put back when it loads, saved when it closes.</summary>
+        Public Shared Sub GenerarEventosMantenerPosicion(Ventana As Windows.Forms.Form)
+            AddHandler Ventana.Load, Sub() Recuperar(Ventana, "")
+            AddHandler Ventana.FormClosing, Sub() Guardar(Ventana, "")
+        End Sub
+
     End Class
 
     ''' <summary>Keyboard behaviour added to editors.</summary>

@@ -2,7 +2,7 @@ Imports DorriTix
 Imports VALRITO.Data
 
 ''' <summary>The link with a3ERP of the session (DorriTix's __PridaTec) and the windows of a3ERP that DocusOCR opens.</summary>
-Public Class CnxNax
+Partial Public Class CnxNax
 
     Public ReadOnly Property StrActiveX As __PridaTec
 

@@ -26,6 +26,17 @@ Public Class FrmMain
     ''' <summary>Shows the sheets of the workbook; the window's title names it.</summary>
     Public Sub Abrir(Archivo As String)
         TabHojas.TabPages.Clear()
+        For Each tabla In LeerLibro(Archivo)
+            Dim pagina As New TabPage(tabla.TableName)
+            pagina.Controls.Add(New DataGridView With {.Dock = DockStyle.Fill, .DataSource = tabla, .ReadOnly = True, .AllowUserToAddRows = False})
+            TabHojas.TabPages.Add(pagina)
+        Next
+        Text = "Excelerator - " & IO.Path.GetFileName(Archivo)
+    End Sub
+
+    ''' <summary>The sheets of the workbook (.xlsx), a table each named as the sheet, its columns named by their letters, its values as text.</summary>
+    Public Shared Function LeerLibro(Archivo As String) As List(Of DataTable)
+        Dim hojas As New List(Of DataTable)
         Using libro = SpreadsheetDocument.Open(Archivo, False)
             Dim textos = libro.WorkbookPart.SharedStringTablePart?.SharedStringTable.Elements(Of SharedStringItem)().Select(Function(s) s.InnerText).ToArray()
             For Each hoja In libro.WorkbookPart.Workbook.Descendants(Of Sheet)()
@@ -40,17 +51,18 @@ Public Class FrmMain
                         End While
                         Dim v = If(celda.CellValue?.Text, celda.InnerText)
                         If celda.DataType IsNot Nothing AndAlso celda.DataType.Value = CellValues.SharedString Then v = textos(CInt(v))
+                        ' A number is kept in the workbook as the invariant culture writes it: it is shown as the machine writes it.
+                        Dim n As Double
+                        If celda.DataType Is Nothing AndAlso Double.TryParse(v, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, n) Then v = n.ToString()
                         r(col) = v
                     Next
                     tabla.Rows.Add(r)
                 Next
-                Dim pagina As New TabPage(hoja.Name)
-                pagina.Controls.Add(New DataGridView With {.Dock = DockStyle.Fill, .DataSource = tabla, .ReadOnly = True, .AllowUserToAddRows = False})
-                TabHojas.TabPages.Add(pagina)
+                hojas.Add(tabla)
             Next
         End Using
-        Text = "Excelerator - " & IO.Path.GetFileName(Archivo)
-    End Sub
+        Return hojas
+    End Function
 
     ''' <summary>The letters of a column (0 is A, 26 is AA).</summary>
     Private Shared Function Letras(Columna As Integer) As String

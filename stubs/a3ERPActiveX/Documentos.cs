@@ -58,10 +58,15 @@ namespace a3ERPActiveX
 
     public class PedidoClass : Documento, Pedido { public PedidoClass() : base("PED") { } }
 
+    public class AlbaranClass : Documento { public AlbaranClass() : base("ALB") { } }
+
+    public class OfertaClass : Documento { public OfertaClass() : base("OFE") { } }
+
     /// <summary>
     /// A purchase or sale document of one kind (OFE, PED, ALB, FAC, DEP): header CABE{kind}{C|V} with id ID{kind}{C|V},
     /// lines in its line table with NUMLIN{kind}. Lines take their article's description and the header's VAT type
-    /// when not given; the base is units x price less the discounts; Anade writes header and lines at once.
+    /// when not given; the base is units x price less the discounts; Anade writes header and lines at once, and for a new
+    /// invoice with accounting effects (repercusionesContables) its journal entry, whose number goes to NUMAPUNTE.
     /// </summary>
     public abstract class Documento
     {
@@ -71,7 +76,7 @@ namespace a3ERPActiveX
         };
 
         readonly string _kind;
-        bool _compra, _cartera, _started;
+        bool _compra, _cartera, _contabilizar, _started;
         decimal _id;
         DataTable _header, _lines;
         DataRow _line;
@@ -129,7 +134,10 @@ namespace a3ERPActiveX
             Header["SERIE"] = "1";
             if (_header.Columns.Contains("CONTABLE")) Header["CONTABLE"] = esContable;
             _cartera = generarCartera;
+            _contabilizar = repercusionesContables;
         });
+
+        public void Nuevo(string fecha, string codTercero, bool esCompra) => Nuevo(fecha, codTercero, esCompra, false, false, false);
 
         public void Modifica(decimal idFactura, bool esCompra) => Session.Run(() => Start(esCompra, idFactura));
 
@@ -204,6 +212,7 @@ namespace a3ERPActiveX
             string table = HeaderTable(_kind, _compra), linesTable = LineTables[_kind];
             if (_id == 0 && h["NUMDOC"] == DBNull.Value)
                 h["NUMDOC"] = Convert.ToInt32(Data.Value($"SELECT COALESCE(MAX(NUMDOC),0) FROM {table} WHERE SERIE=@p0", h["SERIE"])) + 1;
+            var entry = _kind == "FAC" && _id == 0 && _contabilizar ? Entry(h, lines) : null;
             var cols = _header.Columns.Cast<DataColumn>().Where(c => c.ColumnName != IdCol && h[c] != DBNull.Value).ToList();
             _id = Data.With((cn, tr) =>
             {
@@ -226,11 +235,33 @@ namespace a3ERPActiveX
                 }
                 if (_cartera && _kind == "FAC" && _id == 0)
                     Db.Command(cn, tr, $"INSERT INTO CARTERA ({IdCol},COD{Side},FECHA,IMPORTE) VALUES (@p0,@p1,@p2,@p3)", new object[] { id, h["COD" + Side], h["FECHA"], h["TOTDOC"] }).ExecuteNonQuery();
+                foreach (var a in entry ?? new object[0][])
+                    Db.Command(cn, tr, "INSERT INTO APUNTES (NUMAPUNTE,FECHA,CUENTA,DESCAPU,DEBE,HABER) VALUES (@p0,@p1,@p2,@p3,@p4,@p5)", a).ExecuteNonQuery();
                 return id;
             });
             h[IdCol] = _id;
             return _id;
         });
+
+        /// <summary>
+        /// The journal entry of a new invoice, its number in the header: a purchase debits the lines' accounts (the
+        /// article's purchase account when the line names none) and the VAT supported and credits the supplier; a sale
+        /// the other way round, on the sales accounts, the VAT charged and the customer.
+        /// </summary>
+        object[][] Entry(DataRow h, List<DataRow> lines)
+        {
+            int number = Convert.ToInt32(Data.Value("SELECT COALESCE(MAX(NUMAPUNTE),0) + 1 FROM APUNTES"));
+            h["NUMAPUNTE"] = number;
+            string Account(string prefix) => Convert.ToString(Data.Value("SELECT MIN(CUENTA) FROM CUENTAS WHERE CUENTA LIKE @p0", prefix + "%"));
+            string LineAccount(DataRow l) => l.Table.Columns.Contains("CUENTA") && !string.IsNullOrWhiteSpace(l["CUENTA"].ToString()) ? l["CUENTA"].ToString()
+                : _compra && l["CODART"] != DBNull.Value ? Convert.ToString(Data.Value("SELECT CTACOMPRA FROM ARTICULO WHERE LTRIM(CODART)=@p0", l["CODART"].ToString().Trim())) : "";
+            string party = Convert.ToString(Data.Value($"SELECT CUENTA FROM {(_compra ? "PROVEED" : "CLIENTES")} WHERE LTRIM(COD{Side})=@p0", h["COD" + Side].ToString().Trim()));
+            var amounts = lines.GroupBy(l => LineAccount(l) is string a && a != "" ? a : Account(_compra ? "600" : "700")).Select(g => (g.Key, g.Sum(l => Convert.ToDecimal(l["BASELIN"])), _compra))
+                .Append((Account(_compra ? "472" : "477"), Convert.ToDecimal(h["TOTIVA"]), _compra))
+                .Append((party != "" ? party : Account(_compra ? "400" : "430"), Convert.ToDecimal(h["TOTDOC"]), !_compra));
+            string text = "Fra. " + h["REFERENCIA"];
+            return amounts.Where(a => a.Item2 != 0).Select(a => new object[] { number, h["FECHA"], a.Item1, text, a.Item3 ? a.Item2 : 0, a.Item3 ? 0 : a.Item2 }).ToArray();
+        }
 
         public void Cancela() => Session.Run(() => { _header = null; _lines = null; _line = null; _id = 0; });
 

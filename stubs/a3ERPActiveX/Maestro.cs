@@ -54,7 +54,8 @@ namespace a3ERPActiveX
         {
             { "ARTICULOS", ("ARTICULO", "CODART") }, { "CUENTAS", ("CUENTAS", "CUENTA") }, { "CLIENTES", ("CLIENTES", "CODCLI") },
             { "PROVEEDORES", ("PROVEED", "CODPRO") }, { "BANCOS", ("BANCOS", "CODBAN") },
-            { "FORMASPAGO", ("FORMAPAG", "FORPAG") }, { "DOCUMENTOSPAGO", ("DOCPAGO", "DOCPAG") }, { "ASIENTOS", ("APUNTES", "IDAPUNTE") },
+            { "FORMASPAGO", ("FORMAPAG", "FORPAG") }, { "DOCUMENTOSPAGO", ("DOCPAGO", "DOCPAG") }, { "ASIENTOS", ("APUNTES", "NUMAPUNTE") },
+            { "CARTERA", ("CARTERA", "NUMCARTERA") },
         };
 
         string _table, _key;

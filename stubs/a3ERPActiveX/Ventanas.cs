@@ -73,7 +73,10 @@ namespace a3ERPActiveX
                 w.Controls.Add(Grid(db.Table($"SELECT * FROM {table} ORDER BY {keyCol}")));
             else
             {
-                var row = db.Row($"SELECT * FROM {table} WHERE {keyCol}=@p0", key) ?? throw new Exception($"No existe {key} en {table}");
+                var rows = db.Table($"SELECT * FROM {table} WHERE {keyCol}=@p0", key);
+                if (rows.Rows.Count == 0) throw new Exception($"No existe {key} en {table}");
+                if (rows.Rows.Count > 1) lines = table; // the rows of a journal entry, in a grid
+                var row = rows.Rows[0];
                 var fields = new DataTable();
                 fields.Columns.Add("Campo");
                 fields.Columns.Add("Valor");

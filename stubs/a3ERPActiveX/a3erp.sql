@@ -14,15 +14,15 @@ INSERT INTO __EMPRESASUSUARIO VALUES (1, 'ADMIN'), (2, 'ADMIN');
 CREATE DATABASE A3DEMO;
 USE A3DEMO;
 CREATE TABLE DATOSEMP (IDDATEMP int PRIMARY KEY, GUIDEMPRESA varchar(40), NOMEMP varchar(100), ALIAS varchar(30), NIFEMP varchar(20));
-CREATE TABLE DATOSCONFIG (ACTMULTIEMPRESA bit);
-CREATE TABLE TIPOIVA (TIPIVA varchar(10) PRIMARY KEY, DESCIVA varchar(50), PORIVA decimal(5,2));
+CREATE TABLE DATOSCONFIG (ACTMULTIEMPRESA bit, NUMDESCUENTOS int, MONEDA varchar(5), PRECIOALCAMBIARUNIDADES bit);
+CREATE TABLE TIPOIVA (TIPIVA varchar(10) PRIMARY KEY, DESCIVA varchar(50), PORIVA decimal(5,2), TIPIVASUST varchar(10), FECHASUST datetime);
 CREATE TABLE PROVEED (CODPRO varchar(15) PRIMARY KEY, NOMPRO varchar(100), RAZON varchar(100), PROALIAS varchar(30), NIFPRO varchar(20), DIRPRO1 varchar(100),
   TELPRO varchar(20), TEL2PRO varchar(20), FAXPRO varchar(20), E_MAIL varchar(100), PAGINAWEB varchar(100), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10),
-  TARIFA varchar(10), CODBAN varchar(10), DTOPRO decimal(5,2), CUENTA varchar(20));
+  TARIFA varchar(10), CODBAN varchar(10), DTOPRO varchar(10), CUENTA varchar(20), PARAM1 varchar(50));
 CREATE TABLE CLIENTES (CODCLI varchar(15) PRIMARY KEY, NOMCLI varchar(100), RAZON varchar(100), CLIALIAS varchar(30), NIFCLI varchar(20), DIRCLI1 varchar(100),
   TELCLI varchar(20), TELCLI2 varchar(20), FAXCLI varchar(20), E_MAIL varchar(100), PAGINAWEB varchar(100), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10),
-  TARIFA varchar(10), CODBAN varchar(10), DTOCLI decimal(5,2), CUENTA varchar(20));
-CREATE TABLE ARTICULO (CODART varchar(15) PRIMARY KEY, DESCART varchar(100), PRCCOMPRA decimal(18,4), PRCVENTA decimal(18,4), TIPIVA varchar(10), BLOQUEADO bit DEFAULT 0);
+  TARIFA varchar(10), CODBAN varchar(10), DTOCLI varchar(10), CUENTA varchar(20));
+CREATE TABLE ARTICULO (CODART varchar(15) PRIMARY KEY, DESCART varchar(100), PRCCOMPRA decimal(18,4), PRCVENTA decimal(18,4), TIPIVA varchar(10), BLOQUEADO bit DEFAULT 0, CTACOMPRA varchar(20) DEFAULT '60000000');
 CREATE TABLE REFPRO (CODART varchar(15), CODPRO varchar(15), REFERENCIA varchar(30));
 CREATE TABLE CUENTAS (CUENTA varchar(20) PRIMARY KEY, DESCCUE varchar(100));
 CREATE TABLE BANCOS (CODBAN varchar(10) PRIMARY KEY, NOMBAN varchar(100), CUENTA varchar(20), CTARIESGO varchar(20));
@@ -30,73 +30,74 @@ CREATE TABLE PROVINCI (ID int IDENTITY(1,1) PRIMARY KEY, CODPROVI varchar(5), NO
 CREATE TABLE VINCULOS (ID int IDENTITY(1,1) PRIMARY KEY, TIPO varchar(20), IDENT varchar(50), TIPOHIJO varchar(20), IDENTHIJO varchar(255), DESCRIPCION varchar(100));
 CREATE TABLE CARTERA (NUMCARTERA int IDENTITY(1,1) PRIMARY KEY, IDFACC int, IDFACV int, CODPRO varchar(15), CODCLI varchar(15), FECHA datetime, IMPORTE decimal(18,2));
 CREATE TABLE FORMAPAG (FORPAG varchar(10) PRIMARY KEY, DESCFOR varchar(50));
-CREATE TABLE DOCPAGO (DOCPAG varchar(10) PRIMARY KEY, DESCDOC varchar(50));
+CREATE TABLE DOCPAGO (DOCPAG varchar(10) PRIMARY KEY, DESCDOC varchar(50), ENVIAR bit DEFAULT 0);
 CREATE TABLE APUNTES (IDAPUNTE int IDENTITY(1,1) PRIMARY KEY, NUMAPUNTE int, FECHA datetime, CUENTA varchar(20), DESCAPU varchar(100), DEBE decimal(18,2), HABER decimal(18,2));
 CREATE TABLE CABEOFEC (IDOFEC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE CABEOFEV (IDOFEV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE LINEOFER (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDOFEC int, IDOFEV int, NUMLINOFE int, CODART varchar(15), DESCLIN varchar(100),
   UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
   TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
 CREATE TABLE CABEPEDC (IDPEDC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE CABEPEDV (IDPEDV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE LINEPEDI (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDPEDC int, IDPEDV int, NUMLINPED int, CODART varchar(15), DESCLIN varchar(100),
   UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
   TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
 CREATE TABLE CABEALBC (IDALBC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE CABEALBV (IDALBV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE LINEALBA (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDALBC int, IDALBV int, NUMLINALB int, CODART varchar(15), DESCLIN varchar(100),
   UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
   TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
 CREATE TABLE CABEFACC (IDFACC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE CABEFACV (IDFACV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE LINEFACT (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDFACC int, IDFACV int, NUMLINFAC int, CODART varchar(15), DESCLIN varchar(100),
   UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
-  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
+  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30), CUENTA varchar(20));
 CREATE TABLE __CABEDEPC (IDDEPC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE __CABEDEPV (IDDEPV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE __LINEDEP (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDDEPC int, IDDEPV int, NUMLINDEP int, CODART varchar(15), DESCLIN varchar(100),
   UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
   TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
-INSERT INTO DATOSCONFIG VALUES (0);
+INSERT INTO DATOSCONFIG VALUES (0, 2, 'EURO', 0);
 INSERT INTO FORMAPAG VALUES ('1', 'Contado'), ('2', '30 dias');
-INSERT INTO DOCPAGO VALUES ('1', 'Transferencia'), ('2', 'Recibo domiciliado');
-INSERT INTO TIPOIVA VALUES ('ORD21', 'General 21%', 21), ('RED10', 'Reducido 10%', 10), ('SRE4', 'Superreducido 4%', 4), ('EXE', 'Exento', 0);
+INSERT INTO DOCPAGO VALUES ('1', 'Transferencia', 1), ('2', 'Recibo domiciliado', 0);
+INSERT INTO TIPOIVA (TIPIVA, DESCIVA, PORIVA) VALUES ('ORD21', 'General 21%', 21), ('RED10', 'Reducido 10%', 10), ('SRE4', 'Superreducido 4%', 4), ('EXE', 'Exento', 0);
+INSERT INTO TIPOIVA VALUES ('ORD18', 'General 18%', 18, 'ORD21', '2012-09-01');
 INSERT INTO PROVINCI (CODPROVI, NOMPROVI) VALUES ('08', 'BARCELONA'), ('28', 'MADRID'), ('46', 'VALENCIA');
 INSERT INTO DATOSEMP VALUES (1, '5D2B8E10-0001-4C3A-9A61-DEMO00000001', 'DEMO DISTRIBUCIONES S.L.', 'DEMO', 'B99999999');
-INSERT INTO PROVEED (CODPRO, NOMPRO, RAZON, NIFPRO, DIRPRO1, TELPRO, E_MAIL, TIPIVA, FORPAG, DOCPAG, CODBAN, CUENTA) VALUES
-  ('1', 'SUMINISTROS NORTE S.L.', 'SUMINISTROS NORTE S.L.', 'B11111111', 'C/ Mayor 1, Bilbao', '944000001', 'pedidos@norte.example', 'ORD21', '1', '1', '1', '40000001'),
-  ('2', 'PAPELERIA CENTRAL S.A.', 'PAPELERIA CENTRAL S.A.', 'A22222222', 'Av. Central 22, Madrid', '910000002', 'ventas@central.example', 'ORD21', '1', '1', '1', '40000002'),
-  ('3', 'TRANSPORTES RAPIDOS S.L.', 'TRANSPORTES RAPIDOS S.L.', 'B33333333', 'Pol. Ind. Sur 3, Valencia', '960000003', 'info@rapidos.example', 'ORD21', '1', '1', '1', '40000003');
+INSERT INTO PROVEED (CODPRO, NOMPRO, RAZON, NIFPRO, DIRPRO1, TELPRO, E_MAIL, TIPIVA, FORPAG, DOCPAG, CODBAN, CUENTA, PARAM1) VALUES
+  ('1', 'SUMINISTROS NORTE S.L.', 'SUMINISTROS NORTE S.L.', 'B11111111', 'C/ Mayor 1, Bilbao', '944000001', 'pedidos@norte.example', 'ORD21', '1', '1', '1', '40000001', 'PAP001'),
+  ('2', 'PAPELERIA CENTRAL S.A.', 'PAPELERIA CENTRAL S.A.', 'A22222222', 'Av. Central 22, Madrid', '910000002', 'ventas@central.example', 'ORD21', '1', '1', '1', '40000002', NULL),
+  ('3', 'TRANSPORTES RAPIDOS S.L.', 'TRANSPORTES RAPIDOS S.L.', 'B33333333', 'Pol. Ind. Sur 3, Valencia', '960000003', 'info@rapidos.example', 'ORD21', '1', '1', '1', '40000003', 'TRA001');
 INSERT INTO CLIENTES (CODCLI, NOMCLI, RAZON, NIFCLI, DIRCLI1, TELCLI, TIPIVA, FORPAG, DOCPAG, CODBAN, CUENTA) VALUES
   ('1', 'COMERCIAL SUR S.L.', 'COMERCIAL SUR S.L.', 'B44444444', 'C/ Sol 4, Sevilla', '954000004', 'ORD21', '1', '1', '1', '43000001'),
   ('2', 'HOSTELERIA ESTE S.A.', 'HOSTELERIA ESTE S.A.', 'A55555555', 'C/ Mar 5, Alicante', '965000005', 'ORD21', '1', '1', '1', '43000002');
@@ -153,15 +154,15 @@ INSERT INTO CARTERA (IDFACC, IDFACV, CODPRO, CODCLI, FECHA, IMPORTE) VALUES (1, 
 CREATE DATABASE A3PRUEBAS;
 USE A3PRUEBAS;
 CREATE TABLE DATOSEMP (IDDATEMP int PRIMARY KEY, GUIDEMPRESA varchar(40), NOMEMP varchar(100), ALIAS varchar(30), NIFEMP varchar(20));
-CREATE TABLE DATOSCONFIG (ACTMULTIEMPRESA bit);
-CREATE TABLE TIPOIVA (TIPIVA varchar(10) PRIMARY KEY, DESCIVA varchar(50), PORIVA decimal(5,2));
+CREATE TABLE DATOSCONFIG (ACTMULTIEMPRESA bit, NUMDESCUENTOS int, MONEDA varchar(5), PRECIOALCAMBIARUNIDADES bit);
+CREATE TABLE TIPOIVA (TIPIVA varchar(10) PRIMARY KEY, DESCIVA varchar(50), PORIVA decimal(5,2), TIPIVASUST varchar(10), FECHASUST datetime);
 CREATE TABLE PROVEED (CODPRO varchar(15) PRIMARY KEY, NOMPRO varchar(100), RAZON varchar(100), PROALIAS varchar(30), NIFPRO varchar(20), DIRPRO1 varchar(100),
   TELPRO varchar(20), TEL2PRO varchar(20), FAXPRO varchar(20), E_MAIL varchar(100), PAGINAWEB varchar(100), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10),
-  TARIFA varchar(10), CODBAN varchar(10), DTOPRO decimal(5,2), CUENTA varchar(20));
+  TARIFA varchar(10), CODBAN varchar(10), DTOPRO varchar(10), CUENTA varchar(20), PARAM1 varchar(50));
 CREATE TABLE CLIENTES (CODCLI varchar(15) PRIMARY KEY, NOMCLI varchar(100), RAZON varchar(100), CLIALIAS varchar(30), NIFCLI varchar(20), DIRCLI1 varchar(100),
   TELCLI varchar(20), TELCLI2 varchar(20), FAXCLI varchar(20), E_MAIL varchar(100), PAGINAWEB varchar(100), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10),
-  TARIFA varchar(10), CODBAN varchar(10), DTOCLI decimal(5,2), CUENTA varchar(20));
-CREATE TABLE ARTICULO (CODART varchar(15) PRIMARY KEY, DESCART varchar(100), PRCCOMPRA decimal(18,4), PRCVENTA decimal(18,4), TIPIVA varchar(10), BLOQUEADO bit DEFAULT 0);
+  TARIFA varchar(10), CODBAN varchar(10), DTOCLI varchar(10), CUENTA varchar(20));
+CREATE TABLE ARTICULO (CODART varchar(15) PRIMARY KEY, DESCART varchar(100), PRCCOMPRA decimal(18,4), PRCVENTA decimal(18,4), TIPIVA varchar(10), BLOQUEADO bit DEFAULT 0, CTACOMPRA varchar(20) DEFAULT '60000000');
 CREATE TABLE REFPRO (CODART varchar(15), CODPRO varchar(15), REFERENCIA varchar(30));
 CREATE TABLE CUENTAS (CUENTA varchar(20) PRIMARY KEY, DESCCUE varchar(100));
 CREATE TABLE BANCOS (CODBAN varchar(10) PRIMARY KEY, NOMBAN varchar(100), CUENTA varchar(20), CTARIESGO varchar(20));
@@ -169,70 +170,76 @@ CREATE TABLE PROVINCI (ID int IDENTITY(1,1) PRIMARY KEY, CODPROVI varchar(5), NO
 CREATE TABLE VINCULOS (ID int IDENTITY(1,1) PRIMARY KEY, TIPO varchar(20), IDENT varchar(50), TIPOHIJO varchar(20), IDENTHIJO varchar(255), DESCRIPCION varchar(100));
 CREATE TABLE CARTERA (NUMCARTERA int IDENTITY(1,1) PRIMARY KEY, IDFACC int, IDFACV int, CODPRO varchar(15), CODCLI varchar(15), FECHA datetime, IMPORTE decimal(18,2));
 CREATE TABLE FORMAPAG (FORPAG varchar(10) PRIMARY KEY, DESCFOR varchar(50));
-CREATE TABLE DOCPAGO (DOCPAG varchar(10) PRIMARY KEY, DESCDOC varchar(50));
+CREATE TABLE DOCPAGO (DOCPAG varchar(10) PRIMARY KEY, DESCDOC varchar(50), ENVIAR bit DEFAULT 0);
 CREATE TABLE APUNTES (IDAPUNTE int IDENTITY(1,1) PRIMARY KEY, NUMAPUNTE int, FECHA datetime, CUENTA varchar(20), DESCAPU varchar(100), DEBE decimal(18,2), HABER decimal(18,2));
 CREATE TABLE CABEOFEC (IDOFEC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE CABEOFEV (IDOFEV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE LINEOFER (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDOFEC int, IDOFEV int, NUMLINOFE int, CODART varchar(15), DESCLIN varchar(100),
   UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
   TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
 CREATE TABLE CABEPEDC (IDPEDC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE CABEPEDV (IDPEDV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE LINEPEDI (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDPEDC int, IDPEDV int, NUMLINPED int, CODART varchar(15), DESCLIN varchar(100),
   UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
   TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
 CREATE TABLE CABEALBC (IDALBC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE CABEALBV (IDALBV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE LINEALBA (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDALBC int, IDALBV int, NUMLINALB int, CODART varchar(15), DESCLIN varchar(100),
   UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
   TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
 CREATE TABLE CABEFACC (IDFACC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE CABEFACV (IDFACV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE LINEFACT (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDFACC int, IDFACV int, NUMLINFAC int, CODART varchar(15), DESCLIN varchar(100),
   UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
-  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
+  TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30), CUENTA varchar(20));
 CREATE TABLE __CABEDEPC (IDDEPC int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODPRO varchar(15), NOMPRO varchar(100), NIFPRO varchar(20), RAZON varchar(100), DTOPRO varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE __CABEDEPV (IDDEPV int IDENTITY(1,1) PRIMARY KEY, SERIE varchar(10), NUMDOC int, FECHA datetime, REFERENCIA varchar(50),
-  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI decimal(5,2), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
+  CODCLI varchar(15), NOMCLI varchar(100), NIFCLI varchar(20), RAZON varchar(100), DTOCLI varchar(10), TIPIVA varchar(10), FORPAG varchar(10), DOCPAG varchar(10), CODBAN varchar(10),
   BASE decimal(18,2), TOTIVA decimal(18,2), TOTDOC decimal(18,2), CODMON varchar(5) DEFAULT 'EURO', CENTROCOSTE varchar(20), CENTROCOSTE2 varchar(20), CENTROCOSTE3 varchar(20),
   PARAM1 varchar(50), PARAM2 varchar(50), PARAM3 varchar(50), OBSERVACIONES varchar(255), CONTABLE bit DEFAULT 0, BORRADOR bit DEFAULT 0, NUMAPUNTE int);
 CREATE TABLE __LINEDEP (IDLIN int IDENTITY(1,1) PRIMARY KEY, IDDEPC int, IDDEPV int, NUMLINDEP int, CODART varchar(15), DESCLIN varchar(100),
   UNIDADES decimal(18,4), PRECIO decimal(18,4), PRCMONEDA decimal(18,4), DESC1 decimal(5,2), DESC2 decimal(5,2), DESC3 decimal(5,2), DESC4 decimal(5,2),
   TIPIVA varchar(10), BASELIN decimal(18,2), LOTE varchar(30), NUMSERIE varchar(30));
-INSERT INTO DATOSCONFIG VALUES (0);
+INSERT INTO DATOSCONFIG VALUES (0, 2, 'EURO', 0);
 INSERT INTO FORMAPAG VALUES ('1', 'Contado'), ('2', '30 dias');
-INSERT INTO DOCPAGO VALUES ('1', 'Transferencia'), ('2', 'Recibo domiciliado');
-INSERT INTO TIPOIVA VALUES ('ORD21', 'General 21%', 21), ('RED10', 'Reducido 10%', 10), ('SRE4', 'Superreducido 4%', 4), ('EXE', 'Exento', 0);
+INSERT INTO DOCPAGO VALUES ('1', 'Transferencia', 1), ('2', 'Recibo domiciliado', 0);
+INSERT INTO TIPOIVA (TIPIVA, DESCIVA, PORIVA) VALUES ('ORD21', 'General 21%', 21), ('RED10', 'Reducido 10%', 10), ('SRE4', 'Superreducido 4%', 4), ('EXE', 'Exento', 0);
+INSERT INTO TIPOIVA VALUES ('ORD18', 'General 18%', 18, 'ORD21', '2012-09-01');
 INSERT INTO PROVINCI (CODPROVI, NOMPROVI) VALUES ('08', 'BARCELONA'), ('28', 'MADRID'), ('46', 'VALENCIA');
 INSERT INTO DATOSEMP VALUES (1, '5D2B8E10-0002-4C3A-9A61-PRUEBAS00002', 'PRUEBAS INDUSTRIALES S.A.', 'PRUEBAS', 'A88888888');
-INSERT INTO PROVEED (CODPRO, NOMPRO, RAZON, NIFPRO, TIPIVA, FORPAG, DOCPAG) VALUES ('1', 'METALES OESTE S.L.', 'METALES OESTE S.L.', 'B66666666', 'ORD21', '1', '1');
+INSERT INTO PROVEED (CODPRO, NOMPRO, RAZON, NIFPRO, TIPIVA, FORPAG, DOCPAG, CODBAN, CUENTA, PARAM1) VALUES
+  ('1', 'METALES OESTE S.L.', 'METALES OESTE S.L.', 'B66666666', 'ORD21', '2', '1', '1', '40000001', 'CHA001'),
+  ('2', 'ELECTRICIDAD ANTIGUA S.L.', 'ELECTRICIDAD ANTIGUA S.L.', 'B12121212', 'ORD18', '1', '2', '1', '40000002', NULL);
+INSERT INTO BANCOS VALUES ('1', 'BANCO PRUEBAS', '57200001', '52000001');
+INSERT INTO CUENTAS VALUES ('40000001', 'METALES OESTE S.L.'), ('40000002', 'ELECTRICIDAD ANTIGUA S.L.'), ('43000001', 'TALLERES CENTRO S.L.'), ('47200001', 'IVA soportado'),
+  ('47700001', 'IVA repercutido'), ('57200001', 'BANCO PRUEBAS'), ('60000000', 'Compras de mercaderias'), ('62800000', 'Suministros'), ('70000000', 'Ventas de mercaderias');
 INSERT INTO CLIENTES (CODCLI, NOMCLI, RAZON, NIFCLI, TIPIVA, FORPAG, DOCPAG) VALUES ('1', 'TALLERES CENTRO S.L.', 'TALLERES CENTRO S.L.', 'B77777777', 'ORD21', '1', '1');
 INSERT INTO ARTICULO (CODART, DESCART, PRCCOMPRA, PRCVENTA, TIPIVA) VALUES ('0', 'ARTICULO GENERICO', 0, 0, 'ORD21'), ('CHA001', 'Chapa de acero 2 mm', 12, 18, 'ORD21');
 INSERT INTO CABEFACC (SERIE, NUMDOC, FECHA, REFERENCIA, CODPRO, NOMPRO, NIFPRO, TIPIVA, BASE, TOTIVA, TOTDOC) VALUES
