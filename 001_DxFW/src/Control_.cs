@@ -34,15 +34,15 @@ namespace DxFW
         }
 
         /// <summary>
-        /// Checks that the text box holds a date (within the limits given). A good date is written
-        /// to the label in the given format; a bad one turns the box red and empties the label.
-        /// An empty box is good only when allowEmpty.
+        /// Checks that the text box holds a date (within the limits given). A good date turns the box
+        /// green and is written to the label in the given format; a bad one turns the box salmon and
+        /// empties the label. An empty box is good only when allowEmpty.
         /// </summary>
         public static bool ValidateDate(TextBox textBox, Label label, string format, bool allowEmpty, DateTime? minDate = null, DateTime? maxDate = null)
         {
             bool empty = string.IsNullOrWhiteSpace(textBox.Text);
             bool ok = DateTime.TryParse(textBox.Text, out var date) && date >= (minDate ?? DateTime.MinValue) && date <= (maxDate ?? DateTime.MaxValue);
-            textBox.BackColor = ok || (empty && allowEmpty) ? SystemColors.Window : Color.LightCoral;
+            textBox.BackColor = ok || (empty && allowEmpty) ? Color.LightGreen : Color.LightSalmon;
             label.Text = ok ? date.ToString(format) : "";
             return ok || (empty && allowEmpty);
         }

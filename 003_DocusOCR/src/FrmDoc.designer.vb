@@ -223,7 +223,7 @@ Partial Class FrmDoc
         '
         'StatusStrip1
         '
-        Me.StatusStrip1.Location = New System.Drawing.Point(0, 638)
+        Me.StatusStrip1.Location = New System.Drawing.Point(0, 578)
         Me.StatusStrip1.Name = "StatusStrip1"
         Me.StatusStrip1.Size = New System.Drawing.Size(920, 22)
         Me.StatusStrip1.TabIndex = 2
@@ -236,7 +236,7 @@ Partial Class FrmDoc
         Me.TabC.Location = New System.Drawing.Point(0, 24)
         Me.TabC.Name = "TabC"
         Me.TabC.SelectedIndex = 0
-        Me.TabC.Size = New System.Drawing.Size(920, 614)
+        Me.TabC.Size = New System.Drawing.Size(920, 554)
         Me.TabC.TabIndex = 1
         '
         'TabDocumentos
@@ -255,7 +255,7 @@ Partial Class FrmDoc
         Me.TabDocumentos.Location = New System.Drawing.Point(4, 22)
         Me.TabDocumentos.Name = "TabDocumentos"
         Me.TabDocumentos.Padding = New System.Windows.Forms.Padding(3)
-        Me.TabDocumentos.Size = New System.Drawing.Size(912, 588)
+        Me.TabDocumentos.Size = New System.Drawing.Size(912, 528)
         Me.TabDocumentos.TabIndex = 0
         Me.TabDocumentos.Text = "Documento"
         Me.TabDocumentos.UseVisualStyleBackColor = True
@@ -264,7 +264,7 @@ Partial Class FrmDoc
         '
         Me.TS_Ultimo.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripLabel1, Me.LTipoDoc, Me.ToolStripSeparator8, Me.LIdNexus, Me.ToolStripSeparator11, Me.LLNumInterno, Me.LNumInterno, Me.ToolStripSeparator12, Me.ToolStripLabel2, Me.LSerie, Me.LNumero, Me.ToolStripSeparator13, Me.LLImporte, Me.LTotalDoc, Me.ToolStripSeparator9, Me.BAbrirDoc, Me.ToolStripSeparator10, Me.BVerAsiento, Me.BVerCartera})
         Me.TS_Ultimo.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.TS_Ultimo.Location = New System.Drawing.Point(3, 560)
+        Me.TS_Ultimo.Location = New System.Drawing.Point(3, 500)
         Me.TS_Ultimo.Name = "TS_Ultimo"
         Me.TS_Ultimo.Size = New System.Drawing.Size(906, 25)
         Me.TS_Ultimo.TabIndex = 7
@@ -364,7 +364,7 @@ Partial Class FrmDoc
         '
         Me.PictDoc.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PictDoc.Location = New System.Drawing.Point(3, 3)
-        Me.PictDoc.Size = New System.Drawing.Size(898, 50)
+        Me.PictDoc.Size = New System.Drawing.Size(898, 40)
         Me.PictDoc.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PictDoc.TabStop = False
         Me.PictDoc.Name = "PictDoc"
@@ -384,29 +384,29 @@ Partial Class FrmDoc
         Me.GrDatosDocumento.Controls.Add(Me.LReferencia)
         Me.GrDatosDocumento.Controls.Add(Me.LTarifa)
         Me.GrDatosDocumento.Controls.Add(Me.PanelGenerico)
-        Me.GrDatosDocumento.Location = New System.Drawing.Point(3, 56)
-        Me.GrDatosDocumento.Size = New System.Drawing.Size(600, 175)
+        Me.GrDatosDocumento.Location = New System.Drawing.Point(3, 46)
+        Me.GrDatosDocumento.Size = New System.Drawing.Size(600, 150)
         Me.GrDatosDocumento.TabIndex = 0
         Me.GrDatosDocumento.Text = "Datos de la factura de compra"
         Me.GrDatosDocumento.Name = "GrDatosDocumento"
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(10, 25)
+        Me.Label1.Location = New System.Drawing.Point(10, 23)
         Me.Label1.Size = New System.Drawing.Size(75, 17)
         Me.Label1.Text = "Proveedor"
         Me.Label1.Name = "Label1"
         '
         'TProveedor
         '
-        Me.TProveedor.Location = New System.Drawing.Point(90, 22)
+        Me.TProveedor.Location = New System.Drawing.Point(90, 20)
         Me.TProveedor.Size = New System.Drawing.Size(100, 20)
         Me.TProveedor.TabIndex = 0
         Me.TProveedor.Name = "TProveedor"
         '
         'LProveedor
         '
-        Me.LProveedor.Location = New System.Drawing.Point(195, 25)
+        Me.LProveedor.Location = New System.Drawing.Point(195, 23)
         Me.LProveedor.Size = New System.Drawing.Size(55, 17)
         Me.LProveedor.Text = ""
         Me.LProveedor.Cursor = System.Windows.Forms.Cursors.Hand
@@ -415,7 +415,7 @@ Partial Class FrmDoc
         '
         'LProveedorNombre
         '
-        Me.LProveedorNombre.Location = New System.Drawing.Point(255, 25)
+        Me.LProveedorNombre.Location = New System.Drawing.Point(255, 23)
         Me.LProveedorNombre.Size = New System.Drawing.Size(305, 17)
         Me.LProveedorNombre.Text = ""
         Me.LProveedorNombre.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
@@ -423,7 +423,7 @@ Partial Class FrmDoc
         '
         'LNregistros
         '
-        Me.LNregistros.Location = New System.Drawing.Point(565, 25)
+        Me.LNregistros.Location = New System.Drawing.Point(565, 23)
         Me.LNregistros.Size = New System.Drawing.Size(30, 17)
         Me.LNregistros.Text = ""
         Me.LNregistros.ForeColor = System.Drawing.Color.Red
@@ -432,21 +432,21 @@ Partial Class FrmDoc
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(10, 55)
+        Me.Label4.Location = New System.Drawing.Point(10, 51)
         Me.Label4.Size = New System.Drawing.Size(75, 17)
         Me.Label4.Text = "Fecha"
         Me.Label4.Name = "Label4"
         '
         'TFecha
         '
-        Me.TFecha.Location = New System.Drawing.Point(90, 52)
+        Me.TFecha.Location = New System.Drawing.Point(90, 48)
         Me.TFecha.Size = New System.Drawing.Size(100, 20)
         Me.TFecha.TabIndex = 1
         Me.TFecha.Name = "TFecha"
         '
         'LFecha
         '
-        Me.LFecha.Location = New System.Drawing.Point(195, 55)
+        Me.LFecha.Location = New System.Drawing.Point(195, 51)
         Me.LFecha.Size = New System.Drawing.Size(95, 17)
         Me.LFecha.Text = ""
         Me.LFecha.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
@@ -454,21 +454,21 @@ Partial Class FrmDoc
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(10, 85)
+        Me.Label3.Location = New System.Drawing.Point(10, 79)
         Me.Label3.Size = New System.Drawing.Size(75, 17)
         Me.Label3.Text = "Referencia"
         Me.Label3.Name = "Label3"
         '
         'TReferencia
         '
-        Me.TReferencia.Location = New System.Drawing.Point(90, 82)
+        Me.TReferencia.Location = New System.Drawing.Point(90, 76)
         Me.TReferencia.Size = New System.Drawing.Size(100, 20)
         Me.TReferencia.TabIndex = 2
         Me.TReferencia.Name = "TReferencia"
         '
         'LReferencia
         '
-        Me.LReferencia.Location = New System.Drawing.Point(195, 85)
+        Me.LReferencia.Location = New System.Drawing.Point(195, 79)
         Me.LReferencia.Size = New System.Drawing.Size(95, 17)
         Me.LReferencia.Text = ""
         Me.LReferencia.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
@@ -476,7 +476,7 @@ Partial Class FrmDoc
         '
         'LTarifa
         '
-        Me.LTarifa.Location = New System.Drawing.Point(90, 115)
+        Me.LTarifa.Location = New System.Drawing.Point(90, 107)
         Me.LTarifa.Size = New System.Drawing.Size(100, 17)
         Me.LTarifa.Text = ""
         Me.LTarifa.Name = "LTarifa"
@@ -489,7 +489,7 @@ Partial Class FrmDoc
         Me.PanelGenerico.Controls.Add(Me.TGenericoNombre)
         Me.PanelGenerico.Controls.Add(Me.LabelControl2)
         Me.PanelGenerico.Controls.Add(Me.TGenericoCodPostal)
-        Me.PanelGenerico.Location = New System.Drawing.Point(300, 48)
+        Me.PanelGenerico.Location = New System.Drawing.Point(300, 44)
         Me.PanelGenerico.Size = New System.Drawing.Size(292, 95)
         Me.PanelGenerico.TabIndex = 3
         Me.PanelGenerico.Visible = False
@@ -551,29 +551,29 @@ Partial Class FrmDoc
         Me.GrImportes.Controls.Add(Me.Label14)
         Me.GrImportes.Controls.Add(Me.LTipIva)
         Me.GrImportes.Controls.Add(Me.LPorcIva)
-        Me.GrImportes.Location = New System.Drawing.Point(609, 56)
-        Me.GrImportes.Size = New System.Drawing.Size(292, 175)
+        Me.GrImportes.Location = New System.Drawing.Point(609, 46)
+        Me.GrImportes.Size = New System.Drawing.Size(292, 150)
         Me.GrImportes.TabIndex = 1
         Me.GrImportes.Text = "Importes"
         Me.GrImportes.Name = "GrImportes"
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(10, 25)
+        Me.Label9.Location = New System.Drawing.Point(10, 23)
         Me.Label9.Size = New System.Drawing.Size(60, 17)
         Me.Label9.Text = "Total"
         Me.Label9.Name = "Label9"
         '
         'TTotal
         '
-        Me.TTotal.Location = New System.Drawing.Point(75, 22)
+        Me.TTotal.Location = New System.Drawing.Point(75, 20)
         Me.TTotal.Size = New System.Drawing.Size(100, 20)
         Me.TTotal.TabIndex = 0
         Me.TTotal.Name = "TTotal"
         '
         'LTotal
         '
-        Me.LTotal.Location = New System.Drawing.Point(180, 25)
+        Me.LTotal.Location = New System.Drawing.Point(180, 23)
         Me.LTotal.Size = New System.Drawing.Size(105, 17)
         Me.LTotal.Text = ""
         Me.LTotal.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
@@ -582,7 +582,7 @@ Partial Class FrmDoc
         '
         'LInfoT1
         '
-        Me.LInfoT1.Location = New System.Drawing.Point(10, 50)
+        Me.LInfoT1.Location = New System.Drawing.Point(10, 44)
         Me.LInfoT1.Size = New System.Drawing.Size(270, 17)
         Me.LInfoT1.Text = "L: escribir las líneas"
         Me.LInfoT1.ForeColor = System.Drawing.Color.Gray
@@ -591,7 +591,7 @@ Partial Class FrmDoc
         '
         'LInfoT2
         '
-        Me.LInfoT2.Location = New System.Drawing.Point(10, 68)
+        Me.LInfoT2.Location = New System.Drawing.Point(10, 61)
         Me.LInfoT2.Size = New System.Drawing.Size(270, 17)
         Me.LInfoT2.Text = "U: líneas de la última factura del proveedor"
         Me.LInfoT2.ForeColor = System.Drawing.Color.Gray
@@ -600,14 +600,14 @@ Partial Class FrmDoc
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(10, 95)
+        Me.Label5.Location = New System.Drawing.Point(10, 82)
         Me.Label5.Size = New System.Drawing.Size(60, 17)
         Me.Label5.Text = "Base"
         Me.Label5.Name = "Label5"
         '
         'LBase
         '
-        Me.LBase.Location = New System.Drawing.Point(75, 95)
+        Me.LBase.Location = New System.Drawing.Point(75, 82)
         Me.LBase.Size = New System.Drawing.Size(100, 17)
         Me.LBase.Text = ""
         Me.LBase.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -615,14 +615,14 @@ Partial Class FrmDoc
         '
         'Label7
         '
-        Me.Label7.Location = New System.Drawing.Point(10, 120)
+        Me.Label7.Location = New System.Drawing.Point(10, 104)
         Me.Label7.Size = New System.Drawing.Size(60, 17)
         Me.Label7.Text = "IVA"
         Me.Label7.Name = "Label7"
         '
         'LIva
         '
-        Me.LIva.Location = New System.Drawing.Point(75, 120)
+        Me.LIva.Location = New System.Drawing.Point(75, 104)
         Me.LIva.Size = New System.Drawing.Size(100, 17)
         Me.LIva.Text = ""
         Me.LIva.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -630,14 +630,14 @@ Partial Class FrmDoc
         '
         'Label14
         '
-        Me.Label14.Location = New System.Drawing.Point(10, 145)
+        Me.Label14.Location = New System.Drawing.Point(10, 126)
         Me.Label14.Size = New System.Drawing.Size(60, 17)
         Me.Label14.Text = "Tipo IVA"
         Me.Label14.Name = "Label14"
         '
         'LTipIva
         '
-        Me.LTipIva.Location = New System.Drawing.Point(75, 145)
+        Me.LTipIva.Location = New System.Drawing.Point(75, 126)
         Me.LTipIva.Size = New System.Drawing.Size(60, 17)
         Me.LTipIva.Text = ""
         Me.LTipIva.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
@@ -645,7 +645,7 @@ Partial Class FrmDoc
         '
         'LPorcIva
         '
-        Me.LPorcIva.Location = New System.Drawing.Point(140, 145)
+        Me.LPorcIva.Location = New System.Drawing.Point(140, 126)
         Me.LPorcIva.Size = New System.Drawing.Size(60, 17)
         Me.LPorcIva.Text = ""
         Me.LPorcIva.Name = "LPorcIva"
@@ -662,29 +662,29 @@ Partial Class FrmDoc
         Me.GrPago.Controls.Add(Me.CoDocPago)
         Me.GrPago.Controls.Add(Me.Label2)
         Me.GrPago.Controls.Add(Me.CoBanco)
-        Me.GrPago.Location = New System.Drawing.Point(3, 235)
-        Me.GrPago.Size = New System.Drawing.Size(898, 80)
+        Me.GrPago.Location = New System.Drawing.Point(3, 199)
+        Me.GrPago.Size = New System.Drawing.Size(898, 75)
         Me.GrPago.TabIndex = 2
         Me.GrPago.Text = "Pago"
         Me.GrPago.Name = "GrPago"
         '
         'LLFechaPago
         '
-        Me.LLFechaPago.Location = New System.Drawing.Point(10, 25)
+        Me.LLFechaPago.Location = New System.Drawing.Point(10, 23)
         Me.LLFechaPago.Size = New System.Drawing.Size(95, 17)
         Me.LLFechaPago.Text = "Fecha de pago"
         Me.LLFechaPago.Name = "LLFechaPago"
         '
         'TFechaPago
         '
-        Me.TFechaPago.Location = New System.Drawing.Point(110, 22)
+        Me.TFechaPago.Location = New System.Drawing.Point(110, 20)
         Me.TFechaPago.Size = New System.Drawing.Size(100, 20)
         Me.TFechaPago.TabIndex = 0
         Me.TFechaPago.Name = "TFechaPago"
         '
         'LFechaPago
         '
-        Me.LFechaPago.Location = New System.Drawing.Point(215, 25)
+        Me.LFechaPago.Location = New System.Drawing.Point(215, 23)
         Me.LFechaPago.Size = New System.Drawing.Size(90, 17)
         Me.LFechaPago.Text = ""
         Me.LFechaPago.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
@@ -692,49 +692,49 @@ Partial Class FrmDoc
         '
         'LEnviar
         '
-        Me.LEnviar.Location = New System.Drawing.Point(310, 25)
+        Me.LEnviar.Location = New System.Drawing.Point(310, 23)
         Me.LEnviar.Size = New System.Drawing.Size(30, 17)
         Me.LEnviar.Text = ""
         Me.LEnviar.Name = "LEnviar"
         '
         'Label8
         '
-        Me.Label8.Location = New System.Drawing.Point(350, 25)
+        Me.Label8.Location = New System.Drawing.Point(350, 23)
         Me.Label8.Size = New System.Drawing.Size(100, 17)
         Me.Label8.Text = "Forma de pago"
         Me.Label8.Name = "Label8"
         '
         'CoFormaPago
         '
-        Me.CoFormaPago.Location = New System.Drawing.Point(455, 22)
+        Me.CoFormaPago.Location = New System.Drawing.Point(455, 20)
         Me.CoFormaPago.Size = New System.Drawing.Size(180, 20)
         Me.CoFormaPago.TabIndex = 1
         Me.CoFormaPago.Name = "CoFormaPago"
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(350, 53)
+        Me.Label6.Location = New System.Drawing.Point(350, 49)
         Me.Label6.Size = New System.Drawing.Size(100, 17)
         Me.Label6.Text = "Documento de pago"
         Me.Label6.Name = "Label6"
         '
         'CoDocPago
         '
-        Me.CoDocPago.Location = New System.Drawing.Point(455, 50)
+        Me.CoDocPago.Location = New System.Drawing.Point(455, 46)
         Me.CoDocPago.Size = New System.Drawing.Size(180, 20)
         Me.CoDocPago.TabIndex = 2
         Me.CoDocPago.Name = "CoDocPago"
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(650, 25)
+        Me.Label2.Location = New System.Drawing.Point(650, 23)
         Me.Label2.Size = New System.Drawing.Size(50, 17)
         Me.Label2.Text = "Banco"
         Me.Label2.Name = "Label2"
         '
         'CoBanco
         '
-        Me.CoBanco.Location = New System.Drawing.Point(705, 22)
+        Me.CoBanco.Location = New System.Drawing.Point(705, 20)
         Me.CoBanco.Size = New System.Drawing.Size(180, 20)
         Me.CoBanco.TabIndex = 3
         Me.CoBanco.Name = "CoBanco"
@@ -745,22 +745,22 @@ Partial Class FrmDoc
         Me.GrDetalle.Controls.Add(Me.LNomArt)
         Me.GrDetalle.Controls.Add(Me.LCantidad)
         Me.GrDetalle.Controls.Add(Me.LPrecio)
-        Me.GrDetalle.Location = New System.Drawing.Point(3, 319)
-        Me.GrDetalle.Size = New System.Drawing.Size(898, 205)
+        Me.GrDetalle.Location = New System.Drawing.Point(3, 277)
+        Me.GrDetalle.Size = New System.Drawing.Size(898, 170)
         Me.GrDetalle.TabIndex = 3
         Me.GrDetalle.Text = "Líneas"
         Me.GrDetalle.Name = "GrDetalle"
         '
         'StrGrLineas
         '
-        Me.StrGrLineas.Location = New System.Drawing.Point(10, 20)
-        Me.StrGrLineas.Size = New System.Drawing.Size(878, 150)
+        Me.StrGrLineas.Location = New System.Drawing.Point(10, 18)
+        Me.StrGrLineas.Size = New System.Drawing.Size(878, 120)
         Me.StrGrLineas.TabIndex = 0
         Me.StrGrLineas.Name = "StrGrLineas"
         '
         'LNomArt
         '
-        Me.LNomArt.Location = New System.Drawing.Point(10, 178)
+        Me.LNomArt.Location = New System.Drawing.Point(10, 143)
         Me.LNomArt.Size = New System.Drawing.Size(500, 17)
         Me.LNomArt.Text = ""
         Me.LNomArt.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold)
@@ -768,7 +768,7 @@ Partial Class FrmDoc
         '
         'LCantidad
         '
-        Me.LCantidad.Location = New System.Drawing.Point(520, 178)
+        Me.LCantidad.Location = New System.Drawing.Point(520, 143)
         Me.LCantidad.Size = New System.Drawing.Size(150, 17)
         Me.LCantidad.Text = ""
         Me.LCantidad.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold)
@@ -778,7 +778,7 @@ Partial Class FrmDoc
         '
         'LPrecio
         '
-        Me.LPrecio.Location = New System.Drawing.Point(680, 178)
+        Me.LPrecio.Location = New System.Drawing.Point(680, 143)
         Me.LPrecio.Size = New System.Drawing.Size(150, 17)
         Me.LPrecio.Text = ""
         Me.LPrecio.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold)
@@ -788,23 +788,23 @@ Partial Class FrmDoc
         '
         'TObservaciones
         '
-        Me.TObservaciones.Location = New System.Drawing.Point(3, 536)
+        Me.TObservaciones.Location = New System.Drawing.Point(3, 455)
         Me.TObservaciones.Size = New System.Drawing.Size(560, 20)
         Me.TObservaciones.TabIndex = 4
         Me.TObservaciones.Name = "TObservaciones"
         '
         'BActualizarCache
         '
-        Me.BActualizarCache.Location = New System.Drawing.Point(600, 528)
-        Me.BActualizarCache.Size = New System.Drawing.Size(140, 36)
+        Me.BActualizarCache.Location = New System.Drawing.Point(600, 449)
+        Me.BActualizarCache.Size = New System.Drawing.Size(140, 32)
         Me.BActualizarCache.TabIndex = 6
         Me.BActualizarCache.Text = "Actualizar caché"
         Me.BActualizarCache.Name = "BActualizarCache"
         '
         'BProcesar
         '
-        Me.BProcesar.Location = New System.Drawing.Point(751, 528)
-        Me.BProcesar.Size = New System.Drawing.Size(150, 36)
+        Me.BProcesar.Location = New System.Drawing.Point(751, 449)
+        Me.BProcesar.Size = New System.Drawing.Size(150, 32)
         Me.BProcesar.TabIndex = 5
         Me.BProcesar.Text = "F3 - Procesar"
         Me.BProcesar.Enabled = False
@@ -813,7 +813,7 @@ Partial Class FrmDoc
         '
         'LVoz
         '
-        Me.LVoz.Location = New System.Drawing.Point(3, 568)
+        Me.LVoz.Location = New System.Drawing.Point(3, 480)
         Me.LVoz.Size = New System.Drawing.Size(300, 17)
         Me.LVoz.Text = "Voz"
         Me.LVoz.Visible = False
@@ -822,7 +822,7 @@ Partial Class FrmDoc
         '
         'LGramatica
         '
-        Me.LGramatica.Location = New System.Drawing.Point(310, 568)
+        Me.LGramatica.Location = New System.Drawing.Point(310, 480)
         Me.LGramatica.Size = New System.Drawing.Size(200, 17)
         Me.LGramatica.Text = ""
         Me.LGramatica.Visible = False
@@ -835,7 +835,7 @@ Partial Class FrmDoc
         Me.TabLog.Location = New System.Drawing.Point(4, 22)
         Me.TabLog.Name = "TabLog"
         Me.TabLog.Padding = New System.Windows.Forms.Padding(3)
-        Me.TabLog.Size = New System.Drawing.Size(912, 588)
+        Me.TabLog.Size = New System.Drawing.Size(912, 528)
         Me.TabLog.TabIndex = 1
         Me.TabLog.Text = "Log"
         Me.TabLog.UseVisualStyleBackColor = True
@@ -848,7 +848,7 @@ Partial Class FrmDoc
         Me.LvLog.Location = New System.Drawing.Point(3, 28)
         Me.LvLog.MultiSelect = False
         Me.LvLog.Name = "LvLog"
-        Me.LvLog.Size = New System.Drawing.Size(906, 557)
+        Me.LvLog.Size = New System.Drawing.Size(906, 497)
         Me.LvLog.TabIndex = 1
         Me.LvLog.UseCompatibleStateImageBehavior = False
         Me.LvLog.View = System.Windows.Forms.View.Details
@@ -909,7 +909,7 @@ Partial Class FrmDoc
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(920, 660)
+        Me.ClientSize = New System.Drawing.Size(920, 600)
         Me.Controls.Add(Me.TabC)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Controls.Add(Me.MenuStrip1)

@@ -48,9 +48,33 @@ Public Class StrGrid
 
 End Class
 
-''' <summary>The DataGridView of a StrGrid.</summary>
+''' <summary>
+''' The DataGridView of a StrGrid. A value the program writes into the row for new records stays there, to be read
+''' back and shown, until the rows are cleared (so that the lines filled by the program before the user types in them are
+''' lines of the document): its cells are StrCelda.
+''' </summary>
 Public Class StrDataGrid
     Inherits DataGridView
+
+    Protected Overrides Sub OnColumnAdded(e As DataGridViewColumnEventArgs)
+        If TypeOf e.Column.CellTemplate Is DataGridViewTextBoxCell AndAlso Not TypeOf e.Column.CellTemplate Is StrCelda Then
+            e.Column.CellTemplate = New StrCelda()
+            For Each r As DataGridViewRow In Rows
+                r.Cells(e.Column.Index) = New StrCelda()
+            Next
+        End If
+        MyBase.OnColumnAdded(e)
+    End Sub
+
+    Protected Overrides Sub OnRowsRemoved(e As DataGridViewRowsRemovedEventArgs)
+        ' Only the row for new records is left: it starts empty again.
+        If Rows.Count = 1 AndAlso NewRowIndex = 0 Then
+            For Each c In Rows(0).Cells.OfType(Of StrCelda)()
+                c.Vaciar()
+            Next
+        End If
+        MyBase.OnRowsRemoved(e)
+    End Sub
 
     ''' <summary>The value of the cell as a number (written in the current culture, or a number): 0 when it has none.</summary>
     Public Function ValorD(Columna As Integer, Fila As Integer) As Double
@@ -65,5 +89,37 @@ Public Class StrDataGrid
             Next
         End Set
     End Property
+
+End Class
+
+''' <summary>A text cell whose value, also in the row for new records, is the last one written into it.</summary>
+Public Class StrCelda
+    Inherits DataGridViewTextBoxCell
+
+    Private _valor, _anterior As Object
+    Private _escribiendo As Boolean
+
+    Protected Overrides Function SetValue(rowIndex As Integer, value As Object) As Boolean
+        ' The grid reads the value the cell had before it takes the new one (to tell whether it changed).
+        _anterior = _valor
+        _valor = value
+        _escribiendo = True
+        Try
+            Return MyBase.SetValue(rowIndex, value)
+        Finally
+            _escribiendo = False
+        End Try
+    End Function
+
+    Protected Overrides Function GetValue(rowIndex As Integer) As Object
+        If DataGridView Is Nothing OrElse rowIndex < 0 OrElse rowIndex <> DataGridView.NewRowIndex Then Return MyBase.GetValue(rowIndex)
+        If Not _escribiendo Then Return _valor
+        _escribiendo = False
+        Return _anterior
+    End Function
+
+    Friend Sub Vaciar()
+        _valor = Nothing
+    End Sub
 
 End Class
