@@ -283,6 +283,7 @@ Partial Public Class FrmDoc
         Control_.ValidateDate(TFecha, LFecha, "d", False, Nothing, Nothing)
         LanzaTimer(TFecha)
         ColocaTipIva(LTipIva.Text)
+        ComprobarDocumento()
     End Sub
 
     Private Sub TReferencia_TextChanged(sender As Object, e As EventArgs) Handles TReferencia.TextChanged

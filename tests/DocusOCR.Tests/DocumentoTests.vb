@@ -1,9 +1,15 @@
-''' <summary>FrmDoc, the document entry that FrmMain's "Nuevo documento" opens, on the company PRUEBAS of the ERP stand-in.</summary>
+Imports StrControles
+
+''' <summary>
+''' FrmDoc, the document entry that FrmMain's "Nuevo documento" opens, on the company PRUEBAS of the ERP stand-in: the
+''' supplier's data, the total worked back into the lines, the last invoice's lines, the documents posted and opened.
+''' Its documents are dated before the supplier's last seeded invoice (20/01/2024), which "U" copies.
+''' </summary>
 Public Class DocumentoTests
 
-    ''' <summary>The document entry opened from FrmMain's ribbon, its FrmMain in f.</summary>
-    Private Shared Function Abrir(ByRef f As FrmMain) As FrmDoc
-        Configurar(empresa:="PRUEBAS")
+    ''' <summary>The document entry opened from FrmMain's ribbon (no Intro pressed by itself), its FrmMain in f.</summary>
+    Friend Shared Function Abrir(ByRef f As FrmMain) As FrmDoc
+        Configurar(empresa:="PRUEBAS", retardo:=0)
         f = Principal()
         Pulsar(f, "BBI_NuevoDoc")
         Return CType(Ventana("PRUEBAS - Nuevo doc."), FrmDoc)
@@ -13,37 +19,218 @@ Public Class DocumentoTests
         Run(Sub() Obtener(Of Control)(doc, caja).Text = texto)
     End Sub
 
-    Private Shared Function Texto(doc As FrmDoc, control As String) As String
-        Return Run(Function() Obtener(Of Control)(doc, control).Text)
+    Private Shared Function Texto(doc As FrmDoc, nombre As String) As String
+        Return Run(Function()
+                       Dim c = Obtener(Of Object)(doc, nombre)
+                       Return If(TypeOf c Is ToolStripItem, CType(c, ToolStripItem).Text, CType(c, Control).Text)
+                   End Function)
     End Function
 
-    Private Shared Sub Foto(nombre As String)
-        Process.Start("import", "-window root /tmp/w17/" & nombre & ".png").WaitForExit()
+    Private Shared Function Lineas(doc As FrmDoc) As StrGrid
+        Return Obtener(Of StrGrid)(doc, "StrGrLineas")
+    End Function
+
+    ''' <summary>The code, name, account, quantity, price and VAT type of the lines (the row for new ones too, when it holds a code).</summary>
+    Private Shared Function Filas(doc As FrmDoc) As String()
+        Return Run(Function() Enumerable.Range(0, Lineas(doc).StrGr.RowCount).
+                       Where(Function(i) Lineas(doc).Texto(2, i) <> "").
+                       Select(Function(i) String.Join(" ", {2, 3, 4, 5, 6, 13}.Select(Function(c) Lineas(doc).Texto(c, i)))).ToArray())
+    End Function
+
+    Private Shared Function Procesable(doc As FrmDoc) As Boolean
+        Return Run(Function() Obtener(Of Button)(doc, "BProcesar").Enabled)
+    End Function
+
+    Private Shared Sub Tecla(doc As FrmDoc, k As Keys)
+        Run(Sub() Invocar(doc, "FMain_KeyDown", doc, New KeyEventArgs(k)))
     End Sub
 
+    ''' <summary>A document of supplier 1 with total 121 (its default article at 100 and VAT 21%), posted with F3.</summary>
+    Private Shared Sub Procesar(doc As FrmDoc, referencia As String)
+        Escribir(doc, "TProveedor", "1")
+        Escribir(doc, "TFecha", New Date(2023, 5, 10).ToShortDateString())
+        Escribir(doc, "TReferencia", referencia)
+        Escribir(doc, "TTotal", "121")
+        Assert.True(Procesable(doc))
+        Tecla(doc, Keys.F3)
+    End Sub
+
+    Private Shared Function Fila(doc As FrmDoc, sql As String, ParamArray valores As Object()) As DataRow
+        Return Run(Function() doc.NXE.DbEmpresa.GetDataTableWithParameters(sql, valores).Rows.Cast(Of DataRow)().Single())
+    End Function
+
     <Fact>
-    Public Sub Explorar()
+    Public Sub ASupplierCodeFillsItsDataItsVatTypeOfTheDateAndItsDefaultArticle()
         Dim f As FrmMain = Nothing
         Dim doc = Abrir(f)
         Try
             Escribir(doc, "TProveedor", "1")
-            Console.WriteLine("fila: " & Run(Function() String.Join("|", Obtener(Of StrControles.StrGrid)(doc, "StrGrLineas").StrGr.Rows(0).Cells.Cast(Of DataGridViewCell)().Select(Function(c) Convert.ToString(c.Value)))))
-            Dim nom = "", cta = "", tip = "", d1, d2, d3, d4, pr As Double
-            Console.WriteLine("datos: " & Run(Function() doc.NXE.StrNax.DB_ArticuloProDimeDatosCompra(doc.NXE.DbEmpresa, "1", "CHA001", nom, cta, tip, d1, d2, d3, d4, pr)) & nom & cta & tip & pr)
+            Assert.Equal({"METALES OESTE S.L.   B66666666", "ORD21", "21%", "2 30 dias", "1 Transferencia", "1 BANCO PRUEBAS", "SI", "Fecha de envío"},
+                         {"LProveedorNombre", "LTipIva", "LPorcIva", "CoFormaPago", "CoDocPago", "CoBanco", "LEnviar", "LLFechaPago"}.Select(Function(c) Texto(doc, c)))
+            Assert.Equal({"CHA001 Chapa de acero 2 mm 60000000  12 ORD21"}, Filas(doc))
+            Assert.Equal(Color.LightGreen, Run(Function() doc.TProveedor.BackColor))
+
+            ' Supplier 2 has the 18% type, which the 21% one replaced on 01/09/2012.
+            Escribir(doc, "TFecha", New Date(2012, 1, 1).ToShortDateString())
+            Escribir(doc, "TProveedor", "2")
+            Assert.Equal({"ELECTRICIDAD ANTIGUA S.L.   B12121212", "ORD18", "18%", "NO", "Fecha de pago"},
+                         {"LProveedorNombre", "LTipIva", "LPorcIva", "LEnviar", "LLFechaPago"}.Select(Function(c) Texto(doc, c)))
             Escribir(doc, "TFecha", New Date(2023, 5, 10).ToShortDateString())
-            Escribir(doc, "TReferencia", "MO-200")
+            Assert.Equal("ORD21", Texto(doc, "LTipIva"))
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheTotalIsWorkedBackIntoTheFirstLinesPriceThroughVatAndDiscounts()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            Escribir(doc, "TProveedor", "1")
+            Run(Sub() Lineas(doc).StrGr.Item(8, 0).Value = 10.0)
+            Escribir(doc, "TTotal", 108.9.ToString())
+            ' 108.90 less 21% VAT is 90.00, which is 100.00 less 10%.
+            Assert.Equal({"CHA001 Chapa de acero 2 mm 60000000 1 100 ORD21"}, Filas(doc))
+            Assert.Equal({Format(100, "#,###,##0.00"), Format(90, "#,###,##0.00"), Format(108.9, "#,###,##0.00")},
+                         {Run(Function() Lineas(doc).Texto(7, 0)), Texto(doc, "LBase"), Texto(doc, "LTotal")})
+            Assert.True(Run(Function() Lineas(doc).StrGr.Columns(8).Visible AndAlso Lineas(doc).StrGr.Columns(12).Visible))
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ATotalReadByOcrIsReadAsANumber()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            Escribir(doc, "TProveedor", "1")
+            ' O for 0, EUR for the currency, and both separators: the last is the decimal one.
+            Escribir(doc, "TTotal", "1.210,OO EUR")
+            Assert.Equal(Format(1210, "#,###,##0.00"), Texto(doc, "LTotal"))
+            Assert.Equal({"CHA001 Chapa de acero 2 mm 60000000 1 1000 ORD21"}, Filas(doc))
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UCopiesTheLinesOfTheSuppliersLastInvoice()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            Escribir(doc, "TProveedor", "1")
+            Escribir(doc, "TTotal", "U")
+            Assert.Equal("", Texto(doc, "TTotal"))
+            ' MO-118: 10 CHA001 at 12; the code and the price are copied.
+            Assert.Equal({"CHA001 Chapa de acero 2 mm 60000000  12 ORD21"}, Filas(doc))
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ProcesarPostsTheInvoiceWithItsLinesAndTotalLogsItAndResets()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            Escribir(doc, "TFechaPago", New Date(2023, 6, 30).ToShortDateString())
+            Procesar(doc, "FC-POSTED")
+            Dim h = Fila(doc, "SELECT IDFACC, CODPRO, FECHA, TOTDOC, FORPAG, DOCPAG, CODBAN, NUMAPUNTE, SERIE, NUMDOC FROM CABEFACC WHERE REFERENCIA = @p0", "FC-POSTED")
+            Assert.Equal({"1", "10/05/2023", "121.00", "2", "1", "1"}, {h("CODPRO").ToString().Trim(), CDate(h("FECHA")).ToString("dd/MM/yyyy"),
+                         CDec(h("TOTDOC")).ToString("0.00", Globalization.CultureInfo.InvariantCulture), h("FORPAG").ToString(), h("DOCPAG").ToString(), h("CODBAN").ToString()})
+            Dim l = Fila(doc, "SELECT CODART, UNIDADES, PRECIO, TIPIVA, BASELIN, CUENTA FROM LINEFACT WHERE IDFACC = @p0", h("IDFACC"))
+            Assert.Equal({"CHA001", "1", "100", "ORD21", "100", "60000000"}, l.ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##", Globalization.CultureInfo.InvariantCulture), v.ToString().Trim())))
+            Assert.Equal(New Date(2023, 6, 30), CDate(Fila(doc, "SELECT FECHA FROM CARTERA WHERE IDFACC = @p0", h("IDFACC"))(0)))
+            Assert.Equal(3, Run(Function() doc.NXE.DbEmpresa.GetDataTableWithParameters("SELECT * FROM APUNTES WHERE NUMAPUNTE = @p0", h("NUMAPUNTE")).Rows.Count))
+
+            Dim log = Run(Function() doc.LvLog.Items.Cast(Of ListViewItem)().Single().SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(s) s.Text).ToArray())
+            Assert.Equal({"PRUEBAS", h("IDFACC").ToString(), h("NUMAPUNTE").ToString(), "FC", "FC-POSTED", New Date(2023, 5, 10).ToShortDateString(), "1"}, log.Take(7))
+            Assert.Equal({"", "", "", "", h("IDFACC").ToString(), "FC", h("SERIE").ToString(), h("NUMDOC").ToString(), Format(121, "#,###,##0.00")},
+                         {"TProveedor", "TReferencia", "TTotal", "LProveedorNombre", "LIdNexus", "LTipoDoc", "LSerie", "LNumero", "LTotalDoc"}.Select(Function(c) Texto(doc, c)))
+            Assert.Empty(Filas(doc))
+            Assert.False(Procesable(doc))
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheLastDocumentItsEntryAndItsCarteraOpenInTheErp()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            Procesar(doc, "FC-OPEN")
+            Dim h = Fila(doc, "SELECT H.IDFACC, H.NUMAPUNTE, C.NUMCARTERA FROM CABEFACC H JOIN CARTERA C ON C.IDFACC = H.IDFACC WHERE H.REFERENCIA = @p0", "FC-OPEN")
+            For Each k In {(Keys.F5, "manFacturaC " & h(0).ToString()), (Keys.F6, "manApuntes " & h(1).ToString()), (Keys.F7, "manCartera " & h(2).ToString())}
+                Tecla(doc, k.Item1)
+                Run(Sub() Ventana(k.Item2).Close())
+            Next
+            ' The same from the log's row.
+            Run(Sub() doc.TabC.SelectedTab = doc.TabLog)
+            Run(Sub() doc.LvLog.Items(0).Selected = True)
+            Run(Sub() doc.TSB_VerDoc.PerformClick())
+            Run(Sub() Ventana("manFacturaC " & h(0).ToString()).Close())
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ADeliveryNoteAndAnOfferArePostedAndOpenedLikewise()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            For Each d In {("ALBARANMenuItem", "CABEALBC", "IDALBC", "AC", "manAlbaranC "), ("OfertaMenuItem", "CABEOFEC", "IDOFEC", "OC", "manOfertaC ")}
+                Run(Sub() Obtener(Of ToolStripMenuItem)(doc, d.Item1).PerformClick())
+                Procesar(doc, d.Item4 & "-POSTED")
+                Dim h = Fila(doc, $"SELECT {d.Item3}, TOTDOC, CODPRO FROM {d.Item2} WHERE REFERENCIA = @p0", d.Item4 & "-POSTED")
+                Assert.Equal(121D, CDec(h("TOTDOC")))
+                Assert.Equal({d.Item4, h(0).ToString()}, {Texto(doc, "LTipoDoc"), Texto(doc, "LIdNexus")})
+                Tecla(doc, Keys.F5)
+                Run(Sub() Ventana(d.Item5 & h(0).ToString()).Close())
+            Next
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnUnknownSupplierADateThatIsNoneOrATotalThatIsNoneKeepProcesarDisabled()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            Escribir(doc, "TProveedor", "99")
+            Assert.Equal({"", ""}, {Texto(doc, "LProveedorNombre"), Texto(doc, "LTipIva")})
+            Assert.Equal(Color.LightSalmon, Run(Function() doc.TProveedor.BackColor))
+            Escribir(doc, "TProveedor", "1")
+            Escribir(doc, "TFecha", "31/02/2023")
+            Escribir(doc, "TReferencia", "FC-NONE")
             Escribir(doc, "TTotal", "121")
-            Threading.Thread.Sleep(1000)
-            Foto("doc1")
-            Console.WriteLine(String.Join("|", {"LProveedorNombre", "LTipIva", "LPorcIva", "CoFormaPago", "CoDocPago", "CoBanco", "LEnviar", "LTotal", "LBase", "LIva", "LFecha"}.Select(Function(c) c & "=" & Texto(doc, c))))
-            Console.WriteLine("Procesar: " & Run(Function() Obtener(Of Button)(doc, "BProcesar").Enabled))
-            Run(Sub() Obtener(Of Button)(doc, "BProcesar").PerformClick())
-            Threading.Thread.Sleep(500)
-            Foto("doc2")
-            Console.WriteLine(String.Join("|", {"TProveedor", "LIdNexus", "LNumInterno", "LSerie", "LNumero", "LTotalDoc", "LTipoDoc"}.Select(Function(c) c & "=" & Run(Function() If(TypeOf Obtener(Of Object)(doc, c) Is ToolStripItem, Obtener(Of ToolStripItem)(doc, c).Text, Obtener(Of Control)(doc, c).Text)))))
-            Dim t = Run(Function() doc.NXE.DbEmpresa.GetDataTable("SELECT H.IDFACC, H.REFERENCIA, H.TOTDOC, H.NUMAPUNTE, L.CODART, L.UNIDADES, L.PRECIO, L.CUENTA FROM CABEFACC H JOIN LINEFACT L ON L.IDFACC = H.IDFACC WHERE H.REFERENCIA = 'MO-200'"))
-            For Each r As DataRow In t.Rows : Console.WriteLine(String.Join(" ", r.ItemArray)) : Next
-            Console.WriteLine(String.Join(vbLf, Run(Function() doc.NXE.DbEmpresa.GetDataTable("SELECT * FROM APUNTES").Rows.Cast(Of DataRow)().Select(Function(r) String.Join(" ", r.ItemArray)))))
+            Assert.Equal(Color.LightSalmon, Run(Function() doc.TFecha.BackColor))
+            Assert.False(Procesable(doc))
+            Escribir(doc, "TFecha", New Date(2023, 5, 10).ToShortDateString())
+            Assert.True(Procesable(doc))
+            Escribir(doc, "TTotal", "abc")
+            Assert.False(Procesable(doc))
+            ' Lines that add up to nothing.
+            Run(Sub() Lineas(doc).StrGr.Item(6, 0).Value = 0.0)
+            Assert.Equal(Format(0, "#,###,##0.00"), Texto(doc, "LTotal"))
+            Assert.False(Procesable(doc))
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub VoiceControlStartsListeningFromItsMenu()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            Run(Sub() doc.ActivarControlPorVozToolStripMenuItem.PerformClick())
+            Assert.True(Run(Function() doc.LVoz.Visible))
+            Assert.NotNull(Run(Function() Obtener(Of StrVoz.__StrVoz)(doc, "_Voz")))
         Finally
             Cerrar(f)
         End Try

@@ -33,10 +33,10 @@ Public Module Ui
     End Sub
 
     ''' <summary>DocusOCR's setup file (Docus.yaml beside the program), as FConfiguracion writes it.</summary>
-    Public Sub Configurar(Optional usuario As String = "ADMIN", Optional password As String = "admin", Optional empresa As String = "DEMO")
+    Public Sub Configurar(Optional usuario As String = "ADMIN", Optional password As String = "admin", Optional empresa As String = "DEMO", Optional retardo As Integer = 250)
         File.WriteAllLines(Path.Combine(Carpeta, "Docus.yaml"), {"---", "LicenceULID: ", "a3Erp_User: " & usuario,
                            "a3Erp_Password: " & VALRITO.Types.Text.Encrypt(password, 0), "a3Erp_ForceLogin: False", "a3Erp_Company: " & empresa,
-                           "a3Erp_OnlyAccounting: False", "a3Erp_DefaultArticleColumn: PARAM1", "IntroDelay: 250"})
+                           "a3Erp_OnlyAccounting: False", "a3Erp_DefaultArticleColumn: PARAM1", "a3Erp_NewAccountingAccountsPrefix: 629", "IntroDelay: " & retardo})
     End Sub
 
     ''' <summary>
