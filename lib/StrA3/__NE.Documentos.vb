@@ -77,8 +77,10 @@ Partial Public Class __NE
                              ByRef IdDoc As Long, ByRef NumInterno As Integer, ByRef Serie As String, ByRef Numero As Integer, ByRef TotalDoc As Double,
                              MaximaDiferencia As Double) As Boolean
         Dim lineas = Enumerable.Range(1, NumLineas).ToList()
+        ' A line with no VAT type takes the supplier's.
+        Dim tipoProveedor = DbEmpresa.GetValue_s(DbEmpresa.GetQueryValueWithParameters("SELECT TIPIVA FROM PROVEED WHERE CODPRO = @p0", Proveedor)).Trim()
         ' The total as a3ERP works it out: each line's base rounded, and the VAT of each type on the base of its lines.
-        Dim bases = lineas.Select(Function(i) (Tipo:=TiposIva(i), Base:=Math.Round(Cantidades(i) * Precios(i) * (1 - Dto1(i) / 100) * (1 - Dto2(i) / 100) * (1 - Dto3(i) / 100) * (1 - Dto4(i) / 100), 2)))
+        Dim bases = lineas.Select(Function(i) (Tipo:=If(TiposIva(i) <> "", TiposIva(i), tipoProveedor), Base:=Math.Round(Cantidades(i) * Precios(i) * (1 - Dto1(i) / 100) * (1 - Dto2(i) / 100) * (1 - Dto3(i) / 100) * (1 - Dto4(i) / 100), 2)))
         Dim calculado = bases.GroupBy(Function(b) b.Tipo).Sum(Function(g) g.Sum(Function(b) b.Base) * (1 + StrNax.DB_IvaDimePorcentaje(DbEmpresa, g.Key) / 100))
         If Math.Abs(Math.Round(calculado, 2) - Total) > MaximaDiferencia + 0.005 Then
             Throw New Exception($"Las líneas suman {calculado:N2} y el total del documento es {Total:N2}")
