@@ -128,8 +128,9 @@ namespace a3ERPActiveX
             string table = esCompra ? "PROVEED" : "CLIENTES";
             var tercero = Data.Table($"SELECT * FROM {table} WHERE LTRIM(COD{Side})=@p0", (codTercero ?? "").Trim());
             if (tercero.Rows.Count == 0) throw new Exception($"No existe el {(esCompra ? "proveedor" : "cliente")} {codTercero}");
+            // The third party's data goes to the header; its free parameters (PARAM1...) are its own, not the document's.
             foreach (DataColumn c in tercero.Columns)
-                if (_header.Columns.Contains(c.ColumnName)) Header[c.ColumnName] = Db.ToColumn(_header.Columns[c.ColumnName], tercero.Rows[0][c]);
+                if (_header.Columns.Contains(c.ColumnName) && !c.ColumnName.StartsWith("PARAM")) Header[c.ColumnName] = Db.ToColumn(_header.Columns[c.ColumnName], tercero.Rows[0][c]);
             Header["FECHA"] = Db.ToColumn(_header.Columns["FECHA"], fecha);
             Header["SERIE"] = "1";
             if (_header.Columns.Contains("CONTABLE")) Header["CONTABLE"] = esContable;
