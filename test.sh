@@ -26,7 +26,7 @@ packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //'
 runner="$packages/xunit.runner.console/2.9.3/tools/net48"
 
 passed=0; failed=0; status=0
-for proj in $(grep -o 'tests/[^"]*proj' Suite.slnx); do
+for proj in $(grep -o 'tests/[^"]*Tests\.[a-z]*proj' Suite.slnx); do
   dir=$(dirname "$proj"); dll="$dir/bin/Release/$(basename "${proj%.*}").dll"
   # The runner beside the tests, in the tests' own domain: no domain unload to hang on when the tests end.
   cp "$runner"/xunit.* "$dir/bin/Release/"
