@@ -8,7 +8,7 @@ Imports StrControles
 Public Class DocumentoTests
 
     ''' <summary>The document entry opened from FrmMain's ribbon (no Intro pressed by itself), its FrmMain in f.</summary>
-    Friend Shared Function Abrir(ByRef f As FrmMain) As FrmDoc
+    Private Shared Function Abrir(ByRef f As FrmMain) As FrmDoc
         Configurar(empresa:="PRUEBAS", retardo:=0)
         f = Principal()
         Pulsar(f, "BBI_NuevoDoc")
@@ -77,6 +77,50 @@ Public Class DocumentoTests
                          {"LProveedorNombre", "LTipIva", "LPorcIva", "LEnviar", "LLFechaPago"}.Select(Function(c) Texto(doc, c)))
             Escribir(doc, "TFecha", New Date(2023, 5, 10).ToShortDateString())
             Assert.Equal("ORD21", Texto(doc, "LTipIva"))
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheArticleColumnFindsTheArticleByTheSuppliersReferenceItsCodeOrItsDescription()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            Escribir(doc, "TProveedor", "1")
+            Dim codigos = {"CH-2MM", "CHA001", "Chapa", "XYZ"}.Select(Function(dato) Run(Function()
+                                                                                                 Lineas(doc).StrGr.Rows.Add()
+                                                                                                 Dim i = Lineas(doc).StrGr.RowCount - 2
+                                                                                                 Lineas(doc).StrGr.Item(1, i).Value = dato
+                                                                                                 Return Lineas(doc).Texto(2, i)
+                                                                                             End Function)).ToArray()
+            Assert.Equal({"CHA001", "CHA001", "CHA001", ""}, codigos)
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheGenericSupplierTakesItsDataFromItsLastInvoiceWithThatNifAndPostsThem()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            Escribir(doc, "TProveedor", "0")
+            Assert.True(Run(Function() doc.PanelGenerico.Visible))
+            Run(Sub()
+                    doc.TGenericoCif.Text = "B5555"
+                    Invocar(doc.TGenericoCif, "OnLeave", EventArgs.Empty)
+                End Sub)
+            Assert.Equal({"TALLER LOPEZ", "08001", "2 Recibo domiciliado"}, {"TGenericoNombre", "TGenericoCodPostal", "CoDocPago"}.Select(Function(c) Texto(doc, c)))
+            Run(Sub() Lineas(doc).StrGr.Item(1, 0).Value = "0")
+            Escribir(doc, "TFecha", New Date(2023, 5, 12).ToShortDateString())
+            Escribir(doc, "TReferencia", "VAR-02")
+            Escribir(doc, "TTotal", "121")
+            Tecla(doc, Keys.F3)
+            Assert.Equal({"0", "B5555", "TALLER LOPEZ", "TALLER LOPEZ", "08001", "121.00"},
+                         Fila(doc, "SELECT CODPRO, NIFPRO, NOMPRO, RAZON, DTOPRO, TOTDOC FROM CABEFACC WHERE REFERENCIA = @p0", "VAR-02").ItemArray.
+                             Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v.ToString().Trim())))
+            Assert.False(Run(Function() doc.PanelGenerico.Visible))
         Finally
             Cerrar(f)
         End Try
