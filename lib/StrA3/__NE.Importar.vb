@@ -10,7 +10,7 @@ Imports StrExtensiones
 ''' </summary>
 Partial Public Class __NE
 
-    Public ReadOnly Property CarpetaBuzon As String
+    Private ReadOnly Property CarpetaBuzon As String
         Get
             Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, My.Settings.CarpetaBuzon)
         End Get
