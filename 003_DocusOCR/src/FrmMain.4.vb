@@ -53,7 +53,7 @@ Partial Public Class FrmMain
 
             'Comprobamos la Licencia
             Try
-                If Not _d.SattyLicence?.AppLicence?.IsValid Then
+                If Not If(_d.SattyLicence?.AppLicence?.IsValid, False) Then
                     MsgBox($"Error comprobando licencia {_d.LicenceULID}")
                     End
                 End If
@@ -84,7 +84,7 @@ Partial Public Class FrmMain
                 LSatty.Caption = $"Docus: {_d.SattyLicence.AppVersionInfo.Version} {_d.SattyLicence.AppVersionInfo.Description}"
                 Return True
             Else
-                LSatty.Caption = $"Docus ERROR: {_d.SattyLicence.AppVersionInfo.Version} {_d.SattyLicence.AppVersionInfo.Description}"
+                LSatty.Caption = $"Docus ERROR: {_d.SattyLicence.AppVersionInfo?.Version} {_d.SattyLicence.AppVersionInfo?.Description}"
                 Return False
             End If
         Catch ex As Exception
