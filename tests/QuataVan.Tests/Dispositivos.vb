@@ -27,6 +27,10 @@ Public Module Dispositivos
         Esperar(PuertoEtiquetadora)
     End Sub
 
+    ''' <summary>Starts the stand-ins (once).</summary>
+    Public Sub Iniciar()
+    End Sub
+
     ''' <summary>The labels printed so far, oldest first.</summary>
     Public Function Impresas() As String()
         Return If(Directory.Exists(Etiquetas), Directory.GetFiles(Etiquetas, "label-*.prn").OrderBy(Function(f) f).ToArray(), New String() {})

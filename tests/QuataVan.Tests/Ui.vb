@@ -24,6 +24,8 @@ Public Module Ui
     Public ReadOnly Property BaseDatos As String = "QuataVanT" & Date.Now.ToString("HHmmssfff")
 
     Sub New()
+        ' The devices' stand-ins start before any other thread of the tests does.
+        Dispositivos.Iniciar()
         Dim listo As New ManualResetEventSlim()
         Dim c As Control = Nothing
         Dim t As New Thread(Sub()
