@@ -716,7 +716,8 @@ CREATE TABLE ARTICULOS (
     PESO_MEDIO DECIMAL(10,3), Peso_Min DECIMAL(10,3), Peso_Max DECIMAL(10,3), kg_Minuto DECIMAL(8,4),
     PorcProdAdicional DECIMAL(6,2), FactorCalculoUd DECIMAL(10,4), Halal BIT, TipoAnimal VARCHAR(15),
     Dias_Caducidad_Fresco INT, DiasRetirada INT, TipoEscPT VARCHAR(15), UTIL_CORTE DECIMAL(6,4), Estado VARCHAR(15),
-    CYE_GenerarLotes BIT, TipoAux VARCHAR(15), DESTINO VARCHAR(15), FECHA_BLOQUEO DATETIME
+    CYE_GenerarLotes BIT, TipoAux VARCHAR(15), DESTINO VARCHAR(15), FECHA_BLOQUEO DATETIME, LINEA_PR VARCHAR(15), LINEAS_PR VARCHAR(60),
+    ArtDefecto BIT, FECHAANULACION DATETIME
 )
 
 CREATE TABLE TB_FAMILIAS (CODIGO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60))
@@ -764,7 +765,8 @@ CREATE TABLE ELEM_RECEPCION (
     LIN_PEDIDO INT, COD_CLIENTE VARCHAR(15), COD_UBICACION VARCHAR(15), IdCaja VARCHAR(20), TipoRegistro VARCHAR(20),
     PAIS_ORIGEN VARCHAR(3), PAIS_CRIANZA VARCHAR(3), PAIS_SACRIFICIO VARCHAR(3), PAIS_DESPIECE VARCHAR(3),
     NRS_MATADERO VARCHAR(20), NRS_DESPIECE VARCHAR(20), ObsDesglose VARCHAR(255), PartidaT VARCHAR(20),
-    ESTADO VARCHAR(15), PROVEEDOR VARCHAR(15), Marca VARCHAR(15), CodPedidoCompra VARCHAR(20), FECHACREA DATETIME
+    ESTADO VARCHAR(15), PROVEEDOR VARCHAR(15), Marca VARCHAR(15), CodPedidoCompra VARCHAR(20), FECHACREA DATETIME,
+    NetoDestino DECIMAL(12,3), FechaRec DATETIME, CC VARCHAR(15), UtilidadDesde DATETIME, UtilidadHasta DATETIME, FechaPrevista DATETIME
 )
 
 CREATE TABLE ELEM_AUX (
@@ -778,7 +780,20 @@ CREATE TABLE ELEM_AUX (
 CREATE TABLE MRP_Formulas (Formula VARCHAR(15) NOT NULL, Version INT, TipoFormula VARCHAR(20), Estado VARCHAR(15), CodArticulo VARCHAR(15), FechaDesde DATETIME)
 CREATE TABLE MRP_FormulasLin (Formula VARCHAR(15) NOT NULL, Version INT, TipoFormula VARCHAR(20), TipoLinea VARCHAR(10), CodArticulo VARCHAR(15), Cantidad_OUT DECIMAL(12,4))
 CREATE TABLE Personal (CODIGO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60), CH_DESHUESADOR BIT)
-CREATE TABLE MV_PartidasLin (Id INT NOT NULL, Linea INT NOT NULL, NumeroPelo VARCHAR(20), FECHA_SACRIFICIO DATETIME, FechaMatanza DATETIME)
+-- Purchases of live animals: the lots (partidas) and their carcasses, the farms they come from.
+CREATE TABLE MV_Partidas (
+    Id INT IDENTITY(1,1) PRIMARY KEY, Empresa VARCHAR(15), Delegacion VARCHAR(15), Ano VARCHAR(4), Serie VARCHAR(5), Numero INT, Fecha DATETIME,
+    TipoProveedor VARCHAR(5), Proveedor VARCHAR(15)
+)
+CREATE TABLE MV_PartidasLin (
+    Id INT NOT NULL, Linea INT NOT NULL, CodArticulo VARCHAR(15), Tipo VARCHAR(5), NumeroPelo VARCHAR(20), FECHA_SACRIFICIO DATETIME,
+    FechaMatanza DATETIME, OrdenMatanza INT, Sexo VARCHAR(2), Raza VARCHAR(15), FechaNacimiento DATETIME, PaisOri VARCHAR(3), PaisCri VARCHAR(3),
+    PaisSac VARCHAR(3), AptoConsumo VARCHAR(5), Explotacion VARCHAR(20), LoteSacrificio VARCHAR(20), Tara DECIMAL(10,2),
+    FechaClasificacion DATETIME, FechaClasificacion_SH DATETIME, Clasificacion VARCHAR(60), PesoBruto DECIMAL(10,2), PesoNeto_SD DECIMAL(10,2),
+    PesoNeto DECIMAL(10,2), PesoNetoConOreo DECIMAL(10,2), EsMaquila BIT, CodArtFact VARCHAR(15), PesoVivo DECIMAL(10,2),
+    CodArtCompra VARCHAR(15), FichaDAC VARCHAR(30), PRIMARY KEY (Id, Linea)
+)
+CREATE TABLE MV_Explotaciones (Explotacion VARCHAR(20) NOT NULL PRIMARY KEY, Nombre VARCHAR(60), FichaDAC VARCHAR(30))
 CREATE TABLE MV_PartidasLinPlan (Id INT NOT NULL, Linea INT NOT NULL, OrdenProd VARCHAR(15) NOT NULL)
 CREATE TABLE MV_Razas (Raza VARCHAR(15) NOT NULL PRIMARY KEY, Descripcion VARCHAR(60))
 CREATE TABLE UT_GruposLin (TipoGrupo VARCHAR(15), Grupo VARCHAR(15), Codigo VARCHAR(15))
@@ -800,14 +815,15 @@ CREATE TABLE Users (
 CREATE VIEW ELVONEX_Pedidos AS
 SELECT 'Pedido' Tipo, C.COD_PEDIDO CodPedido, L.SIGES_NMLINEA Linea, C.FECHA_ENTREGA FechaEntrega, C.TIPO_TERCERO TipoCliente,
        C.COD_TERCERO CodCliente, C.COD_CENTRO CodCentro, L.COD_ARTICULO CodArticulo, L.UDS UdPedido,
-       L.UDS / NULLIF(A.UDS_CAJA, 0) CajasPedido, L.PESO kgPedido, 0 UdPrevision, 0 CajasPrevision, 0 kgPrevision
+       L.UDS / NULLIF(A.UDS_CAJA, 0) CajasPedido, L.PESO kgPedido, 0 UdPrevision, 0 CajasPrevision, 0 kgPrevision, A.CAJAS_PALET [Cajas/Pale]
 FROM TB_PEDIDOS C JOIN TB_ELEM_PEDIDO L ON L.COD_PEDIDO = C.COD_PEDIDO LEFT JOIN ARTICULOS A ON A.COD_ARTICULO = L.COD_ARTICULO
 WHERE C.FECHA_CIERRE IS NULL
 
 CREATE VIEW ELVONEX_Prevision AS
 SELECT 'Prevision' Tipo, '' CodPedido, P.Linea, P.FechaEntrega, P.TipoCliente, P.Cliente CodCliente, P.Centro CodCentro,
-       P.CodArticulo, 0 UdPedido, 0 CajasPedido, 0 kgPedido, P.Unidades UdPrevision, P.Cajas CajasPrevision, P.Peso_kg kgPrevision
-FROM P_Previsiones P
+       P.CodArticulo, 0 UdPedido, 0 CajasPedido, 0 kgPedido, P.Unidades UdPrevision, P.Cajas CajasPrevision, P.Peso_kg kgPrevision,
+       A.CAJAS_PALET [Cajas/Pale]
+FROM P_Previsiones P LEFT JOIN ARTICULOS A ON A.COD_ARTICULO = P.CodArticulo
 
 CREATE VIEW CYE_Prevision AS
 SELECT P.TipoPrevision, T.Nombre NombrePrevision, P.FechaEntrega, P.TipoCliente, P.Cliente, P.Centro, P.CodArticulo,
@@ -917,3 +933,28 @@ INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_B
                             DESTINO, OpDestino, OtDestino, LineaProdDestino, COD_UBICACION, TipoRegistro, ESTADO)
     VALUES ('0000000000002', '384360200000000025', '9001', 620, 20, 1, 1, 100, 1, 'LM0101', GETDATE() - 2, GETDATE(),
             'Transformacion', 'OPC-0000001', 'OT-0000001', 'C21', 'MP01', 'MateriaPrima', 'Correcto')
+
+-- Seed of the planning windows: the articles' default lines, countries, a supplier of carcasses, a customer order of
+-- today still to plan (its line in the pending order PTE-yyMMdd), a tube, a cutting formula and raw material in stock.
+UPDATE ARTICULOS SET LINEA_PR = 'C21', LINEAS_PR = 'C21;C22', ArtDefecto = 1 WHERE COD_ARTICULO = '1001'
+UPDATE ARTICULOS SET LINEA_PR = 'C22', LINEAS_PR = 'C22' WHERE COD_ARTICULO = '1002'
+INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, PESO_MEDIO, TipoAnimal) VALUES ('9100', 'Canal de cerdo', 'LOMO', 'MP', 'CANAL', 85, 'CERDO')
+INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, PESO_MEDIO, TipoAnimal) VALUES ('9101', 'Canal de cerdo clase E', 'LOMO', 'MP', 'CANAL', 88, 'CERDO')
+INSERT INTO P_ArtGenerico (ArtGen, Nombre) VALUES ('CANAL', 'Canal')
+INSERT INTO TB_PAISES (CODIGO, NOMBRE, Pais, PaisOrigen, PaisCrianza, PaisMatanza) VALUES ('ES', 'España', 'ES', 1, 1, 1)
+INSERT INTO TB_PAISES (CODIGO, NOMBRE, Pais, PaisOrigen, PaisCrianza, PaisMatanza) VALUES ('FR', 'Francia', 'FR', 1, 1, 0)
+INSERT INTO TB_TERCEROS (COD_TERCERO, TIPO_TERCERO, NOMBRE, COD_TIPO_P) VALUES ('501', 'P', 'Granja La Vega', 'GAN')
+INSERT INTO TB_PEDIDOS (COD_PEDIDO, TIPO_TERCERO, COD_TERCERO, NOMBRE_TERCERO, COD_CENTRO, NOMBRE_CENTRO, FECHA_PEDIDO, FECHA_ENTREGA)
+    VALUES ('PV-0003', 'C', '00909', 'Supermercados del Norte', '01', 'Plataforma Norte', CAST(GETDATE() AS DATE), CAST(GETDATE() AS DATE))
+INSERT INTO TB_ELEM_PEDIDO (COD_PEDIDO, SIGES_NMLINEA, COD_ARTICULO, CONCEPTO, UDS, PESO) VALUES ('PV-0003', 1, '1002', 'Panceta en tiras 400 g', 300, 120)
+INSERT INTO P_OrdenProdPt (OrdenProd, Plantilla, Fase, Linea, Detalle, Origen, ArtGen, Nombre, CodArticulo, Familia, Unidades, Cajas, Pales, Peso_kg,
+                           UdPedido, CajasPedido, PalesPedido, kgPedido, Orden, Destino, CodPedido, LineaPedido, FechaEntrega, TipoCliente, Cliente, Centro, Estado)
+    VALUES ('PTE-' + FORMAT(GETDATE(), 'yyMMdd'), 'Corte', '1', 1, 1, 'Pedido', 'LOMO', 'Panceta en tiras 400 g', '1002', 'PANC', 300, 30, 0.5, 120,
+            300, 30, 0.5, 120, 1, 'Expedicion', 'PV-0003', 1, CAST(GETDATE() AS DATE), 'C', '00909', '01', 'Pendiente')
+INSERT INTO P_Tubos (Tubo, IdTubo, Nombre, CodArticulo) VALUES ('T1', 1, 'Tubo de maduración 1', '1002')
+INSERT INTO MRP_Formulas (Formula, Version, TipoFormula, Estado, CodArticulo) VALUES ('F1002', 1, 'CORTE\ENVASA', 'Vigente', '1002')
+INSERT INTO MRP_FormulasLin (Formula, Version, TipoFormula, TipoLinea, CodArticulo, Cantidad_OUT) VALUES ('F1002', 1, 'CORTE\ENVASA', 'IN', '9001', 80)
+INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, CodArticuloFinal, PESO_BRUTO, TARA, NetoDestino, NUM_BULTOS, NumCajas, NumUnidades, NumPalets,
+                            LoteOrigen, FECHA_MATANZA, FECHA_ENTRADA, FechaRec, DESTINO, COD_UBICACION, TipoRegistro, ESTADO, UtilidadDesde, UtilidadHasta, FechaPrevista)
+    VALUES ('0000000000003', '384360200000000032', '9001', '1002', 120, 20, 100, 1, 1, 16, 1, 'LS0001', GETDATE() - 3, GETDATE() - 1, GETDATE() - 1,
+            'Almacen', 'MP01', 'MateriaPrima', 'Correcto', CAST(GETDATE() - 1 AS DATE), CAST(GETDATE() + 10 AS DATE), CAST(GETDATE() AS DATE))

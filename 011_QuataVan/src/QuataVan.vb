@@ -119,10 +119,10 @@ Partial Public Class __QuataVan
         Return OrdenProdPt.Actualizar(OrdenProdPt.DimeCodigo(Fila), {"Recursos", "kg_Minuto", "Personas"}, {recurso, kg, personas})
     End Function
 
-    ''' <summary>Gives every product line of the order its article's default resource; how many lines got one.</summary>
+    ''' <summary>Gives every product line of the order that has no resource its article's default one; how many lines got one.</summary>
     Public Function AsignarRecursosDefecto(OrdenProd As String, Log As SW.FListaMensajes) As Integer
         Dim n = 0
-        For Each fila As DataRow In OrdenProdPt.DataTable("*", "OrdenProd=" & dbE.SQL.PonComillas(OrdenProd), "", False, True).Rows
+        For Each fila As DataRow In OrdenProdPt.DataTable("*", "OrdenProd=" & dbE.SQL.PonComillas(OrdenProd) & " AND COALESCE(Recursos,'')=''", "", False, True).Rows
             If AsignarRecursos(fila, "~AM", Log) Then n += 1
         Next
         Return n

@@ -138,8 +138,8 @@ Public Class __RecursosTiempos
             Return ""
         Else
             Dim recurso As String = dr.Item(0).ToString
-            kg_Minuto = dr.Item(1).A_Decimal_O
-            personas = dr.Item(2).A_Integer_O
+            kg_Minuto = Extensiones.A_Decimal_O(dr.Item(1))
+            personas = Extensiones.A_Integer_O(dr.Item(2))
             Return recurso
         End If
     End Function
@@ -173,8 +173,8 @@ Public Class __RecursosTiempos
         Else
             ' The caller's recurso is replaced with the code stored in the table.
             recurso = dr.Item(0).ToString
-            kg_Minuto = dr.Item(1).A_Decimal_O
-            personas = dr.Item(2).A_Integer_O
+            kg_Minuto = Extensiones.A_Decimal_O(dr.Item(1))
+            personas = Extensiones.A_Integer_O(dr.Item(2))
             Return True
         End If
     End Function

@@ -72,7 +72,7 @@ Namespace DataForms
                 If porCodigo Then
                     ' A master found by its code: written through the master, read back by the code.
                     If Fila Is Nothing Then
-                        Fila = _maestro.Table.GetRow(CType(_maestro.Nuevo(campos.ToArray(), valores.ToArray()), DataRow))
+                        Fila = _maestro.Table.GetRow(_maestro.DataRow(_maestro.Nuevo(campos.ToArray(), valores.ToArray())))
                     Else
                         _maestro.Actualizar(_maestro.DimeCodigo(Fila.GetDataRow), campos.ToArray(), valores.ToArray())
                         Dim dr As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)

@@ -200,15 +200,14 @@ Partial Public Class __Maestro
         Return _columnas IsNot Nothing AndAlso _columnas.Contains(Columna)
     End Function
 
-    ''' <summary>Adds a row (the creation date and user filled in); the row as stored.</summary>
+    ''' <summary>Adds a row (the creation date and user filled in): the new row's code (a master by id: the row as stored).</summary>
     Public Function Nuevo(Campos As String(), Valores As Object(), Optional Log As Object = Nothing) As Object
         Dim def = Table.TableDefinition
         Dim c = Campos.ToList(), v = Valores.Select(AddressOf ValorSql).ToList()
         If TieneColumna(def.CreateUserColumn) AndAlso Not c.Contains(def.CreateUserColumn, StringComparer.OrdinalIgnoreCase) Then c.Add(def.CreateUserColumn) : v.Add(Usuario())
         Dim fila = Table.InsertNewRow(c.ToArray(), v.ToArray(), True, _campoOrden <> "" AndAlso Not c.Contains(_campoOrden, StringComparer.OrdinalIgnoreCase), False)
         If def.IdColumn <> "" Then Return fila.GetDataRow
-        Dim dr = fila.GetDataRow
-        Return If(CamposClave.All(Function(k) dr.Table.Columns.Contains(k)), DataRow(dr), dr)
+        Return DimeCodigo(fila.GetDataRow)
     End Function
 
     ''' <summary>Sets the columns of the row of Codigo (its modification date and user too); False when no row was changed.</summary>

@@ -19,6 +19,12 @@ Partial Public Class __Core
             _core = Core
         End Sub
 
+        ''' <summary>Adds a row: the row as stored.</summary>
+        Public Shadows Function Nuevo(Campos As String(), Valores As Object(), Optional Log As Object = Nothing) As DataRow
+            Dim r = MyBase.Nuevo(Campos, Valores, Log)
+            Return If(TypeOf r Is DataRow, CType(r, DataRow), DataRow(r))
+        End Function
+
         ''' <summary>The row of the code (one key column) as an IRow; Nothing when there is none.</summary>
         Public Function GetRow_1D(Codigo As String) As IRow
             Return Table.GetRow(DataRow(Codigo))
@@ -413,25 +419,49 @@ Partial Public Class __Core
                 End Sub
                 Public ReadOnly Property Lineas As __Lineas
 
+                ''' <summary>Whether the lot of the company, branch, year, series and number exists; Id gets its id.</summary>
                 Public Function ExistePartida(Empresa As String, Delegacion As String, Ano As String, Serie As String, Numero As Integer, ByRef Id As Integer) As Boolean
-                    Throw New NotImplementedException()
+                    Id = DataRow_.GetValue_int(_core.Db.GetQueryValueWithParameters("SELECT Id FROM MV_Partidas WHERE Empresa=@p0 AND Delegacion=@p1 AND Ano=@p2 AND Serie=@p3 AND Numero=@p4",
+                                                                                    Empresa, Delegacion, Ano, Serie, Numero))
+                    Return Id <> 0
                 End Function
 
+                ''' <summary>A new lot of the workstation's company and branch, of the supplier, dated Fecha (its year); its id.</summary>
                 Public Function GrabarNuevaCabecera(s1 As String, Fecha As Date, s2 As String, TipoProveedor As String, Proveedor As String, s3 As String, s4 As String,
                                                     Serie As String, Numero As Integer) As Integer
-                    Throw New NotImplementedException()
+                    _core.Db.ExecuteWithParameters("INSERT INTO MV_Partidas (Empresa, Delegacion, Ano, Serie, Numero, Fecha, TipoProveedor, Proveedor) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)",
+                                                   _core.CompanyCode, _core.CompanyBranchCode, Format(Fecha, "yyyy"), Serie, Numero, Fecha, TipoProveedor, Proveedor)
+                    Dim id As Integer
+                    ExistePartida(_core.CompanyCode, _core.CompanyBranchCode, Format(Fecha, "yyyy"), Serie, Numero, id)
+                    Return id
                 End Function
 
+                ''' <summary>The carcasses (lines) of the lots, found by the lot's id and their line.</summary>
                 Public Class __Lineas
                     Private ReadOnly _core As __Core
                     Public Sub New(Core As __Core)
                         _core = Core
                     End Sub
-                    Public Function Nuevo(ParamArray Valores As Object()) As Boolean
-                        Throw New NotImplementedException()
+
+                    ''' <summary>
+                    ''' Adds a carcass to the lot: Linea 0 takes the next line (and gets it). The arguments after FichaDAC (kinds,
+                    ''' offal, weights, documents) are not kept.
+                    ''' </summary>
+                    Public Function Nuevo(IdPartida As Integer, ByRef Linea As Integer, CodArticulo As String, Tipo As String, FechaMatanza As String, OrdenMatanza As Integer,
+                                          Dib As String, Sexo As String, Raza As String, FechaNacimiento As String, PaisOrigen As String, PaisCrianza As String,
+                                          PaisSacrificio As String, AptoConsumo As String, Explotacion As String, FichaDAC As String, ParamArray Resto As Object()) As Boolean
+                        If Linea = 0 Then Linea = DataRow_.GetValue_int(_core.Db.GetQueryValueWithParameters("SELECT MAX(Linea) FROM MV_PartidasLin WHERE Id=@p0", IdPartida)) + 1
+                        Dim fecha = Function(s As String) If(IsDate(s), CObj(CDate(s)), DBNull.Value)
+                        Return _core.Db.ExecuteWithParameters("INSERT INTO MV_PartidasLin (Id, Linea, CodArticulo, Tipo, FechaMatanza, FECHA_SACRIFICIO, OrdenMatanza, NumeroPelo, Sexo, Raza," &
+                            " FechaNacimiento, PaisOri, PaisCri, PaisSac, AptoConsumo, Explotacion, FichaDAC) VALUES (@p0, @p1, @p2, @p3, @p4, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13, @p14, @p15)",
+                            IdPartida, Linea, CodArticulo, Tipo, fecha(FechaMatanza), OrdenMatanza, Dib, Sexo, Raza, fecha(FechaNacimiento), PaisOrigen, PaisCrianza,
+                            PaisSacrificio, AptoConsumo, Explotacion, FichaDAC) > 0
                     End Function
-                    Public Function Actualizar(IdPartida As Integer, Liquidacion As Integer, Campos As String(), Valores As Object()) As Boolean
-                        Throw New NotImplementedException()
+
+                    ''' <summary>Sets the columns of the carcass Linea of the lot.</summary>
+                    Public Function Actualizar(IdPartida As Integer, Linea As Integer, Campos As String(), Valores As Object()) As Boolean
+                        Return _core.Db.ExecuteWithParameters("UPDATE MV_PartidasLin SET " & String.Join(",", Campos.Select(Function(c, i) c & "=@p" & i)) &
+                                                              " WHERE Id=@p" & Campos.Length & " AND Linea=@p" & (Campos.Length + 1), Valores.Concat({IdPartida, Linea}).ToArray()) > 0
                     End Function
                 End Class
             End Class

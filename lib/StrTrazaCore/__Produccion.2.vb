@@ -9,7 +9,7 @@ Partial Public Class __Core
         Partial Public Class __Produccion
 
             ''' <summary>The product lines of the production orders (P_OrdenProdPt), found by OrdenProd,Plantilla,Fase,Linea,Detalle.</summary>
-            Public Class __OrdenProdPt
+            Partial Public Class __OrdenProdPt
                 Inherits __MaestroCore
 
                 ''' <summary>The states of a line, in the order they are reached (a lower one is less advanced).</summary>
@@ -34,21 +34,6 @@ Partial Public Class __Core
                     Return Estados.Inicio
                 End Function
 
-                Public Function DimeSqlListaDetallePT() As String
-                    Throw New NotImplementedException()
-                End Function
-                Public Function AplicarSecuenciaTipo(OrdenProd As String) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-                Public Function AsignarLineaProduccion(Fila As DataRow, LineaProduccion As String, Log As SW.FListaMensajes) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-                Public Function AsignarLineaProduccionDefecto(OrdenProd As String, Log As SW.FListaMensajes) As Integer
-                    Throw New NotImplementedException()
-                End Function
-                Public Function CambiarOrden(Codigo As String, Reducir As Boolean, Orden As Integer) As Boolean
-                    Throw New NotImplementedException()
-                End Function
                 Public Function ComprobarOrden(OrdenProd As String, OrdenTrabajo As String) As Boolean
                     Throw New NotImplementedException()
                 End Function
@@ -59,23 +44,6 @@ Partial Public Class __Core
                 Public Function DimePedidoOT_Siguiente(OrdenProd As String, OrdenTrabajo As String, Orden As Integer, Anterior As Boolean, LineaProduccion As String,
                                                        ByRef CodPedido As String, ByRef LineaPedido As Integer, ByRef Nombre As String, ByRef Nombre2 As String,
                                                        ByRef Calle As String, ByRef OrdenNuevo As Integer, VerFinalizados As Boolean) As String
-                    Throw New NotImplementedException()
-                End Function
-                Public Function Dividir_PT(Codigo As String) As String
-                    Throw New NotImplementedException()
-                End Function
-                Public Function Duplicar_PT(Codigo As String) As String
-                    Throw New NotImplementedException()
-                End Function
-                Public Function EliminarDetalle(OrdenProd As String, Fase As String, Maquina As String, Item As Integer) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-                Public Function GenerarDetalle(OrdenProd As String, Fase As String, Maquina As String, Item As Integer, Articulos As String(), Cantidades As Decimal(),
-                                               Lotes As String(), Optional Unidades As Integer() = Nothing, Optional s1 As String() = Nothing, Optional s2 As String() = Nothing,
-                                               Optional s3 As String() = Nothing, Optional n As Integer() = Nothing, Optional s4 As String() = Nothing) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-                Public Function PuedoActualizar(Fila As DataRow) As Boolean
                     Throw New NotImplementedException()
                 End Function
             End Class
@@ -303,7 +271,7 @@ Partial Public Class __Core
             Public Class __Tubos
                 Inherits __MaestroCore
                 Public Sub New(Core As __Core)
-                    MyBase.New(Core, "P_Tubos", "TU", "CodTubo", "Nombre", "Tubos")
+                    MyBase.New(Core, "P_Tubos", "TU", "Tubo", "Nombre", "Tubos")
                     TubosReservas = New __TubosReservas(Core)
                 End Sub
                 Public ReadOnly Property TubosReservas As __TubosReservas
@@ -315,11 +283,20 @@ Partial Public Class __Core
                     Public Sub New(Core As __Core)
                         _core = Core
                     End Sub
+                    ''' <summary>Reserves the element for the tube (P_TubosReservas), replacing any reservation it had; False (and why, in Log) when there is no such element.</summary>
                     Public Function ForzarReserva(IdElemento As String, IdTubo As Integer, Log As SW.FListaMensajes) As Boolean
-                        Throw New NotImplementedException()
+                        If Not _core.Empresa.ProduccionElementos.Existe(IdElemento) Then
+                            Log?.NuevaLinea("No existe el elemento " & IdElemento)
+                            Return False
+                        End If
+                        _core.Db.ExecuteWithParameters("DELETE FROM P_TubosReservas WHERE IdElemento=@p0", IdElemento)
+                        Return _core.Db.ExecuteWithParameters("INSERT INTO P_TubosReservas (IdElemento, IdTubo, Fecha) VALUES (@p0, @p1, @p2)", IdElemento, IdTubo, Date.Now) > 0
                     End Function
+                    ''' <summary>Takes the element's reservation away; False (and why, in Log) when it had none.</summary>
                     Public Function EliminarReserva(IdElemento As String, Log As SW.FListaMensajes) As Boolean
-                        Throw New NotImplementedException()
+                        If _core.Db.ExecuteWithParameters("DELETE FROM P_TubosReservas WHERE IdElemento=@p0", IdElemento) > 0 Then Return True
+                        Log?.NuevaLinea("El elemento " & IdElemento & " no tenía tubo reservado")
+                        Return False
                     End Function
                 End Class
             End Class

@@ -143,35 +143,16 @@ Partial Public Class __Core
     End Class
 
     ''' <summary>The slaughterhouse's lot system (SGI).</summary>
-    Public Class __SGI
+    Partial Public Class __SGI
         Private ReadOnly _core As __Core
         Public Sub New(Core As __Core)
             _core = Core
         End Sub
 
-        ''' <summary>The SGI database.</summary>
-        Public ReadOnly Property db As SW.__DB
-            Get
-                Throw New NotImplementedException()
-            End Get
-        End Property
-
-        Public Function DeclararLoteStr(LoteDespiece As String, LoteSacrificio As String, FechaSacrificio As Date, FechaInicio As String, PaisOrigen As String,
-                                        PaisCrianza As String, PaisSacrificio As String, PaisDespiece As String, NrsSacrificio As String, NrsDespiece As String,
-                                        Observaciones As String, ByRef YaDeclarado As Boolean) As Boolean
-            Throw New NotImplementedException()
-        End Function
         Public Function DimeDatosLote(Lote As String, n As Integer, s As String, ByRef Datos As DatosTrazabilidad) As Boolean
             Throw New NotImplementedException()
         End Function
-        Public Function DimeDatosLote(ByRef Lote As String, s1 As String, x1 As Object, s2 As String, ByRef Apto As String, s3 As String, s4 As String, s5 As String,
-                                      s6 As String, s7 As String, x2 As Object) As Boolean
-            Throw New NotImplementedException()
-        End Function
         Public Function DimeFechaEnvasadoBiz(Lote As String, CodArticulo As String, ByRef Fecha As Date) As String
-            Throw New NotImplementedException()
-        End Function
-        Public Function ImportarExplotaciones(Codigo As String, b As Boolean, ByRef FichaDAC As String) As Boolean
             Throw New NotImplementedException()
         End Function
         Public Function ImportarPaletsAutomaticos(ByRef Errores As String, n As Integer) As Boolean

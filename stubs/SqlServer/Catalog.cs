@@ -126,6 +126,10 @@ CREATE TEMP TABLE sys_databases (name nvarchar(128) COLLATE NOCASE, database_id 
         cn.CreateFunction("DAY", (object d) => V.N(d) == null ? (object)null : (long)V.ToDate(d).Day, true);
         cn.CreateFunction("FORMAT", (object[] a) => Format(V.N(a[0]), V.Str(a[1])), true);
         cn.CreateFunction("OBJECT_ID", (string name) => ObjectId(cn, name), false);
+        // Oracle's DECODE(x, a1, r1, a2, r2, ..., default) and TO_DATE(text, format), for the SGI database's queries.
+        cn.CreateFunction("DECODE", (object[] a) => Decode(a), true);
+        cn.CreateFunction("TO_DATE", (string s, string f) => s == null ? null : V.Date(DateTime.ParseExact(s, f.Replace("YYYY", "yyyy").Replace("DD", "dd")
+            .Replace("HH24", "HH").Replace("MI", "mm").Replace("SS", "ss"), CultureInfo.InvariantCulture)), true);
         cn.CreateFunction("T_TYPE", (string t, long what) => TypeInfo(t, (int)what), true);
         Exec(cn, Views);
         foreach (var t in Types)
@@ -187,6 +191,19 @@ CREATE TEMP TABLE sys_databases (name nvarchar(128) COLLATE NOCASE, database_id 
     }
 
     /// <summary>CAST(v AS type) and CONVERT(type, v, style).</summary>
+    /// <summary>The result paired with the first search value equal to x (NULL equals NULL), else the default or NULL.</summary>
+    static object Decode(object[] a)
+    {
+        object x = V.N(a[0]);
+        int k = 1;
+        for (; k + 1 < a.Length; k += 2)
+        {
+            object s = V.N(a[k]);
+            if (x == null ? s == null : s != null && (V.TryNum(x, out var n1) && V.TryNum(s, out var n2) ? n1 == n2 : V.Str(x) == V.Str(s))) return V.N(a[k + 1]);
+        }
+        return k < a.Length ? V.N(a[k]) : null;
+    }
+
     static object Cast(object v, string type, string style)
     {
         if (v == null) return null;

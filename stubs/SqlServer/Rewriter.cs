@@ -254,6 +254,7 @@ sealed class Rewriter
                         continue;
                 }
             }
+            if (k.Up == "SYSDATE" && !Sym(t, i + 1, "(")) { r.Add(Group(Now)); continue; }
             if (k.K == TK.Param && k.T.Equals("@@IDENTITY", StringComparison.OrdinalIgnoreCase)) { r.Add(Group("last_insert_rowid()")); continue; }
             if (k.K == TK.Param && k.T.Equals("@@ROWCOUNT", StringComparison.OrdinalIgnoreCase)) { r.Add(Group("changes()")); continue; }
             if (k.K == TK.Str)

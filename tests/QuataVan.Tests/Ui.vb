@@ -20,7 +20,7 @@ Public Module Ui
     Private _main As FormProduccion
 
     Public ReadOnly Property Direccion As String = If(Environment.GetEnvironmentVariable("SQLSERVER_TEST_ADDRESS"), "127.0.0.1,1433")
-    Public ReadOnly Property BaseDatos As String = "QuataVanT" & Date.Now.ToString("HHmmssfff")
+    Public ReadOnly Property BaseDatos As String = "T" & Date.Now.ToString("HHmmssfff")
 
     Sub New()
         Dim listo As New ManualResetEventSlim()
@@ -47,15 +47,17 @@ Public Module Ui
         Dim cs = "Data Source=" & Direccion & ";Initial Catalog=master;User ID=sa;Password=sa"
         Using cn As New SqlClient.SqlConnection(cs)
             cn.Open()
-            ' The script makes the database QuataVan: here one of the test's own.
-            Dim script = File.ReadAllText(Path.Combine(d.FullName, "011_QuataVan", "db", "QuataVan.sql"))
-            Using cmd As New SqlClient.SqlCommand(script.Replace("DATABASE QuataVan", "DATABASE " & BaseDatos).Replace("USE QuataVan", "USE " & BaseDatos), cn)
-                cmd.ExecuteNonQuery()
-            End Using
+            ' The scripts make the databases QuataVan and SGI: here ones of the test's own.
+            For Each db In {"QuataVan", "SGI"}
+                Dim script = File.ReadAllText(Path.Combine(d.FullName, "011_QuataVan", "db", db & ".sql"))
+                Using cmd As New SqlClient.SqlCommand(script.Replace("DATABASE " & db, "DATABASE " & db & BaseDatos).Replace("USE " & db, "USE " & db & BaseDatos), cn)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
         End Using
         File.WriteAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StrTraza.yml"),
-            {"Server: " & Direccion, "Database: " & BaseDatos, "User: sa", "Password: sa", "Company: CYE", "CompanyBranch: 01",
-             "WorkStation: PUESTO1", "AppProfile: PRODUCCION", "Proceso: CYE", "LineaProduccion: C21"})
+            {"Server: " & Direccion, "Database: QuataVan" & BaseDatos, "User: sa", "Password: sa", "Company: CYE", "CompanyBranch: 01",
+             "WorkStation: PUESTO1", "AppProfile: PRODUCCION", "Proceso: CYE", "LineaProduccion: C21", "SGI_Server: " & Direccion, "SGI_Database: SGI" & BaseDatos})
     End Sub
 
     ''' <summary>Runs a on the UI thread; its exception is the caller's.</summary>
