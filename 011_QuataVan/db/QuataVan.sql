@@ -35,6 +35,7 @@ CREATE TABLE P_ArtGenerico (
 CREATE TABLE P_Plantillas (
     Plantilla VARCHAR(15) NOT NULL,
     Nombre VARCHAR(60),
+    FechaDeclaracionLote DATETIME,
     UsuarioCrea VARCHAR(20),
     FechaCrea DATETIME,
     UsuarioAnulacion VARCHAR(20),
@@ -864,7 +865,7 @@ INSERT INTO P_TiposOrdenes (TipoOrden, Nombre, Tipo) VALUES ('Despiece', 'Despie
 INSERT INTO P_TiposOrdenes (TipoOrden, Nombre, Tipo) VALUES ('Trabucado', 'Trabucado', 'T')
 INSERT INTO P_TiposPrevision (TipoPrevision, Nombre) VALUES ('SEM', 'Previsión semanal')
 INSERT INTO P_TiposPrevision (TipoPrevision, Nombre) VALUES ('PROMO', 'Promoción')
-INSERT INTO P_TiposAnimal (TipoAnimal, Nombre, SufijoLote) VALUES ('CERDO', 'Cerdo', 'C')
+INSERT INTO P_TiposAnimal (TipoAnimal, Nombre, SufijoLote) VALUES ('CERDO', 'Cerdo', '01')
 
 INSERT INTO TB_FAMILIAS (CODIGO, NOMBRE) VALUES ('LOMO', 'Lomo')
 INSERT INTO TB_FAMILIAS (CODIGO, NOMBRE) VALUES ('PANC', 'Panceta')
@@ -935,7 +936,8 @@ INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_B
             'Transformacion', 'OPC-0000001', 'OT-0000001', 'C21', 'MP01', 'MateriaPrima', 'Correcto')
 
 -- Seed of the planning windows: the articles' default lines, countries, a supplier of carcasses, a customer order of
--- today still to plan (its line in the pending order PTE-yyMMdd), a tube, a cutting formula and raw material in stock.
+-- today still to plan (its line in the pending order PTE-yyMMdd) and a line planned by hand for tomorrow, a tube, a
+-- cutting formula and raw material in stock for the hand-planned article.
 UPDATE ARTICULOS SET LINEA_PR = 'C21', LINEAS_PR = 'C21;C22', ArtDefecto = 1 WHERE COD_ARTICULO = '1001'
 UPDATE ARTICULOS SET LINEA_PR = 'C22', LINEAS_PR = 'C22' WHERE COD_ARTICULO = '1002'
 INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, PESO_MEDIO, TipoAnimal) VALUES ('9100', 'Canal de cerdo', 'LOMO', 'MP', 'CANAL', 85, 'CERDO')
@@ -951,10 +953,17 @@ INSERT INTO P_OrdenProdPt (OrdenProd, Plantilla, Fase, Linea, Detalle, Origen, A
                            UdPedido, CajasPedido, PalesPedido, kgPedido, Orden, Destino, CodPedido, LineaPedido, FechaEntrega, TipoCliente, Cliente, Centro, Estado)
     VALUES ('PTE-' + FORMAT(GETDATE(), 'yyMMdd'), 'Corte', '1', 1, 1, 'Pedido', 'LOMO', 'Panceta en tiras 400 g', '1002', 'PANC', 300, 30, 0.5, 120,
             300, 30, 0.5, 120, 1, 'Expedicion', 'PV-0003', 1, CAST(GETDATE() AS DATE), 'C', '00909', '01', 'Pendiente')
+INSERT INTO P_RecursosTiempos (Recursos, CodArticulo, Nombre, kg_Minuto, Personas, Optimo, Orden) VALUES ('R5', '1002', '5 personas', 15, 5, 0, 2)
+INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, TIPO_CAJA, TIPO_PALET, UDS_CAJA, CAJAS_PALET, PESO_MEDIO, UTIL_CORTE, LINEA_PR)
+    VALUES ('1003', 'Lomo adobado 300 g', 'LOMO', 'CYE', 'LOMO', 'CJ40', 'EUR', 10, 60, 0.3, 0.8, 'C21')
+INSERT INTO P_OrdenProdPt (OrdenProd, Plantilla, Fase, Linea, Detalle, Origen, ArtGen, Nombre, CodArticulo, Familia, Unidades, Cajas, Peso_kg, Orden,
+                           FechaEntrega, TipoCliente, Cliente, Centro, Estado)
+    VALUES ('PTE-' + FORMAT(GETDATE() + 1, 'yyMMdd'), 'Corte', '1', 1, 1, 'Manual', 'LOMO', 'Lomo adobado 300 g', '1003', 'LOMO', 400, 40, 120, 1,
+            CAST(GETDATE() + 1 AS DATE), 'C', '00909', '02', 'Pendiente')
 INSERT INTO P_Tubos (Tubo, IdTubo, Nombre, CodArticulo) VALUES ('T1', 1, 'Tubo de maduración 1', '1002')
 INSERT INTO MRP_Formulas (Formula, Version, TipoFormula, Estado, CodArticulo) VALUES ('F1002', 1, 'CORTE\ENVASA', 'Vigente', '1002')
 INSERT INTO MRP_FormulasLin (Formula, Version, TipoFormula, TipoLinea, CodArticulo, Cantidad_OUT) VALUES ('F1002', 1, 'CORTE\ENVASA', 'IN', '9001', 80)
 INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, CodArticuloFinal, PESO_BRUTO, TARA, NetoDestino, NUM_BULTOS, NumCajas, NumUnidades, NumPalets,
                             LoteOrigen, FECHA_MATANZA, FECHA_ENTRADA, FechaRec, DESTINO, COD_UBICACION, TipoRegistro, ESTADO, UtilidadDesde, UtilidadHasta, FechaPrevista)
-    VALUES ('0000000000003', '384360200000000032', '9001', '1002', 120, 20, 100, 1, 1, 16, 1, 'LS0001', GETDATE() - 3, GETDATE() - 1, GETDATE() - 1,
-            'Almacen', 'MP01', 'MateriaPrima', 'Correcto', CAST(GETDATE() - 1 AS DATE), CAST(GETDATE() + 10 AS DATE), CAST(GETDATE() AS DATE))
+    VALUES ('0000000000003', '384360200000000032', '9001', '1003', 120, 20, 100, 1, 1, 16, 1, 'LS0001', GETDATE() - 3, GETDATE() - 1, GETDATE() - 1,
+            'Almacen', 'MP01', 'MateriaPrima', 'Correcto', CAST(GETDATE() - 1 AS DATE), CAST(GETDATE() + 10 AS DATE), CAST(GETDATE() + 1 AS DATE))

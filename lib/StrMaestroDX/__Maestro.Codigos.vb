@@ -285,7 +285,14 @@ Partial Public Class __Maestro
     Public Function AsignarOrden(Optional Valor As String = "", Optional Campo As String = "") As Boolean
         If _campoOrden = "" Then Return False
         If Campo = "" Then Campo = CampoCodigo
-        Return Table.SetOrder(If(Valor = "", "", Campo & "=" & Db.ToSql(Valor)))
+        Dim filtro = If(Valor = "", "", Campo & "=" & Db.ToSql(Valor))
+        If CamposClave.Length = 0 Then Return Table.SetOrder(filtro)
+        Dim n = 0
+        For Each f As DataRow In DataTable("*", filtro, _campoOrden & "," & String.Join(",", CamposClave), False, True).Rows
+            n += 1
+            Db.ExecuteWithParameters("UPDATE " & Tabla & " SET " & _campoOrden & "=@p0 WHERE " & Condicion(f), n)
+        Next
+        Return True
     End Function
 
     ''' <summary>Moves the row one place up (ReducirOrden) or down (AumentarOrden) among the rows with its first key.</summary>

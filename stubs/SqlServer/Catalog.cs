@@ -128,8 +128,8 @@ CREATE TEMP TABLE sys_databases (name nvarchar(128) COLLATE NOCASE, database_id 
         cn.CreateFunction("OBJECT_ID", (string name) => ObjectId(cn, name), false);
         // Oracle's DECODE(x, a1, r1, a2, r2, ..., default) and TO_DATE(text, format), for the SGI database's queries.
         cn.CreateFunction("DECODE", (object[] a) => Decode(a), true);
-        cn.CreateFunction("TO_DATE", (string s, string f) => s == null ? null : V.Date(DateTime.ParseExact(s, f.Replace("YYYY", "yyyy").Replace("DD", "dd")
-            .Replace("HH24", "HH").Replace("MI", "mm").Replace("SS", "ss"), CultureInfo.InvariantCulture)), true);
+        cn.CreateFunction("TO_DATE", (string s, string f) => s == null ? null : V.Date(V.TryDate(s, out var d) ? d : DateTime.ParseExact(s, f.Replace("YYYY", "yyyy")
+            .Replace("DD", "dd").Replace("HH24", "HH").Replace("MI", "mm").Replace("SS", "ss"), CultureInfo.InvariantCulture)), true);
         cn.CreateFunction("T_TYPE", (string t, long what) => TypeInfo(t, (int)what), true);
         Exec(cn, Views);
         foreach (var t in Types)

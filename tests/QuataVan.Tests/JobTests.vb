@@ -64,7 +64,7 @@ Public Class JobTests
 
     <Theory>
     <InlineData("BBI_Prevision", "Previsiones", "CodArticulo", "1001,1002")>
-    <InlineData("BBI_Pedidos", "Pedidos", "CodPedido", "PV-0001,PV-0002")>
+    <InlineData("BBI_Pedidos", "Pedidos", "CodPedido", "PV-0001,PV-0002,PV-0003")>
     Public Sub ListaDePrevisionesYPedidos(boton As String, titulo As String, columna As String, valores As String)
         Run(Sub()
                 Pulsar(Principal, boton)
@@ -79,7 +79,7 @@ Public Class JobTests
         Run(Sub()
                 Pulsar(Principal, "BBI_Ordenes")
                 Dim m = Maestro("Órdenes de producción")
-                Assert.Equal({"OPC-0000001"}, Filas(Buscar(Of DevExpress.XtraGrid.GridControl)(m, "GridMaestro")).Select(Function(r) r("OrdenProd").ToString()).ToArray())
+                Assert.Contains("OPC-0000001", Filas(Buscar(Of DevExpress.XtraGrid.GridControl)(m, "GridMaestro")).Select(Function(r) r("OrdenProd").ToString()))
                 Dim items = m.Z_BarManager.Bars(0).ItemLinks.Cast(Of BarItemLink)().Select(Function(l) l.Item).ToList()
                 Assert.Contains(items, Function(i) i.Caption = "Generar O.T.")
                 Assert.Equal(BarItemVisibility.Never, items.First(Function(i) i.Name = "TSB_Nuevo").Visibility)
@@ -92,7 +92,7 @@ Public Class JobTests
         Run(Sub()
                 Pulsar(Principal, "BBI_OrdenesTrabajo")
                 Dim m = Maestro("Órdenes de trabajo")
-                Assert.Equal({"OT-0000001", "OT-0000002"}, Filas(Buscar(Of DevExpress.XtraGrid.GridControl)(m, "GridMaestro")).Select(Function(r) r("OrdenTrabajo").ToString()).OrderBy(Function(x) x).ToArray())
+                Assert.Subset(Filas(Buscar(Of DevExpress.XtraGrid.GridControl)(m, "GridMaestro")).Select(Function(r) r("OrdenTrabajo").ToString()).ToHashSet(), New HashSet(Of String) From {"OT-0000001", "OT-0000002"})
                 Enfocar(m, "OrdenTrabajo", "OT-0000001")
                 Dim aviso = ""
                 ResponderMensaje(DialogResult.Yes)

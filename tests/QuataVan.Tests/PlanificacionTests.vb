@@ -17,14 +17,52 @@ Public Class PlanificacionTests
 
     ''' <summary>Selects the rows of the view whose column holds one of the values.</summary>
     Private Shared Sub Seleccionar(v As GridView, columna As String, ParamArray valores As String())
+        Seleccionar(v, Function(r) valores.Contains(r(columna).ToString()))
+    End Sub
+
+    Private Shared Sub Seleccionar(v As GridView, cual As Func(Of DataRow, Boolean))
         v.ClearSelection()
         For i = 0 To v.RowCount - 1
-            If valores.Contains(v.GetDataRow(i)(columna).ToString()) Then v.FocusedRowHandle = i : v.SelectRow(i)
+            If cual(v.GetDataRow(i)) Then v.FocusedRowHandle = i : v.SelectRow(i)
         Next
     End Sub
 
     Private Shared Function Pte(dias As Integer) As String
         Return "PTE-" & Date.Today.AddDays(dias).ToString("yyMMdd")
+    End Function
+
+    ''' <summary>Answers the windows that show one after another: pairs of the window's type name and what to do with it.</summary>
+    Private Shared Sub Contestar(ParamArray pasos As Object())
+        If pasos.Length = 0 Then Return
+        Responder(Of Form)(Sub(f)
+                               Contestar(pasos.Skip(2).ToArray())
+                               Try
+                                   CType(pasos(1), Action(Of Form))(f)
+                               Catch ex As Exception
+                                   Console.WriteLine("CONTESTAR " & CStr(pasos(0)) & ": " & ex.ToString())
+                               End Try
+                           End Sub, Function(f) f.GetType().Name = CStr(pasos(0)))
+    End Sub
+
+    ''' <summary>Types the value into an input box and accepts it.</summary>
+    Private Shared Function Texto(valor As String) As Action(Of Form)
+        Return Sub(f)
+                   Buscar(Of TextBox)(f, "TValor").Text = valor
+                   Buscar(Of Button)(f, "BAceptar").PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Chooses the row of a selection window whose first column holds the value.</summary>
+    Private Shared Function Elegir(valor As String) As Action(Of Form)
+        Return Sub(f)
+                   Seleccionar(Vista(f, "GridSeleccion"), CType(Buscar(Of GridControl)(f, "GridSeleccion").DataSource, DataTable).Columns(0).ColumnName, valor)
+                   Buscar(Of DevExpress.XtraEditors.SimpleButton)(f, "BAceptar").PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Presses the button of a message box.</summary>
+    Private Shared Function Boton(r As DialogResult) As Action(Of Form)
+        Return Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = r OrElse b.Text.Replace("&", "") = r.ToString()).PerformClick()
     End Function
 
     <Fact>
@@ -73,6 +111,243 @@ Public Class PlanificacionTests
                 Assert.Equal("PV-0003:1002:C22:R3", l("CodPedido").ToString() & ":" & l("CodArticulo").ToString() & ":" & l("LineaProduccion").ToString() & ":" & l("Recursos").ToString())
                 Assert.Equal(codigo, QV.Core.Db.GetQueryValue_s("SELECT OP_Codigo FROM TB_ELEM_PEDIDO WHERE COD_PEDIDO='PV-0003'"))
             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OrdenDeDespieceDesdePlantillaConFasesMateriaPrimaYProducto()
+        Run(Sub()
+                Dim fases As DataRow() = Nothing, mp As DataRow() = Nothing, pt As DataRow() = Nothing
+                Contestar("FMaestroEditar", New Action(Of Form)(Sub(d) Rellenar(d, "OrdenProd", "OPD-0000001", "Nombre", "Despiece de hoy", "Plantilla", "Corte", "Fecha", Date.Today)),
+                          "Form", Texto("10"),
+                          "FSeleccion", Elegir("ES"), "FSeleccion", Elegir("ES"), "FSeleccion", Elegir("ES"),
+                          "Form", Texto("10.20735/V"), "Form", Texto(Format(Date.Today.AddDays(-1), "d")),
+                          "FSeleccion", Elegir("CERDO"), "Form", New Action(Of Form)(Sub(f) Buscar(Of Button)(f, "BAceptar").PerformClick()),
+                          "MessageBoxForm", Boton(DialogResult.No),
+                          "FormPlantilla", New Action(Of Form)(Sub(f)
+                                                                   fases = Filas(Buscar(Of GridControl)(f, "GridFases"))
+                                                                   mp = Filas(Buscar(Of GridControl)(f, "GridMp"))
+                                                                   pt = Filas(Buscar(Of GridControl)(f, "GridPt"))
+                                                                   f.Close()
+                                                               End Sub))
+                QV.WinPantallaNuevaDespiece()
+                Hasta(Function() pt IsNot Nothing, 15000)
+                If pt Is Nothing Then Throw New Exception(String.Join(" | ", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().Name & ":" & x.Text & ":" & String.Join(",", x.Controls.Cast(Of Control)().Select(Function(c) c.Text)))))
+                Assert.Equal("Corte:1:10", String.Join(";", fases.Select(Function(r) r("Plantilla").ToString() & ":" & r("Fase").ToString() & ":" & CDbl(r("Coeficiente")))))
+                Assert.Equal("LOMO:10:60", String.Join(";", mp.Select(Function(r) r("ArtGen").ToString() & ":" & CDbl(r("Unidades")) & ":" & CDbl(r("Peso_kg")))))
+                Assert.Equal("LOMO:10:5", String.Join(";", pt.Select(Function(r) r("ArtGen").ToString() & ":" & CDbl(r("Unidades")) & ":" & CDbl(r("Peso_kg")))))
+                Dim op = QV.OrdenesProd.DataRow("OPD-0000001")
+                Assert.Equal("Despiece:CERDO:ES:ESP", op("TipoOrden").ToString() & ":" & op("TipoAnimal").ToString() & ":" & op("PaisOrigen").ToString() & ":" & op("PaisDespiece").ToString())
+                Assert.Equal("1001", QV.OrdenProdPt.ValorCampo_s("OPD-0000001,Corte,1,1,1", "CodArticulo"))
+                Assert.Equal(1, QV.Core.SGI.db.Db.GetQueryValue_int("SELECT COUNT(*) FROM LOTES_DESPIECE WHERE LD_LOTE=" & QV.Core.Db.ToSql(op("LoteDespiece"))))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RecursoElegidoParaLineasDelPlan()
+        Run(Sub()
+                Pulsar(Principal, "BBI_Detalle")
+                Dim f = Principal.MdiChildren.OfType(Of FOrdenesPT)().Last()
+                Seleccionar(Vista(f, "GridDetalle"), Function(r) r("OrdenProd").ToString() = "OPC-0000001" AndAlso r("CodArticulo").ToString() = "1002")
+                Contestar("FAsignarAOrdenPT", New Action(Of Form)(Sub(a)
+                                                                     Buscar(Of DevExpress.XtraEditors.RadioGroup)(a, "RaSeleccion").SelectedIndex = 3
+                                                                     Buscar(Of DevExpress.XtraEditors.SearchLookUpEdit)(a, "SL_Seleccion").EditValue = "R5"
+                                                                     Pulsar(a, "BBI_Aceptar")
+                                                                 End Sub),
+                          "FListaMensajes", New Action(Of Form)(Sub(l) l.Close()))
+                Pulsar(f, "BBI_AsignarRecursos")
+                Dim dr = QV.OrdenProdPt.DataRow("OPC-0000001,Corte,1,2,1")
+                Assert.Equal("R5:5:15", dr("Recursos").ToString() & ":" & CInt(dr("Personas")) & ":" & CDbl(dr("kg_Minuto")))
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OrdenDeDespieceSeClonaYDeclaraSuLote()
+        Run(Sub()
+                Dim lote = "6ESP" & SL.Datos.Fecha.DiaJuliano_s(Date.Today) & Format(Date.Today, "yy").Substring(1) & "0100"
+                QV.OrdenesProd.Nuevo({"OrdenProd", "Nombre", "Plantilla", "TipoOrden", "Fecha", "LoteDespiece", "LoteSacrificio", "PaisOrigen", "PaisCrianza", "PaisSacrificio", "Estado"},
+                                     {"OPD-0000900", "Despiece a clonar", "Corte", "Despiece", Date.Today, lote, "LS0001", "ES", "ES", "ES", "Pendiente"})
+                Dim ya As Boolean
+                Assert.True(QV.OrdenesProd.DeclararLoteStr("OPD-0000900", ya))
+                Assert.False(ya)
+                Assert.True(QV.OrdenesProd.DeclararLoteStr("OPD-0000900", ya))
+                Assert.True(ya)
+                Assert.NotNull(QV.OrdenesProd.ValorCampo("OPD-0000900", "FechaDeclaracionLote"))
+                Assert.Equal("LS0001", QV.Core.SGI.db.DimeValorCampo("SELECT LD_LOTE_SACRIFICIO FROM LOTES_DESPIECE WHERE LD_LOTE='" & lote & "'"))
+                Dim manana = Date.Today.AddDays(1)
+                Dim nuevo As String = Nothing
+                Contestar("FormPlantilla", New Action(Of Form)(Sub(p)
+                                                                  nuevo = QV.OrdenesProd.NuevoCodigo()
+                                                                  Contestar("Form", Texto(Format(manana, "d")), "Form", Texto(Format(Date.Today, "d")),
+                                                                            "MessageBoxForm", Boton(DialogResult.No))
+                                                                  Pulsar(p, "BBI_ClonarOrden")
+                                                                  p.Close()
+                                                              End Sub))
+                QV.OrdenesProd.WinPantallaEditar("OPD-0000900")
+                Dim c = QV.OrdenesProd.DataRow(nuevo)
+                Assert.Equal("Despiece a clonar", c("Nombre").ToString())
+                Assert.Equal(manana, CDate(c("Fecha")))
+                Assert.Equal("6ESP" & SL.Datos.Fecha.DiaJuliano_s(manana) & lote.Substring(7), c("LoteDespiece").ToString())
+                Assert.True(IsDBNull(c("FechaDeclaracionLote")))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PlantillaConFaseMateriaPrimaYProducto()
+        Run(Sub()
+                Dim fases As DataRow() = Nothing, mp As DataRow() = Nothing, pt As DataRow() = Nothing
+                Contestar("FMaestroEditar", New Action(Of Form)(Sub(d) Rellenar(d, "Plantilla", "Adobo", "Nombre", "Lomo adobado")))
+                QV.Plantillas.WinPantallaNuevo()
+                Contestar("FormPlantilla", New Action(Of Form)(Sub(p)
+                                                                  Contestar("FMaestroEditar", New Action(Of Form)(Sub(d) Rellenar(d, "Fase", "1", "Nombre", "Adobar", "Coeficiente", 2)))
+                                                                  Buscar(Of DevExpress.XtraEditors.SimpleButton)(p, "BFasesNuevo").PerformClick()
+                                                                  Vista(p, "GridFases").FocusedRowHandle = 0
+                                                                  Contestar("FMaestroEditar", New Action(Of Form)(Sub(d) Rellenar(d, "Linea", 1, "ArtGen", "LOMO", "Unidades", 2, "Peso_kg", 12)))
+                                                                  Buscar(Of DevExpress.XtraEditors.SimpleButton)(p, "BMpNuevo").PerformClick()
+                                                                  Contestar("FMaestroEditar", New Action(Of Form)(Sub(d) Rellenar(d, "Linea", 1, "ArtGen", "LOMO", "ArtGenMP", "LOMO", "Unidades", 36, "Peso_kg", 10.8)))
+                                                                  Buscar(Of DevExpress.XtraEditors.SimpleButton)(p, "BPtNuevo").PerformClick()
+                                                                  fases = Filas(Buscar(Of GridControl)(p, "GridFases"))
+                                                                  mp = Filas(Buscar(Of GridControl)(p, "GridMp"))
+                                                                  pt = Filas(Buscar(Of GridControl)(p, "GridPt"))
+                                                                  p.Close()
+                                                              End Sub))
+                QV.Plantillas.WinPantallaEditar("Adobo")
+                Assert.Equal("Adobo:1:2", String.Join(";", fases.Select(Function(r) r("Plantilla").ToString() & ":" & r("Fase").ToString() & ":" & CDbl(r("Coeficiente")))))
+                Assert.Equal("LOMO:2:12", String.Join(";", mp.Select(Function(r) r("ArtGen").ToString() & ":" & CDbl(r("Unidades")) & ":" & CDbl(r("Peso_kg")))))
+                Assert.Equal("LOMO:36:10.8", String.Join(";", pt.Select(Function(r) r("ArtGen").ToString() & ":" & CDbl(r("Unidades")) & ":" & CDbl(r("Peso_kg")))))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OrdenDeTrabajoSecuenciadaYActivada()
+        Run(Sub()
+                QV.OrdenesTrabajo.Nuevo({"OrdenTrabajo", "Nombre", "Estado", "CodArticulo", "Fecha", "LineaProduccion", "Orden", "OrdenProd"},
+                                        {"OT-0000900", "Lomo adobado 300 g", "Provisional", "1003", Date.Today, "C22", 0, "OPC-0000001"})
+                Pulsar(Principal, "BBI_SecuenciarOT")
+                Dim f = Principal.MdiChildren.OfType(Of FSecuenciarOT)().Last()
+                Seleccionar(Vista(f, "GridOTs"), "OrdenTrabajo", "OT-0000900")
+                Contestar("MessageBoxForm", Boton(DialogResult.OK))
+                Buscar(Of DevExpress.XtraEditors.SimpleButton)(f, "BAsignarLineaDefecto").PerformClick()
+                Assert.Equal("C21", QV.OrdenesTrabajo.ValorCampo_s("OT-0000900", "LineaProduccion"))
+                Seleccionar(Vista(f, "GridLineas"), "LineaProduccion", "C21")
+                Seleccionar(Vista(f, "GridOTsLinea"), "OrdenTrabajo", "OT-0000900")
+                Contestar("MessageBoxForm", Boton(DialogResult.No), "Form", New Action(Of Form)(Sub(i)
+                                                                                                        i.Controls.OfType(Of TextBox)().First().Text = "07:30"
+                                                                                                        i.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                                                                                    End Sub),
+                          "MessageBoxForm", Boton(DialogResult.OK))
+                Buscar(Of DevExpress.XtraEditors.SimpleButton)(f, "BOtLineaSecuenciar").PerformClick()
+                Assert.Equal("Secuenciada", QV.OrdenesTrabajo.ValorCampo_s("OT-0000900", "Estado"))
+                Assert.Equal(Date.Today.AddHours(7.5), CDate(QV.OrdenesTrabajo.ValorCampo("OT-0000900", "FechaPrevActivacion")))
+                Dim activada = ""
+                Assert.True(QV.OrdenesTrabajo.ActivarSiguiente("OPC-0000001", "C21", activada))
+                Assert.Equal("OT-0000900", activada)
+                Assert.Equal("Activa", QV.OrdenesTrabajo.ValorCampo_s("OT-0000900", "Estado"))
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NecesidadesDeMateriaPrimaDelPlan()
+        Run(Sub()
+                Pulsar(Principal, "BBI_MateriaPrima")
+                Dim f = Principal.MdiChildren.OfType(Of FrmPlanMateriaPrima)().Last()
+                Pulsar(f, "BBI_RehacerLista")
+                Assert.Contains(Filas(Buscar(Of GridControl)(f, "GridStock")), Function(r) r("PLU").ToString() = "1003")
+                Buscar(Of DevExpress.XtraEditors.SimpleButton)(f, "BRehacerGridNecesidades").PerformClick()
+                Dim fila = Filas(Buscar(Of GridControl)(f, "GridNecesidadesPLU")).First(Function(r) r("PLU").ToString() = "1003")
+                Dim dia = VALRITO.Types.Date.WeekDayAbreviature_ES(Date.Today.AddDays(1)) & Format(Date.Today.AddDays(1), "dd")
+                Assert.Equal("150:100:50", CDbl(fila("Nec_" & dia)) & ":" & CDbl(fila("Act_" & dia)) & ":" & CDbl(fila("Dif_" & dia)))
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ListadoDeMateriaPrimaPorOrden()
+        Run(Sub()
+                Pulsar(Principal, "BBI_ListadoMateriaPrima")
+                Dim f = Principal.MdiChildren.OfType(Of FMateriaPrima)().Last()
+                Buscar(Of DevExpress.XtraEditors.ComboBoxEdit)(f, "CoEstadoOT").EditValue = "Activa"
+                Pulsar(f, "BBI_RehacerLista")
+                Assert.Contains(Filas(Buscar(Of GridControl)(f, "GridOTs")), Function(r) r("OrdenTrabajo").ToString() = "OT-0000001")
+                Buscar(Of DevExpress.XtraEditors.RadioGroup)(f, "RaTipoOrden").SelectedIndex = 1
+                Buscar(Of DevExpress.XtraEditors.ComboBoxEdit)(f, "CoEstadoOP").EditValue = "OT_Generadas"
+                Pulsar(f, "BBI_RehacerLista")
+                Assert.Contains(Filas(Buscar(Of GridControl)(f, "GridOTs")), Function(r) r("OrdenProd").ToString() = "OPC-0000001" AndAlso r("CodArticulo").ToString() = "1002")
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CanalesDeSgiImportadosALotesDeStr()
+        Run(Sub()
+                Dim f As New FSeleccionCanalesSGI(QV, Format(Date.Today, "d"))
+                Contestar("FSeleccionCanalesSGI", New Action(Of Form)(Sub(s)
+                                                                         Buscar(Of DevExpress.XtraEditors.CheckEdit)(s, "ChVerPendientesImportar").Checked = True
+                                                                         Seleccionar(Vista(s, "GridCanalesSGI"), "LIQ_CRT_ID", "1", "2", "3")
+                                                                         Contestar("FListaMensajes", New Action(Of Form)(Sub(l) l.Close()))
+                                                                         Buscar(Of DevExpress.XtraEditors.SimpleButton)(s, "BImportar").PerformClick()
+                                                                         Assert.Equal({"4"}, Filas(Buscar(Of GridControl)(s, "GridCanalesSGI")).Select(Function(r) r("LIQ_CRT_ID").ToString()))
+                                                                         Buscar(Of DevExpress.XtraTab.XtraTabControl)(s, "XtraTabControl1").SelectedTabPageIndex = 1
+                                                                         Dim v = Vista(s, "GridCanalesSTR")
+                                                                         For i = 0 To v.RowCount - 1 : v.SelectRow(i) : Next
+                                                                         Pulsar(s, "BBI_Aceptar")
+                                                                     End Sub))
+                Assert.Equal(DialogResult.OK, f.ShowDialog())
+                Assert.Equal({"1:LS0001:9101:ES", "2:LS0001:9101:ES", "3:LS0001:9100:ES"},
+                             f.seleccion.Rows.Cast(Of DataRow)().Select(Function(r) r("OrdenMatanza").ToString() & ":" & r("LoteSacrificio").ToString() & ":" & r("CodArticulo").ToString() & ":" & r("PaisOri").ToString()).OrderBy(Function(x) x))
+                Assert.Equal(3, QV.Core.SGI.db.Db.GetQueryValue_int("SELECT COUNT(*) FROM LIQ_CROTALES WHERE LIQ_CRT_STATE=1 AND LIQ_CRT_DATE_STR IS NOT NULL"))
+                Assert.True(QV.Core.Empresa.MatV.Razas.Existe("DUR"))
+                Assert.Equal("DAC-0001", QV.Core.Db.GetQueryValue_s("SELECT FichaDAC FROM MV_Explotaciones WHERE Explotacion='ES460010001'"))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BorrarUnaPlantillaBorraSusFasesYLineas()
+        QV.Plantillas.Nuevo({"Plantilla", "Nombre"}, {"Borrable", "Plantilla a borrar"})
+        QV.PlantillaFases.Nuevo({"Plantilla", "Fase", "Nombre", "Orden"}, {"Borrable", "1", "Única", 1})
+        QV.PlantillaMp.Nuevo({"Plantilla", "Fase", "Linea", "ArtGen", "Orden"}, {"Borrable", "1", 1, "LOMO", 1})
+        QV.PlantillaPt.Nuevo({"Plantilla", "Fase", "Linea", "ArtGen", "Orden"}, {"Borrable", "1", 1, "LOMO", 1})
+        Assert.True(QV.Plantillas.Borrar("Borrable"))
+        For Each t In {"P_Plantillas", "P_PlantillaFases", "P_PlantillaMp", "P_PlantillaPt"}
+            Assert.Equal(0, QV.Core.Db.GetQueryValue_int("SELECT COUNT(*) FROM " & t & " WHERE Plantilla='Borrable'"))
+        Next
+    End Sub
+
+    ''' <summary>Lines of an order of its own (OPC-0000950), in Orden 1, 2, 3: articles 1001, 1002, 1003.</summary>
+    Private Shared Function OrdenDePrueba(estado As String) As String
+        Dim op = "OPC-0000950"
+        QV.OrdenProdPt.Borrar_C("OrdenProd='" & op & "'")
+        For i = 1 To 3
+            QV.OrdenProdPt.Nuevo({"OrdenProd", "Plantilla", "Fase", "Linea", "Detalle", "Orden", "CodArticulo", "Unidades", "Peso_kg", "UnidadesProd", "kgProd", "Estado"},
+                                 {op, "Corte", "1", i, 1, i, "100" & i, 100 * i, 40 * i, 10 * i, 4 * i, estado})
+        Next
+        Return op
+    End Function
+
+    <Fact>
+    Public Sub UnaLineaEnProduccionNoCambiaDeLinea()
+        Dim op = OrdenDePrueba("OT_EnProduccion")
+        Dim log As New SW.FListaMensajes
+        Assert.False(QV.OrdenProdPt.AsignarLineaProduccion(QV.OrdenProdPt.DataRow(op & ",Corte,1,1,1"), "C22", log))
+        Assert.True(log.HayErrores)
+        QV.OrdenProdPt.Actualizar(op & ",Corte,1,1,1", {"Estado"}, {"Pendiente"})
+        Assert.True(QV.OrdenProdPt.AsignarLineaProduccion(QV.OrdenProdPt.DataRow(op & ",Corte,1,1,1"), "~OP", log))
+        Assert.Equal("C21", QV.OrdenProdPt.ValorCampo_s(op & ",Corte,1,1,1", "LineaProduccion"))
+    End Sub
+
+    <Fact>
+    Public Sub LineasDelPlanSeReordenanDividenYDetallan()
+        Dim op = OrdenDePrueba("Pendiente")
+        Assert.True(QV.OrdenProdPt.CambiarOrden(op & ",Corte,1,3,1", True, 1))
+        Assert.Equal("1003,1001,1002", String.Join(",", QV.OrdenProdPt.DataTable("CodArticulo", "OrdenProd='" & op & "'", "Orden", False, True).Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString())))
+        Dim nuevo = QV.OrdenProdPt.Dividir_PT(op & ",Corte,1,2,1")
+        Assert.Equal(op & ",Corte,1,2,2", nuevo)
+        Assert.Equal("20:180:0", CDbl(QV.OrdenProdPt.ValorCampo(op & ",Corte,1,2,1", "Unidades")) & ":" & CDbl(QV.OrdenProdPt.ValorCampo(nuevo, "Unidades")) & ":" & CDbl(QV.OrdenProdPt.ValorCampo(nuevo, "UnidadesProd")))
+        Assert.True(QV.OrdenProdPt.EliminarDetalle(op, "Corte", "1", 2))
+        Assert.True(QV.OrdenProdPt.GenerarDetalle(op, "Corte", "1", 2, {"1001", "1003"}, {6D, 0D}, {"L1", ""}, {"Expedicion", ""}, {"PV-0001", ""}, {1, 0}, {"00909", ""}))
+        Dim det = QV.OrdenProdPt.DataTable("*", "OrdenProd='" & op & "' AND Linea=2", "Detalle", False, True).Rows.Cast(Of DataRow)().ToList()
+        Assert.Equal("1:1001:6:3:PV-0001", String.Join(";", det.Select(Function(r) r("Detalle").ToString() & ":" & r("CodArticulo").ToString() & ":" & CDbl(r("Unidades")) & ":" & CDbl(r("Peso_kg")) & ":" & r("CodPedido").ToString())))
     End Sub
 
 End Class

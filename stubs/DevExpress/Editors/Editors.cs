@@ -494,13 +494,13 @@ namespace DevExpress.XtraEditors
             ShowValue(EditValue);
         }
         protected override void ShowValue(object value) => Combo.SelectedIndex = value == null || value is DBNull ? -1 : rows.FindIndex(r => Equals(Field(r, Properties.ValueMember), value));
-        public object GetSelectedDataRow() => Combo.SelectedIndex < 0 ? null : rows[Combo.SelectedIndex] is DataRowView v ? v.Row : rows[Combo.SelectedIndex];
+        public object GetSelectedDataRow() => Combo.SelectedIndex < 0 ? null : rows[Combo.SelectedIndex];
     }
 
     /// <summary>A row of radio buttons made from Properties.Items; EditValue is the chosen item's Value.</summary>
     public class RadioGroup : BaseEdit
     {
-        int selected = -1;
+        int selected = -1, forced = -1;
         public RadioGroup() { }
         protected override Control CreateInner() => new TableLayoutPanel();
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemRadioGroup();
@@ -509,11 +509,18 @@ namespace DevExpress.XtraEditors
         public int SelectedIndex
         {
             get => selected;
-            set { EditValue = value >= 0 && value < Properties.Items.Count ? Properties.Items[value].Value : null; }
+            set
+            {
+                // Items may share a value (all Nothing): the index chosen is kept, not the first item of that value.
+                forced = value >= 0 && value < Properties.Items.Count ? value : -1;
+                EditValue = forced >= 0 ? Properties.Items[forced].Value : null;
+                SetIndex(forced);
+                forced = -1;
+            }
         }
         protected override void ShowValue(object value)
         {
-            int i = Properties.Items.ToList().FindIndex(it => Equals(it.Value, value));
+            int i = forced >= 0 ? forced : Properties.Items.ToList().FindIndex(it => Equals(it.Value, value));
             SetIndex(i);
         }
         void SetIndex(int i)
@@ -539,7 +546,7 @@ namespace DevExpress.XtraEditors
             {
                 var it = Properties.Items[i]; int k = i;
                 var r = new RadioButton { Text = it.Description, Enabled = it.Enabled && !Properties.ReadOnly, Checked = i == selected, AutoSize = true };
-                r.CheckedChanged += (s, e) => { if (r.Checked && selected != k) { ValueFromInner(it.Value); SetIndex(k); } };
+                r.CheckedChanged += (s, e) => { if (r.Checked && selected != k) { forced = k; ValueFromInner(it.Value); SetIndex(k); forced = -1; } };
                 t.Controls.Add(r);
             }
             t.ResumeLayout();
