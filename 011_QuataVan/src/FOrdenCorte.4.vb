@@ -75,8 +75,8 @@ Partial Public Class FOrdenCorte
 
                 ' Read after the focus move, so this is the code of the neighbouring row.
                 codFinLinea = CodigoLineaActual(grid)
-                Dim ordenActual As Integer = _StrP.OrdenProdPt.ValorCampo(codActual, "Orden", False).A_Integer_O()
-                Dim ordenFin As Integer = _StrP.OrdenProdPt.ValorCampo(codFinLinea, "Orden", False).A_Integer_O()
+                Dim ordenActual As Integer = Extensiones.A_Integer_O(_StrP.OrdenProdPt.ValorCampo(codActual, "Orden", False))
+                Dim ordenFin As Integer = Extensiones.A_Integer_O(_StrP.OrdenProdPt.ValorCampo(codFinLinea, "Orden", False))
 
                 ' The neighbour already lies in the direction of the move, so the current row
                 ' takes the neighbour's Orden.
@@ -134,7 +134,7 @@ Partial Public Class FOrdenCorte
             Dim dr As DataRow = _strGridOrden.FilaActual
             If dr Is Nothing Then Return False
 
-            Dim codigo As Integer = dr(0).A_Integer_O
+            Dim codigo As Integer = Extensiones.A_Integer_O(dr(0))
             If _StrP.OrdenesProd.AsignarOrdenCentro(_OrdenProd, subir, codigo) Then
                 Rellenar()
                 Return True
@@ -457,7 +457,7 @@ Partial Public Class FOrdenCorte
 
     Private Sub BCalcularTiempos_Click(sender As Object, e As EventArgs) Handles BCalcularTiempos.Click
         Try
-            Dim codLinea As String = SL_LineaProd.EditValue.A_Texto_O
+            Dim codLinea As String = Extensiones.A_Texto_O(SL_LineaProd.EditValue)
             If codLinea = "" Then
                 DarMensaje("Seleccione antes la línea de producción")
                 Exit Sub
@@ -501,7 +501,7 @@ Partial Public Class FOrdenCorte
 
     Private Sub THoraInicio_ButtonClick(sender As Object, e As ButtonPressedEventArgs) Handles THoraInicio.ButtonClick
         Try
-            Dim codTurno As String = SL_TurnoProd.EditValue.A_Texto_O
+            Dim codTurno As String = Extensiones.A_Texto_O(SL_TurnoProd.EditValue)
             If codTurno = "" Then
                 DarMensaje("No hay turno")
                 Exit Sub

@@ -134,10 +134,10 @@ Partial Public Class FormPlantilla
                 ' Order, phase, machine and item are taken from the current line's key in this
                 ' sequence; the item must be numeric before anything is saved.
                 Dim clave = CodigoLineaActual(False, True)
-                Dim codOrden = SL.Datos.VCad(clave)
-                Dim codFase = SL.Datos.VCad(clave)
-                Dim codMaquina = SL.Datos.VCad(clave)
-                Dim numItem = SL.Datos.VCad(clave)
+                Dim codOrden = SL.Datos.VCad(clave, ",")
+                Dim codFase = SL.Datos.VCad(clave, ",")
+                Dim codMaquina = SL.Datos.VCad(clave, ",")
+                Dim numItem = SL.Datos.VCad(clave, ",")
                 Dim filas = _StrGridDetalle.GridV.RowCount
                 ' With no detail rows or a non-numeric item nothing is deleted, and the stored
                 ' detail is kept.
@@ -153,7 +153,7 @@ Partial Public Class FormPlantilla
                         ' Columns are read by position: 0 article, 3 units, 4 lot. A change in the
                         ' order of the detail columns changes what is saved.
                         lCodArticulo(i) = dr(0).ToString
-                        lUnidades(i) = dr(3).A_Decimal_O
+                        lUnidades(i) = Extensiones.A_Decimal_O(dr(3))
                         lCodLote(i) = dr(4).ToString
                     Next
                     ' The cast requires _MaestroPt to be the finished-product order master. A
@@ -365,10 +365,10 @@ Partial Public Class FormPlantilla
                         Dim udAsignadas = CInt(ud)
                         If udAsignadas <> 0 Then
                             Dim clave = CodigoLineaActual(False, True)
-                            Dim codOrden = SL.Datos.VCad(clave)
-                            Dim codFase = SL.Datos.VCad(clave)
-                            Dim codMaquina = SL.Datos.VCad(clave)
-                            Dim item = SL.Datos.VCad(clave)
+                            Dim codOrden = SL.Datos.VCad(clave, ",")
+                            Dim codFase = SL.Datos.VCad(clave, ",")
+                            Dim codMaquina = SL.Datos.VCad(clave, ",")
+                            Dim item = SL.Datos.VCad(clave, ",")
                             ' Each assignment adds one detail line tagged "Expedicion" that
                             ' carries the order, its line and the customer, linking the finished
                             ' product to that order line.
@@ -418,10 +418,10 @@ Partial Public Class FormPlantilla
                     ' handler, and rounds any fraction.
                     Dim udAsignadas As Decimal = CInt(ud)
                     Dim clave = CodigoLineaActual(False, True)
-                    Dim codOrden = SL.Datos.VCad(clave)
-                    Dim codFase = SL.Datos.VCad(clave)
-                    Dim codMaquina = SL.Datos.VCad(clave)
-                    Dim item = SL.Datos.VCad(clave)
+                    Dim codOrden = SL.Datos.VCad(clave, ",")
+                    Dim codFase = SL.Datos.VCad(clave, ",")
+                    Dim codMaquina = SL.Datos.VCad(clave, ",")
+                    Dim item = SL.Datos.VCad(clave, ",")
                     CType(_MaestroPt, StrTrazaCore.__Core.__Empresa.__Produccion.__OrdenProdPt).GenerarDetalle(codOrden, codFase, codMaquina, CInt(item), {cod}, {udAsignadas}, {""})
                     RellenaListaDetalle(False)
                 End If

@@ -21,10 +21,11 @@ Public Module Datos
         Return Valor
     End Function
 
-    ''' <summary>The text before the first space (the code of a "code  name" item), the text given left as it is.</summary>
+    ''' <summary>The text before the first space or comma (the code of a "code  name" item or of a "code,name" row), the text given left as it is.</summary>
     <Extension()>
     Public Function VCad(Cadena As String) As String
-        Return VCad(Cadena, " ")
+        Dim i = If(Cadena, "").IndexOfAny({" "c, ","c})
+        Return VCad(Cadena, If(i >= 0 AndAlso Cadena(i) = ","c, ",", " "))
     End Function
 
     ''' <summary>A value read from a row as text: Nothing and DBNull give "".</summary>

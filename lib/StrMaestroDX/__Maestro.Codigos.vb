@@ -146,12 +146,12 @@ Partial Public Class __Maestro
             If LanzarError Then Throw New Exception("No existe en " & Tabla & ": " & Condicion(Codigo))
             Return Nothing
         End If
-        Return If(dr(Campo) Is DBNull.Value, Nothing, dr(Campo))
+        Return dr(Campo)
     End Function
 
     Public Function ValorCampo(Of T)(Codigo As Object, Campo As String) As T
         Dim v = ValorCampo(Codigo, Campo)
-        If v Is Nothing Then Return Nothing
+        If v Is Nothing OrElse v Is DBNull.Value Then Return Nothing
         Return CType(Convert.ChangeType(v, GetType(T), Globalization.CultureInfo.InvariantCulture), T)
     End Function
 

@@ -293,6 +293,7 @@ CREATE TEMP TABLE sys_databases (name nvarchar(128) COLLATE NOCASE, database_id 
         int p = d.IndexOf('(');
         string[] args = p >= 0 ? d.Substring(p + 1).TrimEnd(')').Split(',') : new string[0];
         if (p >= 0) b = d.Substring(0, p);
+        if (b.StartsWith("real") && b.Length > 4) b = b.Substring(4);
         if (b == "integer") b = "int";
         if (b == "") b = "nvarchar";
         var t = Array.Find(Types, x => x.Name == b);

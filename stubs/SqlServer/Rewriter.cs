@@ -590,8 +590,10 @@ sealed class Rewriter
             rest.Add(d[k]);
         }
         if (identity) type = "INTEGER";
-        r.Add(new Tok(TK.Word, type));
         string baseType = Regex.Replace(type, @"\(.*", "").ToUpperInvariant();
+        // Exact numerics are kept as SQLite reals (the type named after REAL), so that 5 / 60 divides as SQL Server does.
+        if (baseType == "DECIMAL" || baseType == "NUMERIC" || baseType == "MONEY" || baseType == "SMALLMONEY") type = "REAL " + type;
+        r.Add(new Tok(TK.Word, type));
         if (TextTypes.Contains(baseType)) { r.Add(new Tok(TK.Word, "COLLATE")); r.Add(new Tok(TK.Word, "NOCASE")); }
         if (alter && !hasDefault)
             for (int n = rest.Count - 2; n >= 0; n--)

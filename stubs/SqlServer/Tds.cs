@@ -183,7 +183,9 @@ sealed class TdsOut
     static K? FromDecl(string decl, Col c)
     {
         if (string.IsNullOrWhiteSpace(decl)) return null;
-        string d = decl.Trim().ToLowerInvariant(), b = d;
+        string d = decl.Trim().ToLowerInvariant();
+        if (d.StartsWith("real ")) d = d.Substring(5);
+        string b = d;
         int p = d.IndexOf('(');
         if (p >= 0)
         {

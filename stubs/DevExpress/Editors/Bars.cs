@@ -73,7 +73,8 @@ namespace DevExpress.XtraBars
         public BarItemAppearance ItemAppearance { get; } = new BarItemAppearance();
         public Image Glyph { get => ImageOptions.Image; set => ImageOptions.Image = value; }
         public void PerformClick() => OnClick(null);
-        protected internal virtual void OnClick(BarItemLink link) => ItemClick?.Invoke(this, new ItemClickEventArgs(this, link));
+        /// <summary>The sender is the bar manager that holds the item, as DevExpress gives it (the item itself when it has none).</summary>
+        protected internal virtual void OnClick(BarItemLink link) => ItemClick?.Invoke((object)Manager ?? this, new ItemClickEventArgs(this, link));
 
         /// <summary>Adds the tool strip item(s) that show this item to a strip or a drop-down.</summary>
         internal virtual void AddViews(ToolStripItemCollection to, BarItemLink link, bool inMenu)
@@ -287,7 +288,7 @@ namespace DevExpress.XtraBars
         public BarManager Manager { get; internal set; }
         public bool Visible { get => Strip?.Visible ?? true; set { if (Strip != null) Strip.Visible = value; } }
         public IEnumerable<BarItemLink> ItemLinks => LinksPersistInfo.Select(l => new BarItemLink(l.Item, l.BeginGroup));
-        public BarItemLink AddItem(BarItem item) { var l = new LinkPersistInfo(item); LinksPersistInfo.Add(l); return new BarItemLink(item, false); }
+        public BarItemLink AddItem(BarItem item) { item.Manager = item.Manager ?? Manager; var l = new LinkPersistInfo(item); LinksPersistInfo.Add(l); return new BarItemLink(item, false); }
 
         internal ToolStrip CreateStrip()
         {
