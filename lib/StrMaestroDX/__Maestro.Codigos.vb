@@ -146,12 +146,12 @@ Partial Public Class __Maestro
             If LanzarError Then Throw New Exception("No existe en " & Tabla & ": " & Condicion(Codigo))
             Return Nothing
         End If
-        Return If(dr(Campo) Is DBNull.Value, Nothing, dr(Campo))
+        Return dr(Campo)
     End Function
 
     Public Function ValorCampo(Of T)(Codigo As Object, Campo As String) As T
         Dim v = ValorCampo(Codigo, Campo)
-        If v Is Nothing Then Return Nothing
+        If v Is Nothing OrElse v Is DBNull.Value Then Return Nothing
         Return CType(Convert.ChangeType(v, GetType(T), Globalization.CultureInfo.InvariantCulture), T)
     End Function
 
@@ -200,15 +200,14 @@ Partial Public Class __Maestro
         Return _columnas IsNot Nothing AndAlso _columnas.Contains(Columna)
     End Function
 
-    ''' <summary>Adds a row (the creation date and user filled in); the row as stored.</summary>
+    ''' <summary>Adds a row (the creation date and user filled in): the new row's code (a master by id: the row as stored).</summary>
     Public Function Nuevo(Campos As String(), Valores As Object(), Optional Log As Object = Nothing) As Object
         Dim def = Table.TableDefinition
         Dim c = Campos.ToList(), v = Valores.Select(AddressOf ValorSql).ToList()
         If TieneColumna(def.CreateUserColumn) AndAlso Not c.Contains(def.CreateUserColumn, StringComparer.OrdinalIgnoreCase) Then c.Add(def.CreateUserColumn) : v.Add(Usuario())
         Dim fila = Table.InsertNewRow(c.ToArray(), v.ToArray(), True, _campoOrden <> "" AndAlso Not c.Contains(_campoOrden, StringComparer.OrdinalIgnoreCase), False)
         If def.IdColumn <> "" Then Return fila.GetDataRow
-        Dim dr = fila.GetDataRow
-        Return If(CamposClave.All(Function(k) dr.Table.Columns.Contains(k)), DataRow(dr), dr)
+        Return DimeCodigo(fila.GetDataRow)
     End Function
 
     ''' <summary>Sets the columns of the row of Codigo (its modification date and user too); False when no row was changed.</summary>
@@ -286,7 +285,14 @@ Partial Public Class __Maestro
     Public Function AsignarOrden(Optional Valor As String = "", Optional Campo As String = "") As Boolean
         If _campoOrden = "" Then Return False
         If Campo = "" Then Campo = CampoCodigo
-        Return Table.SetOrder(If(Valor = "", "", Campo & "=" & Db.ToSql(Valor)))
+        Dim filtro = If(Valor = "", "", Campo & "=" & Db.ToSql(Valor))
+        If CamposClave.Length = 0 Then Return Table.SetOrder(filtro)
+        Dim n = 0
+        For Each f As DataRow In DataTable("*", filtro, _campoOrden & "," & String.Join(",", CamposClave), False, True).Rows
+            n += 1
+            Db.ExecuteWithParameters("UPDATE " & Tabla & " SET " & _campoOrden & "=@p0 WHERE " & Condicion(f), n)
+        Next
+        Return True
     End Function
 
     ''' <summary>Moves the row one place up (ReducirOrden) or down (AumentarOrden) among the rows with its first key.</summary>

@@ -254,6 +254,7 @@ sealed class Rewriter
                         continue;
                 }
             }
+            if (k.Up == "SYSDATE" && !Sym(t, i + 1, "(")) { r.Add(Group(Now)); continue; }
             if (k.K == TK.Param && k.T.Equals("@@IDENTITY", StringComparison.OrdinalIgnoreCase)) { r.Add(Group("last_insert_rowid()")); continue; }
             if (k.K == TK.Param && k.T.Equals("@@ROWCOUNT", StringComparison.OrdinalIgnoreCase)) { r.Add(Group("changes()")); continue; }
             if (k.K == TK.Str)
@@ -589,8 +590,10 @@ sealed class Rewriter
             rest.Add(d[k]);
         }
         if (identity) type = "INTEGER";
-        r.Add(new Tok(TK.Word, type));
         string baseType = Regex.Replace(type, @"\(.*", "").ToUpperInvariant();
+        // Exact numerics are kept as SQLite reals (the type named after REAL), so that 5 / 60 divides as SQL Server does.
+        if (baseType == "DECIMAL" || baseType == "NUMERIC" || baseType == "MONEY" || baseType == "SMALLMONEY") type = "REAL " + type;
+        r.Add(new Tok(TK.Word, type));
         if (TextTypes.Contains(baseType)) { r.Add(new Tok(TK.Word, "COLLATE")); r.Add(new Tok(TK.Word, "NOCASE")); }
         if (alter && !hasDefault)
             for (int n = rest.Count - 2; n >= 0; n--)

@@ -48,15 +48,15 @@ Public Class EntradaTransformacionTests
                 Escanear(f, "L-C21")
                 Escanear(f, "384360200000000035")
                 avisos.Add(Obtener(Of LabelControl)(f, "LInfoOK").Text)
-                Escanear(f, "0000000000004")
+                Escanear(f, "0000000000012")
                 avisos.Add(Obtener(Of LabelControl)(f, "LInfoOK").Text & " " & Obtener(Of LabelControl)(f, "LLoteDestino").Text)
             End Sub)
         Assert.Equal({"Transformacion", "L21001", "OPC-0000001", "OT-0000001", "C21", "1001"},
-                     Elemento("0000000000003", "DESTINO", "Lote2Destino", "OpDestino", "OtDestino", "LineaProdDestino", "CodArticuloFinal"))
-        Dim nuevo = Elemento("0000000000004", "Lote2Destino")(0)
+                     Elemento("0000000000011", "DESTINO", "Lote2Destino", "OpDestino", "OtDestino", "LineaProdDestino", "CodArticuloFinal"))
+        Dim nuevo = Elemento("0000000000012", "Lote2Destino")(0)
         Assert.Equal({"OK - Línea C21", "OK - Línea C21 " & nuevo}, avisos.ToArray())
         Dim lote = QV.Core.Db.GetDataRow("SELECT LoteDes, LineaProduccion, OrdenTrabajo, CodArtFinal, IdMpCambioLote FROM P_Lotes WHERE Lote='" & nuevo & "'")
-        Assert.Equal({"LD0102", "C21", "OT-0000001", "1001", "0000000000004"}, lote.ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal({"LD0102", "C21", "OT-0000001", "1001", "0000000000012"}, lote.ItemArray.Select(Function(v) v.ToString()).ToArray())
         Assert.Equal(Right(Date.Today.Year.ToString(), 1) & Date.Today.DayOfYear.ToString("000"), nuevo.Substring(0, 4))
     End Sub
 
@@ -66,11 +66,11 @@ Public Class EntradaTransformacionTests
         EnVentana(Of FEntradaTransformacion)("BBI_EntradaTransformacion",
             Sub(f)
                 Escanear(f, "L-C21")
-                Escanear(f, "0000000000006")
+                Escanear(f, "0000000000014")
                 info = Obtener(Of LabelControl)(f, "LInfoOK").Visible
             End Sub)
         Assert.False(info)
-        Assert.Equal({"Almacen", ""}, Elemento("0000000000006", "DESTINO", "Lote2Destino"))
+        Assert.Equal({"Almacen", ""}, Elemento("0000000000014", "DESTINO", "Lote2Destino"))
     End Sub
 
     <Fact>
@@ -119,7 +119,7 @@ Public Class EntradaTransformacionTests
     <InlineData("1001", True)>
     <InlineData("9901", False)>
     Public Sub SoloEntraLaMateriaPrimaDeLaFormulaDeLaPlu(plu As String, entra As Boolean)
-        Assert.Equal(entra, QV.Core.Empresa.Produccion.Restricciones.ComprobarRestricciones("CYE_ET", "0000000000005", "CodArticuloMP='9001'" & vbNewLine & "PLU='" & plu & "'"))
+        Assert.Equal(entra, QV.Core.Empresa.Produccion.Restricciones.ComprobarRestricciones("CYE_ET", "0000000000013", "CodArticuloMP='9001'" & vbNewLine & "PLU='" & plu & "'"))
     End Sub
 
 End Class
