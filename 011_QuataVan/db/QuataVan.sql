@@ -35,6 +35,7 @@ CREATE TABLE P_ArtGenerico (
 CREATE TABLE P_Plantillas (
     Plantilla VARCHAR(15) NOT NULL,
     Nombre VARCHAR(60),
+    FechaDeclaracionLote DATETIME,
     UsuarioCrea VARCHAR(20),
     FechaCrea DATETIME,
     UsuarioAnulacion VARCHAR(20),
@@ -416,6 +417,7 @@ CREATE TABLE P_Lotes (
     FechaDes DATETIME,
     LoteDes VARCHAR(15),
     IdOri VARCHAR(20),
+    IdMpCambioLote VARCHAR(20),
     OrdenProd VARCHAR(15),
     OrdenTrabajo VARCHAR(15),
     ZonaProd VARCHAR(15),
@@ -721,7 +723,8 @@ CREATE TABLE ARTICULOS (
     PESO_MEDIO DECIMAL(10,3), Peso_Min DECIMAL(10,3), Peso_Max DECIMAL(10,3), kg_Minuto DECIMAL(8,4),
     PorcProdAdicional DECIMAL(6,2), FactorCalculoUd DECIMAL(10,4), Halal BIT, TipoAnimal VARCHAR(15),
     Dias_Caducidad_Fresco INT, DiasRetirada INT, TipoEscPT VARCHAR(15), UTIL_CORTE DECIMAL(6,4), Estado VARCHAR(15),
-    CYE_GenerarLotes BIT, TipoAux VARCHAR(15), DESTINO VARCHAR(15), FECHA_BLOQUEO DATETIME
+    CYE_GenerarLotes BIT, TipoAux VARCHAR(15), DESTINO VARCHAR(15), FECHA_BLOQUEO DATETIME, LINEA_PR VARCHAR(15), LINEAS_PR VARCHAR(60),
+    ArtDefecto BIT, FECHAANULACION DATETIME
 )
 
 CREATE TABLE TB_FAMILIAS (CODIGO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60))
@@ -745,7 +748,7 @@ CREATE TABLE TB_TARIFAS_CLIENTE (TipoCliente VARCHAR(5), Cliente VARCHAR(15), Ce
 CREATE TABLE TB_PEDIDOS (
     COD_PEDIDO VARCHAR(20) NOT NULL PRIMARY KEY, TIPO_TERCERO VARCHAR(5), COD_TERCERO VARCHAR(15), NOMBRE_TERCERO VARCHAR(60),
     COD_CENTRO VARCHAR(15), NOMBRE_CENTRO VARCHAR(60), FECHA_PEDIDO DATETIME, FECHA_ENTREGA DATETIME, FECHA_CIERRE DATETIME,
-    COD_RUTA VARCHAR(15), SIGES_CDDELEGA VARCHAR(15), ESTADO VARCHAR(15)
+    COD_RUTA VARCHAR(15), SIGES_CDDELEGA VARCHAR(15), ESTADO VARCHAR(15), FECHA_ANULACION DATETIME, COD_PEDIDO_ORI VARCHAR(20)
 )
 
 CREATE TABLE TB_ELEM_PEDIDO (
@@ -769,7 +772,9 @@ CREATE TABLE ELEM_RECEPCION (
     LIN_PEDIDO INT, COD_CLIENTE VARCHAR(15), COD_UBICACION VARCHAR(15), IdCaja VARCHAR(20), TipoRegistro VARCHAR(20),
     PAIS_ORIGEN VARCHAR(3), PAIS_CRIANZA VARCHAR(3), PAIS_SACRIFICIO VARCHAR(3), PAIS_DESPIECE VARCHAR(3),
     NRS_MATADERO VARCHAR(20), NRS_DESPIECE VARCHAR(20), ObsDesglose VARCHAR(255), PartidaT VARCHAR(20),
-    ESTADO VARCHAR(15), PROVEEDOR VARCHAR(15), Marca VARCHAR(15), CodPedidoCompra VARCHAR(20), FECHACREA DATETIME, DestinoDetalle VARCHAR(60)
+    ESTADO VARCHAR(15), PROVEEDOR VARCHAR(15), Marca VARCHAR(15), CodPedidoCompra VARCHAR(20), FECHACREA DATETIME,
+    NetoDestino DECIMAL(12,3), FechaRec DATETIME, CC VARCHAR(15), UtilidadDesde DATETIME, UtilidadHasta DATETIME, FechaPrevista DATETIME,
+    DestinoDetalle VARCHAR(60)
 )
 
 CREATE TABLE ELEM_AUX (
@@ -784,7 +789,20 @@ CREATE TABLE ELEM_AUX (
 CREATE TABLE MRP_Formulas (Formula VARCHAR(15) NOT NULL, Version INT, TipoFormula VARCHAR(20), Estado VARCHAR(15), CodArticulo VARCHAR(15), FechaDesde DATETIME, Cantidad DECIMAL(12,4))
 CREATE TABLE MRP_FormulasLin (Formula VARCHAR(15) NOT NULL, Version INT, TipoFormula VARCHAR(20), TipoLinea VARCHAR(10), CodArticulo VARCHAR(15), Cantidad_OUT DECIMAL(12,4))
 CREATE TABLE Personal (COD_Personal VARCHAR(15) NOT NULL PRIMARY KEY, Nombre VARCHAR(60), CH_DESHUESADOR BIT, FechaAnulacion DATETIME)
-CREATE TABLE MV_PartidasLin (Id INT NOT NULL, Linea INT NOT NULL, NumeroPelo VARCHAR(20), FECHA_SACRIFICIO DATETIME, FechaMatanza DATETIME)
+-- Purchases of live animals: the lots (partidas) and their carcasses, the farms they come from.
+CREATE TABLE MV_Partidas (
+    Id INT IDENTITY(1,1) PRIMARY KEY, Empresa VARCHAR(15), Delegacion VARCHAR(15), Ano VARCHAR(4), Serie VARCHAR(5), Numero INT, Fecha DATETIME,
+    TipoProveedor VARCHAR(5), Proveedor VARCHAR(15)
+)
+CREATE TABLE MV_PartidasLin (
+    Id INT NOT NULL, Linea INT NOT NULL, CodArticulo VARCHAR(15), Tipo VARCHAR(5), NumeroPelo VARCHAR(20), FECHA_SACRIFICIO DATETIME,
+    FechaMatanza DATETIME, OrdenMatanza INT, Sexo VARCHAR(2), Raza VARCHAR(15), FechaNacimiento DATETIME, PaisOri VARCHAR(3), PaisCri VARCHAR(3),
+    PaisSac VARCHAR(3), AptoConsumo VARCHAR(5), Explotacion VARCHAR(20), LoteSacrificio VARCHAR(20), Tara DECIMAL(10,2),
+    FechaClasificacion DATETIME, FechaClasificacion_SH DATETIME, Clasificacion VARCHAR(60), PesoBruto DECIMAL(10,2), PesoNeto_SD DECIMAL(10,2),
+    PesoNeto DECIMAL(10,2), PesoNetoConOreo DECIMAL(10,2), EsMaquila BIT, CodArtFact VARCHAR(15), PesoVivo DECIMAL(10,2),
+    CodArtCompra VARCHAR(15), FichaDAC VARCHAR(30), PRIMARY KEY (Id, Linea)
+)
+CREATE TABLE MV_Explotaciones (Explotacion VARCHAR(20) NOT NULL PRIMARY KEY, Nombre VARCHAR(60), FichaDAC VARCHAR(30))
 CREATE TABLE MV_PartidasLinPlan (Id INT NOT NULL, Linea INT NOT NULL, OrdenProd VARCHAR(15) NOT NULL)
 CREATE TABLE MV_Razas (Raza VARCHAR(15) NOT NULL PRIMARY KEY, Descripcion VARCHAR(60))
 CREATE TABLE UT_GruposLin (TipoGrupo VARCHAR(15), Grupo VARCHAR(15), Codigo VARCHAR(15))
@@ -811,14 +829,15 @@ CREATE TABLE Users (
 CREATE VIEW ELVONEX_Pedidos AS
 SELECT 'Pedido' Tipo, C.COD_PEDIDO CodPedido, L.SIGES_NMLINEA Linea, C.FECHA_ENTREGA FechaEntrega, C.TIPO_TERCERO TipoCliente,
        C.COD_TERCERO CodCliente, C.COD_CENTRO CodCentro, L.COD_ARTICULO CodArticulo, L.UDS UdPedido,
-       L.UDS / NULLIF(A.UDS_CAJA, 0) CajasPedido, L.PESO kgPedido, 0 UdPrevision, 0 CajasPrevision, 0 kgPrevision
+       L.UDS / NULLIF(A.UDS_CAJA, 0) CajasPedido, L.PESO kgPedido, 0 UdPrevision, 0 CajasPrevision, 0 kgPrevision, A.CAJAS_PALET [Cajas/Pale]
 FROM TB_PEDIDOS C JOIN TB_ELEM_PEDIDO L ON L.COD_PEDIDO = C.COD_PEDIDO LEFT JOIN ARTICULOS A ON A.COD_ARTICULO = L.COD_ARTICULO
 WHERE C.FECHA_CIERRE IS NULL
 
 CREATE VIEW ELVONEX_Prevision AS
 SELECT 'Prevision' Tipo, '' CodPedido, P.Linea, P.FechaEntrega, P.TipoCliente, P.Cliente CodCliente, P.Centro CodCentro,
-       P.CodArticulo, 0 UdPedido, 0 CajasPedido, 0 kgPedido, P.Unidades UdPrevision, P.Cajas CajasPrevision, P.Peso_kg kgPrevision
-FROM P_Previsiones P
+       P.CodArticulo, 0 UdPedido, 0 CajasPedido, 0 kgPedido, P.Unidades UdPrevision, P.Cajas CajasPrevision, P.Peso_kg kgPrevision,
+       A.CAJAS_PALET [Cajas/Pale]
+FROM P_Previsiones P LEFT JOIN ARTICULOS A ON A.COD_ARTICULO = P.CodArticulo
 
 CREATE VIEW CYE_Prevision AS
 SELECT P.TipoPrevision, T.Nombre NombrePrevision, P.FechaEntrega, P.TipoCliente, P.Cliente, P.Centro, P.CodArticulo,
@@ -859,7 +878,7 @@ INSERT INTO P_TiposOrdenes (TipoOrden, Nombre, Tipo) VALUES ('Despiece', 'Despie
 INSERT INTO P_TiposOrdenes (TipoOrden, Nombre, Tipo) VALUES ('Trabucado', 'Trabucado', 'T')
 INSERT INTO P_TiposPrevision (TipoPrevision, Nombre) VALUES ('SEM', 'Previsión semanal')
 INSERT INTO P_TiposPrevision (TipoPrevision, Nombre) VALUES ('PROMO', 'Promoción')
-INSERT INTO P_TiposAnimal (TipoAnimal, Nombre, SufijoLote) VALUES ('CERDO', 'Cerdo', 'C')
+INSERT INTO P_TiposAnimal (TipoAnimal, Nombre, SufijoLote) VALUES ('CERDO', 'Cerdo', '01')
 
 INSERT INTO TB_FAMILIAS (CODIGO, NOMBRE) VALUES ('LOMO', 'Lomo')
 INSERT INTO TB_FAMILIAS (CODIGO, NOMBRE) VALUES ('PANC', 'Panceta')
@@ -948,9 +967,43 @@ INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_B
     VALUES ('0000000000002', '384360200000000025', '9001', 620, 20, 1, 1, 100, 1, 'LM0101', GETDATE() - 2, GETDATE(),
             'Transformacion', 'OPC-0000001', 'OT-0000001', 'C21', 'MP01', 'MateriaPrima', 'Correcto')
 
+-- Seed of the planning windows: the articles' default lines, countries, a supplier of carcasses, a customer order of
+-- today still to plan (its line in the pending order PTE-yyMMdd) and a line planned by hand for tomorrow, a tube, a
+-- cutting formula and raw material in stock for the hand-planned article.
+UPDATE ARTICULOS SET LINEA_PR = 'C21', LINEAS_PR = 'C21;C22', ArtDefecto = 1 WHERE COD_ARTICULO = '1001'
+UPDATE ARTICULOS SET LINEA_PR = 'C22', LINEAS_PR = 'C22' WHERE COD_ARTICULO = '1002'
+INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, PESO_MEDIO, TipoAnimal) VALUES ('9100', 'Canal de cerdo', 'LOMO', 'MP', 'CANAL', 85, 'CERDO')
+INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, PESO_MEDIO, TipoAnimal) VALUES ('9101', 'Canal de cerdo clase E', 'LOMO', 'MP', 'CANAL', 88, 'CERDO')
+INSERT INTO P_ArtGenerico (ArtGen, Nombre) VALUES ('CANAL', 'Canal')
+INSERT INTO TB_PAISES (CODIGO, NOMBRE, Pais, PaisOrigen, PaisCrianza, PaisMatanza) VALUES ('ES', 'España', 'ES', 1, 1, 1)
+INSERT INTO TB_PAISES (CODIGO, NOMBRE, Pais, PaisOrigen, PaisCrianza, PaisMatanza) VALUES ('FR', 'Francia', 'FR', 1, 1, 0)
+INSERT INTO TB_TERCEROS (COD_TERCERO, TIPO_TERCERO, NOMBRE, COD_TIPO_P) VALUES ('501', 'P', 'Granja La Vega', 'GAN')
+INSERT INTO TB_PEDIDOS (COD_PEDIDO, TIPO_TERCERO, COD_TERCERO, NOMBRE_TERCERO, COD_CENTRO, NOMBRE_CENTRO, FECHA_PEDIDO, FECHA_ENTREGA)
+    VALUES ('PV-0003', 'C', '00909', 'Supermercados del Norte', '01', 'Plataforma Norte', CAST(GETDATE() AS DATE), CAST(GETDATE() AS DATE))
+INSERT INTO TB_ELEM_PEDIDO (COD_PEDIDO, SIGES_NMLINEA, COD_ARTICULO, CONCEPTO, UDS, PESO) VALUES ('PV-0003', 1, '1002', 'Panceta en tiras 400 g', 300, 120)
+INSERT INTO P_OrdenProdPt (OrdenProd, Plantilla, Fase, Linea, Detalle, Origen, ArtGen, Nombre, CodArticulo, Familia, Unidades, Cajas, Pales, Peso_kg,
+                           UdPedido, CajasPedido, PalesPedido, kgPedido, Orden, Destino, CodPedido, LineaPedido, FechaEntrega, TipoCliente, Cliente, Centro, Estado)
+    VALUES ('PTE-' + FORMAT(GETDATE(), 'yyMMdd'), 'Corte', '1', 1, 1, 'Pedido', 'LOMO', 'Panceta en tiras 400 g', '1002', 'PANC', 300, 30, 0.5, 120,
+            300, 30, 0.5, 120, 1, 'Expedicion', 'PV-0003', 1, CAST(GETDATE() AS DATE), 'C', '00909', '01', 'Pendiente')
+INSERT INTO P_RecursosTiempos (Recursos, CodArticulo, Nombre, kg_Minuto, Personas, Optimo, Orden) VALUES ('R5', '1002', '5 personas', 15, 5, 0, 2)
+INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, TIPO_CAJA, TIPO_PALET, UDS_CAJA, CAJAS_PALET, PESO_MEDIO, UTIL_CORTE, LINEA_PR)
+    VALUES ('1003', 'Lomo adobado 300 g', 'LOMO', 'CYE', 'LOMO', 'CJ40', 'EUR', 10, 60, 0.3, 0.8, 'C21')
+INSERT INTO P_OrdenProdPt (OrdenProd, Plantilla, Fase, Linea, Detalle, Origen, ArtGen, Nombre, CodArticulo, Familia, Unidades, Cajas, Peso_kg, Orden,
+                           FechaEntrega, TipoCliente, Cliente, Centro, Estado)
+    VALUES ('PTE-' + FORMAT(GETDATE() + 1, 'yyMMdd'), 'Corte', '1', 1, 1, 'Manual', 'LOMO', 'Lomo adobado 300 g', '1003', 'LOMO', 400, 40, 120, 1,
+            CAST(GETDATE() + 1 AS DATE), 'C', '00909', '02', 'Pendiente')
+INSERT INTO P_Tubos (Tubo, IdTubo, Nombre, CodArticulo) VALUES ('T1', 1, 'Tubo de maduración 1', '1002')
+INSERT INTO MRP_Formulas (Formula, Version, TipoFormula, Estado, CodArticulo) VALUES ('F1002', 1, 'CORTE\ENVASA', 'Vigente', '1002')
+INSERT INTO MRP_FormulasLin (Formula, Version, TipoFormula, TipoLinea, CodArticulo, Cantidad_OUT) VALUES ('F1002', 1, 'CORTE\ENVASA', 'IN', '9001', 80)
+INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, CodArticuloFinal, PESO_BRUTO, TARA, NetoDestino, NUM_BULTOS, NumCajas, NumUnidades, NumPalets,
+                            LoteOrigen, FECHA_MATANZA, FECHA_ENTRADA, FechaRec, DESTINO, COD_UBICACION, TipoRegistro, ESTADO, UtilidadDesde, UtilidadHasta, FechaPrevista)
+    VALUES ('0000000000003', '384360200000000032', '9001', '1003', 120, 20, 100, 1, 1, 16, 1, 'LS0001', GETDATE() - 3, GETDATE() - 1, GETDATE() - 1,
+            'Almacen', 'MP01', 'MateriaPrima', 'Correcto', CAST(GETDATE() - 1 AS DATE), CAST(GETDATE() + 10 AS DATE), CAST(GETDATE() + 1 AS DATE))
+
 -- Transformation entry and pallet weighing: the staff who lead the lines, raw material in the store (one pallet of one
 -- element, one of two, one of a blocked lot), the formulas and the restriction of what may enter, the criterion that
--- changes a line's lot, a waste article, the labels and the counters of IDs and SSCCs past the seed's.
+-- changes a line's lot, a waste article, the labels, the counters of IDs and SSCCs past the seed's, and the stand-in of
+-- the external label program.
 INSERT INTO Personal (COD_Personal, Nombre, CH_DESHUESADOR) VALUES ('M01', 'Ana Ruiz', 1)
 INSERT INTO Personal (COD_Personal, Nombre, CH_DESHUESADOR) VALUES ('M02', 'Luis Gil', 1)
 UPDATE ARTICULOS SET TipoEscPT='PRINCIPAL', Dias_Caducidad_Fresco=12 WHERE COD_ARTICULO IN ('1001', '1002')
@@ -958,21 +1011,23 @@ INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, UDS_CAJA, P
 INSERT INTO TB_ART_TIPOS_ESCANDALLO (TipoEsc, Principal) VALUES ('PRINCIPAL', 1)
 INSERT INTO TB_ART_TIPOS_ESCANDALLO (TipoEsc, Principal) VALUES ('MERMA', 0)
 UPDATE P_Lotes SET LoteDes='LD0101' WHERE Lote='L21001'
+UPDATE TB_PEDIDOS SET SIGES_CDDELEGA='01'
+UPDATE ELEM_RECEPCION SET CodArticuloFinal='1001', Lote2Destino='L21001' WHERE ID='0000000000002'
 INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, NumCajas, NumUnidades, NumPalets, Lote2Origen, FECHA_PROD, FECHA_CAD, FECHA_MATANZA,
                             PAIS_ORIGEN, PAIS_CRIANZA, PAIS_SACRIFICIO, PAIS_DESPIECE, NRS_MATADERO, NRS_DESPIECE, DESTINO, COD_UBICACION, TipoRegistro, ESTADO, FECHACREA)
-    VALUES ('0000000000003', '384360200000000035', '9001', 25.4, 1.2, 1, 1, 1, 0, 'LD0101', GETDATE() - 1, GETDATE() + 6, GETDATE() - 3,
+    VALUES ('0000000000011', '384360200000000035', '9001', 25.4, 1.2, 1, 1, 1, 0, 'LD0101', GETDATE() - 1, GETDATE() + 6, GETDATE() - 3,
             'ES', 'ES', 'ES', 'ES', '10.20735/V', '10.20735/V', 'Almacen', 'MP01', 'MateriaPrima', 'Correcto', GETDATE() - 1)
 INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, NumCajas, NumUnidades, NumPalets, Lote2Origen, FECHA_PROD, FECHA_CAD, FECHA_MATANZA,
                             PAIS_ORIGEN, PAIS_CRIANZA, PAIS_SACRIFICIO, PAIS_DESPIECE, NRS_MATADERO, NRS_DESPIECE, DESTINO, COD_UBICACION, TipoRegistro, ESTADO, FECHACREA)
-    VALUES ('0000000000004', '384360200000000042', '9001', 24.8, 1.2, 1, 1, 1, 0, 'LD0102', GETDATE() - 1, GETDATE() + 6, GETDATE() - 3,
+    VALUES ('0000000000012', '384360200000000042', '9001', 24.8, 1.2, 1, 1, 1, 0, 'LD0102', GETDATE() - 1, GETDATE() + 6, GETDATE() - 3,
             'ES', 'ES', 'ES', 'ES', '10.20735/V', '10.20735/V', 'Almacen', 'MP01', 'MateriaPrima', 'Correcto', GETDATE() - 1)
 INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, NumCajas, NumUnidades, NumPalets, Lote2Origen, FECHA_PROD, FECHA_CAD, FECHA_MATANZA,
                             PAIS_ORIGEN, PAIS_CRIANZA, PAIS_SACRIFICIO, PAIS_DESPIECE, NRS_MATADERO, NRS_DESPIECE, DESTINO, COD_UBICACION, TipoRegistro, ESTADO, FECHACREA)
-    VALUES ('0000000000005', '384360200000000042', '9001', 26.1, 1.2, 1, 1, 1, 0, 'LD0102', GETDATE() - 1, GETDATE() + 6, GETDATE() - 3,
+    VALUES ('0000000000013', '384360200000000042', '9001', 26.1, 1.2, 1, 1, 1, 0, 'LD0102', GETDATE() - 1, GETDATE() + 6, GETDATE() - 3,
             'ES', 'ES', 'ES', 'ES', '10.20735/V', '10.20735/V', 'Almacen', 'MP01', 'MateriaPrima', 'Correcto', GETDATE() - 1)
 INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, NumCajas, NumUnidades, NumPalets, Lote2Origen, FECHA_PROD, FECHA_CAD, FECHA_MATANZA,
                             PAIS_ORIGEN, PAIS_CRIANZA, PAIS_SACRIFICIO, PAIS_DESPIECE, NRS_MATADERO, NRS_DESPIECE, DESTINO, COD_UBICACION, TipoRegistro, ESTADO, FECHACREA)
-    VALUES ('0000000000006', '384360200000000059', '9001', 25.0, 1.2, 1, 1, 1, 0, 'LD0666', GETDATE() - 1, GETDATE() + 6, GETDATE() - 3,
+    VALUES ('0000000000014', '384360200000000059', '9001', 25.0, 1.2, 1, 1, 1, 0, 'LD0666', GETDATE() - 1, GETDATE() + 6, GETDATE() - 3,
             'ES', 'ES', 'ES', 'ES', '10.20735/V', '10.20735/V', 'Almacen', 'MP01', 'MateriaPrima', 'Correcto', GETDATE() - 1)
 INSERT INTO LotesBloqueados (Lote, Motivo, UsuBloqueo, FechaBloqueo) VALUES ('LD0666', 'Pendiente de análisis', 'CALIDAD', GETDATE() - 1)
 INSERT INTO MRP_Formulas (Formula, Version, TipoFormula, Estado, CodArticulo, Cantidad) VALUES ('1001', 1, 'CORTE\ENVASA', 'Activa', '1001', 100)
@@ -989,5 +1044,6 @@ INSERT INTO P_Etiquetas (Etiqueta, Nombre, Plantilla) VALUES ('ZEBRA', 'Palet (Z
     '^XA^CI28^CF0,40^FO30,30^FD{NombreArticulo}^FS^CF0,28^FO30,85^FDArt: {COD_ARTICULO}  Lote: {Lote2}^FS^FO30,120^FDCajas: {NumCajas}  Uds: {NumUnidades}^FS^FO30,155^FDNeto: {PesoNeto} kg  Bruto: {PESO_BRUTO} kg^FS^FO30,190^FDEnvasado: {FechaEnvasado}  Cad: {FECHA_CAD}^FS^FO30,225^FDPedido: {COD_PEDIDO_VENTA}  Cliente: {COD_CLIENTE}^FS^FO30,270^BY3^BCN,110,Y,N,N^FD>;>800{COD_PALET}^FS^XZ')
 INSERT INTO P_Etiquetas (Etiqueta, Nombre, Plantilla) VALUES ('Elemento', 'Elemento (Zebra)',
     '^XA^CI28^CF0,36^FO30,30^FD{NombreArticulo}^FS^CF0,26^FO30,80^FDID: {ID}  Lote: {Lote2Origen}^FS^FO30,115^FDNeto: {PesoNeto} kg^FS^FO30,150^FDProd: {FECHA_PROD}  Cad: {FECHA_CAD}^FS^FO30,195^BY2^BCN,90,Y,N,N^FD{ID}^FS^XZ')
-INSERT INTO Contadores (Tipo, Clave, Numero) VALUES ('Elementos', 'ID', 6)
+INSERT INTO Contadores (Tipo, Clave, Numero) VALUES ('Elementos', 'ID', 14)
 INSERT INTO Contadores (Tipo, Clave, Numero) VALUES ('SSCC', '843602', 5)
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('CmdEtiPalet', 'stubs/StrTrazabilidad/StrTrazabilidad.sh')

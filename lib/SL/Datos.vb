@@ -4,12 +4,13 @@ Imports System.Runtime.CompilerServices
 Public Module Datos
 
     ''' <summary>
-    ''' Returns the text before the first Separador and leaves the text after it in Cadena. Without
-    ''' Separador in Cadena, returns all of Cadena and leaves it empty.
+    ''' Returns the text before the first Separador (a space when "") and leaves the text after it in Cadena.
+    ''' Without Separador in Cadena, returns all of Cadena and leaves it empty.
     ''' </summary>
     Public Function VCad(ByRef Cadena As String, Separador As String) As String
         If Cadena Is Nothing Then Cadena = ""
-        Dim i As Integer = If(String.IsNullOrEmpty(Separador), -1, Cadena.IndexOf(Separador, StringComparison.Ordinal))
+        If String.IsNullOrEmpty(Separador) Then Separador = " "
+        Dim i As Integer = Cadena.IndexOf(Separador, StringComparison.Ordinal)
         Dim Valor As String
         If i < 0 Then
             Valor = Cadena
@@ -21,10 +22,11 @@ Public Module Datos
         Return Valor
     End Function
 
-    ''' <summary>The text before the first space (the code of a "code  name" item), the text given left as it is.</summary>
+    ''' <summary>The text before the first space or comma (the code of a "code  name" item or of a "code,name" row), the text given left as it is.</summary>
     <Extension()>
     Public Function VCad(Cadena As String) As String
-        Return VCad(Cadena, " ")
+        Dim i = If(Cadena, "").IndexOfAny({" "c, ","c})
+        Return VCad(Cadena, If(i >= 0 AndAlso Cadena(i) = ","c, ",", " "))
     End Function
 
     ''' <summary>A value read from a row as text: Nothing and DBNull give "".</summary>

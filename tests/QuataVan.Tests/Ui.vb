@@ -10,7 +10,8 @@ Imports StrMaestroDX
 
 ''' <summary>
 ''' One UI thread for every test, a factory database made from 011_QuataVan/db/QuataVan.sql on the SQL Server
-''' stand-in (SQLSERVER_TEST_ADDRESS, default 127.0.0.1,1433), the core's setup file pointing at it, and
+''' stand-in (SQLSERVER_TEST_ADDRESS, default 127.0.0.1,1433), the core's setup file pointing at it and at the scales
+''' and label printer of Dispositivos, and
 ''' QuataVan started as the program starts (ModSubs.Main).
 ''' </summary>
 Public Module Ui
@@ -20,9 +21,11 @@ Public Module Ui
     Private _main As FormProduccion
 
     Public ReadOnly Property Direccion As String = If(Environment.GetEnvironmentVariable("SQLSERVER_TEST_ADDRESS"), "127.0.0.1,1433")
-    Public ReadOnly Property BaseDatos As String = "QuataVanT" & Date.Now.ToString("HHmmssfff")
+    Public ReadOnly Property BaseDatos As String = "T" & Date.Now.ToString("HHmmssfff")
 
     Sub New()
+        ' The devices' stand-ins start before any other thread of the tests does.
+        Dispositivos.Iniciar()
         Dim listo As New ManualResetEventSlim()
         Dim c As Control = Nothing
         Dim t As New Thread(Sub()
@@ -47,15 +50,22 @@ Public Module Ui
         Dim cs = "Data Source=" & Direccion & ";Initial Catalog=master;User ID=sa;Password=sa"
         Using cn As New SqlClient.SqlConnection(cs)
             cn.Open()
-            ' The script makes the database QuataVan: here one of the test's own.
-            Dim script = File.ReadAllText(Path.Combine(d.FullName, "011_QuataVan", "db", "QuataVan.sql"))
-            Using cmd As New SqlClient.SqlCommand(script.Replace("DATABASE QuataVan", "DATABASE " & BaseDatos).Replace("USE QuataVan", "USE " & BaseDatos), cn)
+            ' The scripts make the databases QuataVan and SGI: here ones of the test's own.
+            For Each db In {"QuataVan", "SGI"}
+                Dim script = File.ReadAllText(Path.Combine(d.FullName, "011_QuataVan", "db", db & ".sql"))
+                Using cmd As New SqlClient.SqlCommand(script.Replace("DATABASE " & db, "DATABASE " & db & BaseDatos).Replace("USE " & db, "USE " & db & BaseDatos), cn)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+            ' The workstation's label printer: the printer stand-in.
+            Using cmd As New SqlClient.SqlCommand("UPDATE QuataVan" & BaseDatos & ".dbo.P_Maquinas SET IP='127.0.0.1:" & PuertoEtiquetadora & "' WHERE Maquina='ET21'", cn)
                 cmd.ExecuteNonQuery()
             End Using
         End Using
         File.WriteAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StrTraza.yml"),
-            {"Server: " & Direccion, "Database: " & BaseDatos, "User: sa", "Password: sa", "Company: CYE", "CompanyBranch: 01",
-             "WorkStation: PUESTO1", "AppProfile: PRODUCCION", "Proceso: CYE", "LineaProduccion: C21", "LineasProduccionPosibles: C21;C22"})
+            {"Server: " & Direccion, "Database: QuataVan" & BaseDatos, "User: sa", "Password: sa", "Company: CYE", "CompanyBranch: 01",
+             "WorkStation: PUESTO1", "AppProfile: PRODUCCION", "Proceso: CYE", "LineaProduccion: C21", "LineasProduccionPosibles: C21;C22", "SGI_Server: " & Direccion, "SGI_Database: SGI" & BaseDatos,
+             "ZonaProd: SALA1", "Bascula: 127.0.0.1:" & PuertoBascula & ";127.0.0.1:" & PuertoSinBascula})
     End Sub
 
     ''' <summary>Runs a on the UI thread; its exception is the caller's.</summary>
