@@ -1047,3 +1047,33 @@ INSERT INTO P_Etiquetas (Etiqueta, Nombre, Plantilla) VALUES ('Elemento', 'Eleme
 INSERT INTO Contadores (Tipo, Clave, Numero) VALUES ('Elementos', 'ID', 14)
 INSERT INTO Contadores (Tipo, Clave, Numero) VALUES ('SSCC', '843602', 5)
 INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('CmdEtiPalet', 'stubs/StrTrazabilidad/StrTrazabilidad.sh')
+
+-- Wrapping line and decision points: when a pallet was wrapped, line 21's PLC and scale among its machines (pinged by
+-- address), the seeded pallet of the order counted in the production report, a full pallet packed today on line 21
+-- waiting to be wrapped and its wrapping label (Datamax), the conveyor's decision points with the PLC's destinations
+-- by final destination, and a tower of two boxes bound for the automatic warehouse.
+ALTER TABLE ELEM_RECEPCION ADD FechaEnfardado DATETIME
+INSERT INTO P_TiposMaquinas (TipoMaquina, Nombre) VALUES ('PLC', 'Autómata')
+INSERT INTO P_TiposMaquinas (TipoMaquina, Nombre) VALUES ('Bascula', 'Báscula')
+UPDATE P_Maquinas SET Orden=1, Marca='Zebra', Modelo='ZT230' WHERE Maquina='ET21'
+INSERT INTO P_Maquinas (Maquina, Nombre, TipoMaquina, LineaProduccion, IP, Orden, Marca, Modelo) VALUES ('PLC21', 'Autómata de la enfardadora', 'PLC', 'C21', '127.0.0.1', 2, 'Siemens', 'S7-1500')
+INSERT INTO P_Maquinas (Maquina, Nombre, TipoMaquina, LineaProduccion, IP, Orden, Marca, Modelo) VALUES ('BAS21', 'Báscula de la enfardadora', 'Bascula', 'C21', '127.0.0.1', 3, 'Bizerba', 'ST')
+UPDATE ELEM_RECEPCION SET ParteOrigen='OPC-0000001', ParteDestino='OT-0000001', CONT_ET=240 WHERE ID='0000000000001'
+INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, CONT_ET, NumCajas, NumUnidades, NumPalets, Lote2, LoteOrigen, FECHA_PROD, FechaEnvasado,
+                            DESTINO, LineaProduccion, COD_PEDIDO_VENTA, LIN_PEDIDO, COD_CLIENTE, COD_UBICACION, TipoRegistro, ESTADO)
+    VALUES ('0000000000009', 'C21900001021', '1001', 285.5, 45.5, 60, 480, 60, 480, 1, 'L21001', 'L21001', GETDATE(), CAST(GETDATE() AS DATE),
+            'Almacen', 'C21', 'PV-0001', 1, '00909', 'PT01', 'ProductoTerminado', 'Correcto')
+INSERT INTO P_Etiquetas (Etiqueta, Nombre, Plantilla) VALUES ('DATAMAX', 'Palet enfardado (Datamax)',
+    CHAR(2) + 'L' + CHAR(13) + 'D11' + CHAR(13) + '1911A1800300020{NombreArticulo}' + CHAR(13) + '1911A1200700020Art: {COD_ARTICULO}  Lote: {Lote2}  Cajas: {NumCajas}' + CHAR(13) +
+    '1911A1201000020Bruto: {PESO_BRUTO} kg  Neto: {PesoNeto} kg' + CHAR(13) + '1911A1201300020Pedido: {COD_PEDIDO_VENTA}  Cliente: {COD_CLIENTE}' + CHAR(13) +
+    '1e6210001700020{COD_PALET}' + CHAR(13) + 'E' + CHAR(13))
+INSERT INTO P_PuntosDecision (CodPunto, Nombre, DestinoPlcDefecto) VALUES ('1', 'Desvío a paletizado', 1)
+INSERT INTO P_PuntosDecision (CodPunto, Nombre, DestinoPlcDefecto) VALUES ('2', 'Desvío a expediciones', 1)
+INSERT INTO P_PuntosDecision (CodPunto, Nombre, DestinoPlcDefecto) VALUES ('3', 'Encarrilamiento', 2)
+INSERT INTO P_PuntosDecision (CodPunto, Nombre, DestinoPlcDefecto) VALUES ('4', 'Salida al almacén automático', 1)
+INSERT INTO P_PuntosDecisionLin (CodPunto, DestinoFinal, DestinoPlc, Descripcion) VALUES ('1', 'MECALUX', 3, 'Al almacén automático')
+INSERT INTO P_PuntosDecisionLin (CodPunto, DestinoFinal, DestinoPlc, Descripcion) VALUES ('1', 'EXPEDICION', 2, 'A expediciones')
+INSERT INTO P_InventarioCajas (IdCaja, TipoCaja, IdTorre, PosTorre, CajasTorre, IdElemento, FechaAsignacion, Usos, DestinoFinal)
+    VALUES ('CJ000101', 'CJ40', 'T0001', 1, 2, '0000000000001', GETDATE(), 1, 'MECALUX')
+INSERT INTO P_InventarioCajas (IdCaja, TipoCaja, IdTorre, PosTorre, CajasTorre, IdElemento, FechaAsignacion, Usos, DestinoFinal)
+    VALUES ('CJ000102', 'CJ40', 'T0001', 2, 2, '0000000000001', GETDATE(), 1, 'MECALUX')

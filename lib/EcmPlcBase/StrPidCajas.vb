@@ -109,6 +109,13 @@ Public Class __EcmPlc
         Escribir(Desde, b)
     End Sub
 
+    ''' <summary>A REAL (32-bit floating point, high byte first).</summary>
+    Public Sub EscribirReal(Desde As Integer, Valor As Single)
+        Dim b = BitConverter.GetBytes(Valor)
+        If BitConverter.IsLittleEndian Then Array.Reverse(b)
+        Escribir(Desde, b)
+    End Sub
+
     ''' <summary>The INT at Desde of bytes read from the block at Base.</summary>
     Public Shared Function Int(b As Byte(), Desde As Integer) As Integer
         Dim v = b(Desde) * 256 + b(Desde + 1)

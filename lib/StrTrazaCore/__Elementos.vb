@@ -41,16 +41,6 @@ Partial Public Class __Core
                 Return Actualizar(Id, {"PESO_BRUTO"}, {PesoBruto})
             End Function
 
-            Public Function DimePesoNeto(Id As String, ByRef Peso As Double, Optional n1 As Integer = 0, Optional n2 As Integer = 0, Optional n3 As Integer = 0,
-                                         Optional n4 As Integer = 0, Optional x As Object = Nothing) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function EnfardadoSacarEtiquetaManual(Ids As DataTable) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function EnfardadoSacarEtiquetaManual(Ids As String()) As Boolean
-                Throw New NotImplementedException()
-            End Function
         End Class
 
         ''' <summary>Groups of elements (pallets by SSCC).</summary>
@@ -66,10 +56,6 @@ Partial Public Class __Core
             Public Sub New(Core As __Core)
                 _core = Core
             End Sub
-
-            Public Function AsignarPesoBrutoPaletConVariosIds(Ids As DataTable, Peso As Decimal, Etiquetado As Boolean) As Boolean
-                Throw New NotImplementedException()
-            End Function
         End Class
 
         ''' <summary>An article as a customer's delivery point receives it: packaging, tares, labels, pallets of orders.</summary>

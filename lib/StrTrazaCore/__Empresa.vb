@@ -478,15 +478,11 @@ Partial Public Class __Core
                     Contenedores = New __Contenedores(Core)
                 End Sub
                 Public ReadOnly Property Contenedores As __Contenedores
-                Public Class __Contenedores
+                Partial Public Class __Contenedores
                     Private ReadOnly _core As __Core
                     Public Sub New(Core As __Core)
                         _core = Core
                     End Sub
-                    ''' <summary>Takes the container (box tower) out of the warehouse.</summary>
-                    Public Function ERP_SalidaContenedorAlmacen(IdTorre As String) As Boolean
-                        Throw New NotImplementedException()
-                    End Function
                 End Class
             End Class
         End Class

@@ -10,7 +10,7 @@ Partial Public Class __Core
             ''' Evolucion, the line of a packing station) or per delivery point (Proyecto), green for what is produced.
             ''' A click on a row shows its orders one by one; another click goes back.
             ''' </summary>
-            Public Class __GraficoProduccion
+            Partial Public Class __GraficoProduccion
 
                 Public Enum tiposGrafico
                     Evolucion
@@ -64,7 +64,7 @@ Partial Public Class __Core
 
                 ''' <summary>Draws the chart again (of the kind Tipo) with the date and filter now set.</summary>
                 Public Function Dibujar(Tipo As tiposGrafico) As Boolean
-                    If Tipo = tiposGrafico._CajasPorHoras OrElse Tipo = tiposGrafico._CajasPorHorasPorPlataformas OrElse Tipo = tiposGrafico.Extrusion Then Throw New NotImplementedException()
+                    If Tipo = tiposGrafico.Extrusion Then Throw New NotImplementedException()
                     _tipo = Tipo
                     _pict.Invalidate()
                     Return True
@@ -100,7 +100,11 @@ Partial Public Class __Core
                     Dim g = e.Graphics
                     Try
                         g.Clear(Color.White)
-                        Dibujar(g, _pict.ClientSize.Width, _pict.ClientSize.Height)
+                        If PorHoras Then
+                            DibujarCajasPorHoras(g, _pict.ClientSize.Width, _pict.ClientSize.Height)
+                        Else
+                            Dibujar(g, _pict.ClientSize.Width, _pict.ClientSize.Height)
+                        End If
                     Catch ex As Exception
                         g.DrawString(ex.Message, _fuentePeque, Brushes.Black, 0, 0)
                     End Try

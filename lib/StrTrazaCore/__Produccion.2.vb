@@ -351,35 +351,6 @@ Partial Public Class __Core
                 End Sub
             End Class
 
-            Public Class __InventarioCajas
-                Private ReadOnly _core As __Core
-                Public Sub New(Core As __Core)
-                    _core = Core
-                End Sub
-                Public Function DimeIdTorre(IdCaja As String) As String
-                    Throw New NotImplementedException()
-                End Function
-                Public Function RegistrarPuntoDecision(IdTorre As String, Punto As String) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-                Public Function DimeDatos(IdTorre As String, ByRef TipoElemento As String, ByRef IdElemento As String, ByRef Producto As String, ByRef Destino As String) As Boolean
-                    Throw New NotImplementedException()
-                End Function
-            End Class
-
-            Public Class __PuntosDecision
-                Private ReadOnly _core As __Core
-                Public Sub New(Core As __Core)
-                    _core = Core
-                End Sub
-                Public Function DimeDestinoPlc(Punto As String, Destino As String) As Integer
-                    Throw New NotImplementedException()
-                End Function
-                Public Function DimeDestinoPlcDefecto(Punto As String) As Integer
-                    Throw New NotImplementedException()
-                End Function
-            End Class
-
         End Class
 
     End Class

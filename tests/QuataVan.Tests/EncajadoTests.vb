@@ -21,7 +21,7 @@ Public Class EncajadoTests
     End Sub
 
     ''' <summary>Encajado on line 21, by hand or with the robot (whose PLC has no pallet on it), once its work order shows.</summary>
-    Private Function Abrir(robot As Boolean) As FEncajado
+    Friend Shared Function Abrir(robot As Boolean) As FEncajado
         Run(Sub() LineaEncajado.Contestar(LineaEncajado.Elegir("LineaProduccion", "C21"), LineaEncajado.Boton(If(robot, DialogResult.Yes, DialogResult.No))))
         LineaEncajado.Lanzar(Sub() Pulsar(Principal, "BBI_Encajado"))
         LineaEncajado.Esperar(Function() LineaEncajado.Ventana(Of FEncajado)() IsNot Nothing AndAlso Obtener(Of Control)(LineaEncajado.Ventana(Of FEncajado)(), "LOT").Text = "OT-0000001")

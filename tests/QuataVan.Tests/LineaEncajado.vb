@@ -14,7 +14,7 @@ Imports DevExpress.XtraEditors
 Public Class LineaEncajado
     Implements IDisposable
 
-    Public Const DB_ROBOT = 101, DB_CAJAS = 102
+    Public Const DB_ROBOT = 101, DB_CAJAS = 102, DB_ENFARDADO = 103, DB_PUNTOS = 104
     Public ReadOnly PuertoPlc As Integer = PuertoLibre()
     Public ReadOnly Etiquetas As String = Path.Combine(Path.GetTempPath(), "qv-etiquetas-" & Guid.NewGuid().ToString("N"))
     Public ReadOnly Bizerba As String = Path.Combine(Path.GetTempPath(), "qv-bizerba-" & Guid.NewGuid().ToString("N"))
@@ -29,8 +29,9 @@ Public Class LineaEncajado
         Esperar(PuertoPlc) : Esperar(puertoEtiquetas)
         Assert.NotNull(Principal)
         Dim yml = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StrTraza.yml")
-        File.WriteAllLines(yml, File.ReadAllLines(yml).Where(Function(l) Not l.StartsWith("PlcPaletizador1:") AndAlso Not l.StartsWith("PlcCajasS7:")).
-                           Concat({$"PlcPaletizador1: 127.0.0.1:{PuertoPlc},0,2,{DB_ROBOT}", $"PlcCajasS7: 127.0.0.1:{PuertoPlc},0,2,{DB_CAJAS}"}))
+        File.WriteAllLines(yml, File.ReadAllLines(yml).Where(Function(l) Not l.StartsWith("Plc")).
+                           Concat({$"PlcPaletizador1: 127.0.0.1:{PuertoPlc},0,2,{DB_ROBOT}", $"PlcCajasS7: 127.0.0.1:{PuertoPlc},0,2,{DB_CAJAS}",
+                                   $"PlcEnfardado: 127.0.0.1:{PuertoPlc},0,2,{DB_ENFARDADO}", $"PlcPuntosDecision: 127.0.0.1:{PuertoPlc},0,2,{DB_PUNTOS}"}))
         QV.Core.Db.ExecuteWithParameters("UPDATE P_Maquinas SET IP=@p0, ArchivoDatos=@p1 WHERE Maquina='ET21'", "127.0.0.1:" & puertoEtiquetas, Bizerba)
         _cultura = Run(Function() Thread.CurrentThread.CurrentCulture)
         Run(Sub() Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES"))
@@ -88,6 +89,13 @@ Public Class LineaEncajado
         Dim b(1) As Byte
         Assert.Equal(0, _dc.readBytes(libnodave.daveDB, DB, Desde, 2, b))
         Return b(0) * 256 + b(1)
+    End Function
+
+    Public Function LeerReal(DB As Integer, Desde As Integer) As Single
+        Dim b(3) As Byte
+        Assert.Equal(0, _dc.readBytes(libnodave.daveDB, DB, Desde, 4, b))
+        Array.Reverse(b)
+        Return BitConverter.ToSingle(b, 0)
     End Function
 
     Public Function LeerTexto(DB As Integer, Desde As Integer, Largo As Integer) As String

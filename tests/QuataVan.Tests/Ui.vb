@@ -50,8 +50,8 @@ Public Module Ui
         Dim cs = "Data Source=" & Direccion & ";Initial Catalog=master;User ID=sa;Password=sa"
         Using cn As New SqlClient.SqlConnection(cs)
             cn.Open()
-            ' The scripts make the databases QuataVan and SGI: here ones of the test's own.
-            For Each db In {"QuataVan", "SGI"}
+            ' The scripts make the databases QuataVan, SGI and SGA: here ones of the test's own.
+            For Each db In {"QuataVan", "SGI", "SGA"}
                 Dim script = File.ReadAllText(Path.Combine(d.FullName, "011_QuataVan", "db", db & ".sql"))
                 Using cmd As New SqlClient.SqlCommand(script.Replace("DATABASE " & db, "DATABASE " & db & BaseDatos).Replace("USE " & db, "USE " & db & BaseDatos), cn)
                     cmd.ExecuteNonQuery()
@@ -64,7 +64,7 @@ Public Module Ui
         End Using
         File.WriteAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StrTraza.yml"),
             {"Server: " & Direccion, "Database: QuataVan" & BaseDatos, "User: sa", "Password: sa", "Company: CYE", "CompanyBranch: 01",
-             "WorkStation: PUESTO1", "AppProfile: PRODUCCION", "Proceso: CYE", "LineaProduccion: C21", "LineasProduccionPosibles: C21;C22", "SGI_Server: " & Direccion, "SGI_Database: SGI" & BaseDatos,
+             "WorkStation: PUESTO1", "AppProfile: PRODUCCION", "Proceso: CYE", "LineaProduccion: C21", "LineasProduccionPosibles: C21;C22", "SGI_Server: " & Direccion, "SGI_Database: SGI" & BaseDatos, "SGA_Server: " & Direccion, "SGA_Database: SGA" & BaseDatos,
              "ZonaProd: SALA1", "Bascula: 127.0.0.1:" & PuertoBascula & ";127.0.0.1:" & PuertoSinBascula})
     End Sub
 

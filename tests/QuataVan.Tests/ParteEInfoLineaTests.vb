@@ -1,0 +1,75 @@
+Imports DevExpress.XtraEditors
+Imports DevExpress.XtraGrid
+
+''' <summary>The production report (Parte) and the line's info (Info) of FEncajado on line 21 and its order of today.</summary>
+<Collection("Línea de encajado")>
+Public Class ParteEInfoLineaTests
+    Implements IDisposable
+
+    Public Sub New(l As LineaEncajado)
+    End Sub
+
+    ''' <summary>The windows closed, also after a test that failed.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Run(Sub() Application.OpenForms.OfType(Of Form)().Where(Function(f) TypeOf f Is FParteProduccion OrElse TypeOf f Is FrmInfoLinea OrElse TypeOf f Is FEncajado).Reverse().ToList().ForEach(Sub(f) f.Close()))
+    End Sub
+
+    ''' <summary>Opens the window of type T with FEncajado's button, once it has filled its grid Grid.</summary>
+    Private Shared Function Abrir(Of T As Form)(boton As String, grid As String) As T
+        Dim e = EncajadoTests.Abrir(False)
+        LineaEncajado.Lanzar(Sub() Obtener(Of SimpleButton)(e, boton).PerformClick())
+        LineaEncajado.Esperar(Function() LineaEncajado.Ventana(Of T)() IsNot Nothing AndAlso Filas(Obtener(Of GridControl)(LineaEncajado.Ventana(Of T)(), grid)).Length > 0)
+        Return Run(Function() LineaEncajado.Ventana(Of T)())
+    End Function
+
+    <Fact>
+    Public Sub ParteConLoPlanificadoYLoProducidoDeLaOrdenYSusPalets()
+        Dim f = Abrir(Of FParteProduccion)("BParte", "GridParte")
+        ' One total row of the order's products on line 21, as planned and as produced so far.
+        Dim parte = Run(Function() Filas(Obtener(Of GridControl)(f, "GridParte"))).Single()
+        Dim plan = QV.Core.Db.GetDataRow("SELECT SUM(Pales), SUM(PalesProd), SUM(Cajas), SUM(CajasProd), SUM(Unidades), SUM(UnidadesProd) FROM P_OrdenProdPt WHERE OrdenProd='OPC-0000001' AND LineaProduccion='C21'")
+        Assert.Equal(plan.ItemArray.Select(Function(x) CDbl(If(IsDBNull(x), 0, x))).ToArray(),
+                     {"Pales", "PalesProd", "Cajas", "CajasProd", "Unidades", "UnidadesProd"}.Select(Function(c) CDbl(If(IsDBNull(parte(c)), 0, parte(c)))).ToArray())
+        ' Its pallets: the seeded one of 30 boxes of the order's work order.
+        Dim detalle = Run(Function() Filas(Obtener(Of GridControl)(f, "GridDetalle")))
+        Dim p = detalle.Single(Function(r) r("Pale").ToString() = "384360200000000018")
+        Assert.Equal({"30", "240", "1001", "OT-0000001", "PV-0001"}, {"Cajas", "Unidades", "CodArticulo", "OT", "Cod_Pedido"}.Select(Function(c) p(c).ToString()).ToArray())
+        ' The chart of boxes by hour, drawn: its legend.
+        Dim imagen = Run(Function()
+                             Obtener(Of DevExpress.XtraTab.XtraTabControl)(f, "XtraTabC").SelectedTabPageIndex = 2
+                             Obtener(Of SimpleButton)(f, "BRefrescarGrafico").PerformClick()
+                             Dim pict = Obtener(Of PictureBox)(f, "Pict1")
+                             Dim b As New Bitmap(Math.Max(200, pict.Width), Math.Max(200, pict.Height))
+                             pict.DrawToBitmap(b, New Rectangle(Point.Empty, b.Size))
+                             Return b
+                         End Function)
+        Assert.Equal(Color.SteelBlue.ToArgb(), imagen.GetPixel(5, 10).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub InfoDeLaLineaConSusMaquinasYSuProduccion()
+        Dim f = Abrir(Of FrmInfoLinea)("BInfo", "GridMaquinas")
+        Dim maquinas = Obtener(Of GridControl)(f, "GridMaquinas")
+        Assert.Equal({"ET21", "PLC21", "BAS21"}, Run(Function() Filas(maquinas).Select(Function(r) r("Maquina").ToString()).ToArray()))
+        ' Today's production of line 21, by day.
+        Dim hoy = Run(Function() Filas(Obtener(Of GridControl)(f, "GridProduccion"))).Single(Function(r) CDate(r("FechaProduccion")) = Date.Today)
+        Assert.Equal(QV.Core.Db.GetQueryValue_int("SELECT COUNT(*) FROM ELEM_RECEPCION WHERE LineaProduccion='C21' AND CAST(FECHA_PROD AS DATE)=CAST(GETDATE() AS DATE)"), CInt(hoy("Pales")))
+        ' On the machines' page, the PLC and the scale pinged at their addresses (this machine).
+        Dim lineas As New List(Of String)
+        Run(Sub()
+                Obtener(Of DevExpress.XtraTab.XtraTabControl)(f, "XtraTabControl1").SelectedTabPageIndex = 1
+                Dim v = CType(maquinas.MainView, Views.Grid.GridView)
+                v.ClearSelection()
+                v.SelectRow(1)
+                v.SelectRow(2)
+                LineaEncajado.Contestar(Sub(m)
+                                            lineas.AddRange(m.Controls.OfType(Of ListBox)().Single().Items.Cast(Of Object)().Select(Function(x) x.ToString()))
+                                            m.Close()
+                                        End Sub)
+            End Sub)
+        LineaEncajado.Lanzar(Sub() Obtener(Of SimpleButton)(f, "BPing").PerformClick())
+        LineaEncajado.Esperar(Function() lineas.Count = 2)
+        Assert.All(lineas, Sub(l) Assert.Matches("^(PLC21|BAS21) +127\.0\.0\.1 +Ping correcto$", l))
+    End Sub
+
+End Class
