@@ -3,9 +3,9 @@ Imports System.Net
 Imports System.Net.Sockets
 
 ''' <summary>
-''' The devices of the tests: the scale stand-in (stubs/BizerbaScale, weighing Peso) and the label printer stand-in
-''' (stubs/LabelPrinter, its labels in the folder Etiquetas), started once on free ports and stopped when the tests end;
-''' PuertoSinBascula is a port where no scale answers.
+''' The devices of the tests: the scale stand-in (stubs/BizerbaScale, weighing Peso), the label printer stand-in
+''' (stubs/LabelPrinter, its labels in the folder Etiquetas) and the S7 PLC stand-in of the packing line (stubs/S7Plc),
+''' started once on free ports and stopped when the tests end; PuertoSinBascula is a port where no scale answers.
 ''' </summary>
 Public Module Dispositivos
 
@@ -13,18 +13,21 @@ Public Module Dispositivos
     Public ReadOnly Property PuertoBascula As Integer = PuertoLibre()
     Public ReadOnly Property PuertoSinBascula As Integer = PuertoLibre()
     Public ReadOnly Property PuertoEtiquetadora As Integer = PuertoLibre()
+    Public ReadOnly Property PuertoPlc As Integer = PuertoLibre()
     Public ReadOnly Property Etiquetas As String = Path.Combine(Path.GetTempPath(), "QuataVanT-etiquetas-" & Process.GetCurrentProcess().Id)
     Private ReadOnly _procesos As New List(Of Process)
 
     Sub New()
         _procesos.Add(Iniciar("BizerbaScale", "--port " & PuertoBascula & " --weight " & Peso.ToString(Globalization.CultureInfo.InvariantCulture)))
         _procesos.Add(Iniciar("LabelPrinter", "--port " & PuertoEtiquetadora & " --dir """ & Etiquetas & """"))
+        _procesos.Add(Iniciar("S7Plc", "--port " & PuertoPlc))
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
                                                             _procesos.ForEach(Sub(p) If Not p.HasExited Then p.Kill())
                                                             If Directory.Exists(Etiquetas) Then Directory.Delete(Etiquetas, True)
                                                         End Sub
         Esperar(PuertoBascula)
         Esperar(PuertoEtiquetadora)
+        Esperar(PuertoPlc)
     End Sub
 
     ''' <summary>Starts the stand-ins (once).</summary>
@@ -42,7 +45,7 @@ Public Module Dispositivos
         Return If(Impresas().Length > n, File.ReadAllText(Impresas()(n)), "")
     End Function
 
-    Private Function PuertoLibre() As Integer
+    Public Function PuertoLibre() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
         Dim p = CType(l.LocalEndpoint, IPEndPoint).Port

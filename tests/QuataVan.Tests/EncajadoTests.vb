@@ -13,11 +13,17 @@ End Class
 ''' </summary>
 <Collection("Línea de encajado")>
 Public Class EncajadoTests
+    Implements IDisposable
 
     Private ReadOnly _l As LineaEncajado
 
     Public Sub New(l As LineaEncajado)
         _l = l
+        LineaEncajado.Empezar()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        LineaEncajado.Terminar()
     End Sub
 
     ''' <summary>Encajado on line 21, by hand or with the robot (whose PLC has no pallet on it), once its work order shows.</summary>
@@ -55,7 +61,6 @@ Public Class EncajadoTests
         Dim e = QV.Core.Db.GetDataTableWithParameters("SELECT NUM_BULTOS, CONT_ET, Lote2, COD_UBICACION, OtOrigen, USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET=@p0", palet).Rows.Cast(Of DataRow)().Single()
         Assert.Equal({"10", "80", "L21001", "PT01", "OT-0000001", ""}, e.ItemArray.Select(Function(x) x.ToString()).ToArray())
         Assert.Contains(_l.EtiquetasImpresas(), Function(t) t.Contains(palet) AndAlso t.Contains("Lote: L21001") AndAlso t.Contains("Cajas: 10"))
-        Run(Sub() f.Close())
     End Sub
 
     <Fact>
@@ -86,7 +91,6 @@ Public Class EncajadoTests
         Dim e = QV.Core.Db.GetDataTableWithParameters("SELECT NUM_BULTOS, CONT_ET, USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET=@p0", palet).Rows.Cast(Of DataRow)().Single()
         Assert.Equal({"12", "96", ""}, e.ItemArray.Select(Function(x) x.ToString()).ToArray())
         Assert.Equal("", Texto(f, "LPaletRobot"))
-        Run(Sub() f.Close())
     End Sub
 
     <Fact>
@@ -99,14 +103,13 @@ Public Class EncajadoTests
         _l.EscribirInt(LineaEncajado.DB_ROBOT, 52, 1)
         LineaEncajado.Esperar(Function() Obtener(Of ListBoxControl)(f, "ListLotesPalet").Items.Count > 0)
         Assert.Equal({"L21001 x1"}, Run(Function() Obtener(Of ListBoxControl)(f, "ListLotesPalet").Items.Cast(Of Object)().Select(Function(x) x.ToString()).ToArray()))
-        Run(Sub() f.Close())
     End Sub
 
     <Fact>
     Public Sub PlcQueNoRespondeCierraElEncajadoAutomatico()
         Dim yml = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StrTraza.yml")
         Dim antes = File.ReadAllText(yml)
-        File.WriteAllText(yml, antes.Replace("PlcPaletizador1: 127.0.0.1:" & _l.PuertoPlc, "PlcPaletizador1: 127.0.0.1:" & LineaEncajado.PuertoLibre()))
+        File.WriteAllText(yml, antes.Replace("PlcPaletizador1: 127.0.0.1:" & PuertoPlc, "PlcPaletizador1: 127.0.0.1:" & PuertoLibre()))
         Try
             Dim vistos As New List(Of String)
             Run(Sub() LineaEncajado.Contestar(LineaEncajado.Elegir("LineaProduccion", "C21"), LineaEncajado.Boton(DialogResult.Yes),
@@ -132,8 +135,7 @@ Public Class EncajadoTests
             Assert.Equal(2, _l.LeerInt(LineaEncajado.DB_ROBOT, 160))
             Assert.Equal("C21999999021", _l.LeerTexto(LineaEncajado.DB_ROBOT, 162, 20))
             _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
-            Run(Sub() f.Close())
-        Finally
+            Finally
             db.Execute("DELETE FROM ELEM_RECEPCION WHERE ID='T000000000099'")
             db.Execute("DELETE FROM P_OrdenTrabajo WHERE OrdenTrabajo='OT-0000099'")
         End Try

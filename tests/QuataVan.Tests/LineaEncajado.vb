@@ -1,76 +1,35 @@
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Text.RegularExpressions
 Imports System.Threading
 Imports DevExpress.XtraEditors
 
 ''' <summary>
-''' A packing line on stand-ins for the tests of its windows: the S7 PLC stand-in (the robot palletiser's block DB101,
-''' the towers' reader's DB102) and the label printer stand-in on free ports, named in the program's setup file and in
-''' line 21's labeller (P_Maquinas), whose Bizerba folder is a folder of the test's; the windows run in Spanish, as at
-''' the plant. Helpers to write the PLC's block as the PLC does, and to answer the windows that show one after another.
+''' A packing line for the tests of its windows, on the devices' stand-ins (Dispositivos): the S7 PLC stand-in (the robot
+''' palletiser's block DB101, the towers' reader's DB102, named in the program's setup file) and the label printer of
+''' line 21; its labeller's Bizerba folder (P_Maquinas) is a folder of the test's; the windows run in Spanish, as at the
+''' plant. Helpers to write the PLC's block as the PLC does, to answer the windows that show one after another, and to
+''' close what a test opened.
 ''' </summary>
 Public Class LineaEncajado
     Implements IDisposable
 
     Public Const DB_ROBOT = 101, DB_CAJAS = 102
-    Public ReadOnly PuertoPlc As Integer = PuertoLibre()
-    Public ReadOnly Etiquetas As String = Path.Combine(Path.GetTempPath(), "qv-etiquetas-" & Guid.NewGuid().ToString("N"))
     Public ReadOnly Bizerba As String = Path.Combine(Path.GetTempPath(), "qv-bizerba-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _procesos As New List(Of Process)
+    Private Shared ReadOnly _lanzados As New List(Of IAsyncResult)
+    Private Shared _abiertas As Form()
     Private ReadOnly _cultura As Globalization.CultureInfo
-    Private _dc As libnodave.daveConnection
+    Private ReadOnly _fds As libnodave.daveOSserialType
+    Private ReadOnly _dc As libnodave.daveConnection
 
     Public Sub New()
-        Dim puertoEtiquetas = PuertoLibre()
-        _procesos.Add(Iniciar("S7Plc", "--port " & PuertoPlc))
-        _procesos.Add(Iniciar("LabelPrinter", "--port " & puertoEtiquetas & " --dir """ & Etiquetas & """"))
-        Esperar(PuertoPlc) : Esperar(puertoEtiquetas)
         Assert.NotNull(Principal)
-        Dim yml = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StrTraza.yml")
-        File.WriteAllLines(yml, File.ReadAllLines(yml).Where(Function(l) Not l.StartsWith("PlcPaletizador1:") AndAlso Not l.StartsWith("PlcCajasS7:")).
-                           Concat({$"PlcPaletizador1: 127.0.0.1:{PuertoPlc},0,2,{DB_ROBOT}", $"PlcCajasS7: 127.0.0.1:{PuertoPlc},0,2,{DB_CAJAS}"}))
-        QV.Core.Db.ExecuteWithParameters("UPDATE P_Maquinas SET IP=@p0, ArchivoDatos=@p1 WHERE Maquina='ET21'", "127.0.0.1:" & puertoEtiquetas, Bizerba)
+        QV.Core.Db.ExecuteWithParameters("UPDATE P_Maquinas SET ArchivoDatos=@p0 WHERE Maquina='ET21'", Bizerba)
         _cultura = Run(Function() Thread.CurrentThread.CurrentCulture)
         Run(Sub() Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES"))
-        Dim fds As libnodave.daveOSserialType
-        fds.rfd = libnodave.openSocket(PuertoPlc, "127.0.0.1")
-        fds.wfd = fds.rfd
-        _dc = New libnodave.daveConnection(New libnodave.daveInterface(fds, "test", 0, libnodave.daveProtoISOTCP, libnodave.daveSpeed187k), 0, 0, 2)
+        _fds.rfd = libnodave.openSocket(PuertoPlc, "127.0.0.1")
+        _fds.wfd = _fds.rfd
+        _dc = New libnodave.daveConnection(New libnodave.daveInterface(_fds, "test", 0, libnodave.daveProtoISOTCP, libnodave.daveSpeed187k), 0, 0, 2)
         Assert.Equal(0, _dc.connectPLC())
-    End Sub
-
-    Public Shared Function PuertoLibre() As Integer
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        Dim p = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
-        Return p
-    End Function
-
-    Private Shared Function Iniciar(Nombre As String, Argumentos As String) As Process
-        Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While Not Directory.Exists(Path.Combine(d.FullName, "stubs", Nombre))
-            d = d.Parent
-        End While
-        Dim dll = New DirectoryInfo(Path.Combine(d.FullName, "stubs", Nombre, "bin")).GetFiles(Nombre & ".dll", SearchOption.AllDirectories).
-            OrderByDescending(Function(f) f.LastWriteTimeUtc).First()
-        Return Process.Start(New ProcessStartInfo("dotnet", """" & dll.FullName & """ " & Argumentos) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-    End Function
-
-    Private Shared Sub Esperar(Puerto As Integer)
-        For i = 1 To 150
-            Try
-                Using c As New TcpClient()
-                    c.Connect(IPAddress.Loopback, Puerto)
-                    Return
-                End Using
-            Catch ex As SocketException
-                Thread.Sleep(200)
-            End Try
-        Next
-        Throw New TimeoutException("stand-in not listening on port " & Puerto)
     End Sub
 
     ' The PLC's block as the PLC sees it: INT high byte first, CHAR[n] padded with NUL.
@@ -98,22 +57,35 @@ Public Class LineaEncajado
 
     ''' <summary>The labels printed (files of the printer stand-in), oldest first.</summary>
     Public Function EtiquetasImpresas() As String()
-        Return Directory.GetFiles(Etiquetas, "label-*.prn").OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)).ToArray()
+        Return Impresas().Select(Function(f) File.ReadAllText(f)).ToArray()
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Run(Sub() Thread.CurrentThread.CurrentCulture = _cultura)
-        For Each p In _procesos
-            Try
-                p.Kill()
-            Catch ex As InvalidOperationException
-            End Try
-        Next
+        _dc.disconnectPLC()
+        libnodave.closeSocket(_fds.rfd)
     End Sub
 
-    ''' <summary>Runs a on the UI thread without waiting (it may open a modal window).</summary>
+    ''' <summary>Runs a on the UI thread without waiting (it may open a modal window); Terminar waits for it.</summary>
     Public Shared Sub Lanzar(a As Action)
-        Principal.BeginInvoke(a)
+        _lanzados.Add(Principal.BeginInvoke(a))
+    End Sub
+
+    ''' <summary>Notes the windows open before a test, which Terminar leaves.</summary>
+    Public Shared Sub Empezar()
+        _abiertas = Run(Function() Application.OpenForms.Cast(Of Form)().ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' Closes the windows the test left open (the last opened first) and waits until what it launched has ended, so that
+    ''' nothing of it runs on into the next test.
+    ''' </summary>
+    Public Shared Sub Terminar()
+        Run(Sub() Application.OpenForms.Cast(Of Form)().Except(_abiertas).Reverse().ToList().ForEach(Sub(f) f.Close()))
+        For Each a In _lanzados
+            If Not a.AsyncWaitHandle.WaitOne(15000) Then Throw New TimeoutException("una acción lanzada no terminó")
+        Next
+        _lanzados.Clear()
     End Sub
 
     ''' <summary>Waits from the test's thread until cond (run on the UI thread) holds.</summary>

@@ -10,6 +10,7 @@ Imports StrTrazaCore
 ''' </summary>
 <Collection("Línea de encajado")>
 Public Class PaletizadoAutomaticoTests
+    Implements IDisposable
 
     Private ReadOnly _l As LineaEncajado
     Private ReadOnly _pa As FrmPaletizadoAutomatico
@@ -17,10 +18,13 @@ Public Class PaletizadoAutomaticoTests
     ''' <summary>The window open on today's order, its plan without pallets.</summary>
     Public Sub New(l As LineaEncajado)
         _l = l
+        LineaEncajado.Empezar()
         Dim db = QV.Core.Db
         db.Execute("DELETE FROM P_PaletsAutLin")
         db.Execute("DELETE FROM P_PaletsAut")
-        db.Execute("UPDATE P_OrdenProdPt SET FechaGeneracionPalets=NULL")
+        db.Execute("UPDATE P_OrdenProdPt SET FechaGeneracionPalets=NULL WHERE OrdenProd='OPC-0000001'")
+        ' Line 21's product line as seeded (half made), whatever the packing tests made since.
+        db.Execute("UPDATE P_OrdenProdPt SET CajasProd=30, UnidadesProd=240 WHERE OrdenProd='OPC-0000001' AND Linea=1")
         LineaEncajado.Lanzar(Sub() Pulsar(Principal, "BBI_PaletizadoAutomatico"))
         LineaEncajado.Esperar(Function() LineaEncajado.Ventana(Of FrmPaletizadoAutomatico)() IsNot Nothing AndAlso Obtener(Of Control)(LineaEncajado.Ventana(Of FrmPaletizadoAutomatico)(), "LOP").Text = "OPC-0000001")
         _pa = Run(Function() LineaEncajado.Ventana(Of FrmPaletizadoAutomatico)())
@@ -46,8 +50,8 @@ Public Class PaletizadoAutomaticoTests
         Return QV.Core.Db.GetDataTable("SELECT IdPalet, LineaProduccion, CodArticulo, NumCajasPrevistas, UnidadesPrevistas, Picos, Estado, FechaAnulacion FROM P_PaletsAut ORDER BY IdPalet").Rows.Cast(Of DataRow)().ToArray()
     End Function
 
-    Private Sub Cerrar()
-        Run(Sub() Application.OpenForms.OfType(Of FrmFormularioTab)().ToList().ForEach(Sub(t) t.Close()))
+    Public Sub Dispose() Implements IDisposable.Dispose
+        LineaEncajado.Terminar()
     End Sub
 
     <Fact>
@@ -71,7 +75,6 @@ Public Class PaletizadoAutomaticoTests
         Apretar(_pa, "BBorrarPalet", LineaEncajado.Boton(DialogResult.Yes), LineaEncajado.Escribir("SI"))
         Assert.False(IsDBNull(Palets().First(Function(r) r(0).Equals(id))("FechaAnulacion")))
         Assert.Equal({"C22"}, Run(Function() Filas(grid).Select(Function(r) r("LineaProduccion").ToString()).ToArray()))
-        Cerrar()
     End Sub
 
     <Fact>
@@ -93,7 +96,6 @@ Public Class PaletizadoAutomaticoTests
         Assert.Equal("Iniciado", palet("Estado"))
         Dim linea = QV.Core.Db.GetDataTableWithParameters("SELECT IdCaja1, NumCajas, Lote FROM P_PaletsAutLin WHERE IdPalet=@p0", palet(0)).Rows.Cast(Of DataRow)().Single()
         Assert.Equal({"10000001", "1", "L21001"}, linea.ItemArray.Select(Function(x) x.ToString()).ToArray())
-        Cerrar()
     End Sub
 
     <Fact>
@@ -105,15 +107,14 @@ Public Class PaletizadoAutomaticoTests
         Dim palet = Palets().Single(Function(r) r(1).ToString() = "C21")
         Dim lista = Run(Function() Filas(Obtener(Of GridControl)(v, "GridPalets")))
         Assert.Equal({palet(0).ToString() & " " & palet(3).ToString()}, lista.Select(Function(r) r("IdPalet").ToString() & " " & r("CajasPreparar").ToString()).ToArray())
-        Cerrar()
     End Sub
 
     <Fact>
     Public Sub PaletsEmparejadosPalletCompletoYCajaRepetida()
         Dim pa = QV.PaletsAut
         ' Two peaks of 1001 on line 21 that fit on one pallet are paired: the first receives the boxes of the second.
-        QV.Core.Db.Execute("UPDATE P_OrdenProdPt SET LineaProduccion='C21', CodArticulo='1001', Cajas=CajasProd+20, Unidades=UnidadesProd+160 WHERE Linea=1")
-        QV.Core.Db.Execute("UPDATE P_OrdenProdPt SET LineaProduccion='C21', CodArticulo='1001', Cajas=12, CajasProd=0, Unidades=96, UnidadesProd=0 WHERE Linea=2")
+        QV.Core.Db.Execute("UPDATE P_OrdenProdPt SET LineaProduccion='C21', CodArticulo='1001', Cajas=CajasProd+20, Unidades=UnidadesProd+160 WHERE OrdenProd='OPC-0000001' AND Linea=1")
+        QV.Core.Db.Execute("UPDATE P_OrdenProdPt SET LineaProduccion='C21', CodArticulo='1001', Cajas=12, CajasProd=0, Unidades=96, UnidadesProd=0 WHERE OrdenProd='OPC-0000001' AND Linea=2")
         Try
             Assert.Equal(2, pa.GenerarPalets(__Core.__Empresa.__Produccion.__PaletsAut.ProcedimientoGeneracionPalets.PorArticulo, "OPC-0000001", "", "C21", 2, 4))
             Dim p = QV.Core.Db.GetDataTable("SELECT IdPalet, IdPareja, CajasRecibeDePareja, NumCajasPrevistas FROM P_PaletsAut ORDER BY IdPalet").Rows.Cast(Of DataRow)().ToArray()
@@ -129,10 +130,9 @@ Public Class PaletizadoAutomaticoTests
             Assert.Equal("Finalizado", pa.ValorCampo_s(id, "Estado"))
             Assert.Contains("completo: 32", aviso)
         Finally
-            QV.Core.Db.Execute("UPDATE P_OrdenProdPt SET LineaProduccion='C22', CodArticulo='1002', Cajas=60, CajasProd=0, Unidades=600, UnidadesProd=0 WHERE Linea=2")
-            QV.Core.Db.Execute("UPDATE P_OrdenProdPt SET Cajas=60, Unidades=480 WHERE Linea=1")
-            Cerrar()
-        End Try
+            QV.Core.Db.Execute("UPDATE P_OrdenProdPt SET LineaProduccion='C22', CodArticulo='1002', Cajas=60, CajasProd=0, Unidades=600, UnidadesProd=0 WHERE OrdenProd='OPC-0000001' AND Linea=2")
+            QV.Core.Db.Execute("UPDATE P_OrdenProdPt SET Cajas=60, Unidades=480 WHERE OrdenProd='OPC-0000001' AND Linea=1")
+            End Try
     End Sub
 
 End Class

@@ -13,10 +13,11 @@ Public Class RuleTests
         Assert.Equal("", _core.ParametroConfiguracion("PruebaSinCrear", False))
         Assert.Equal(0, _core.Db.GetQueryValue_int("SELECT COUNT(*) FROM ParametrosConfiguracion WHERE Parametro='PruebaSinCrear'"))
         Assert.Equal("021", _core.ParametroConfiguracion("RecetaEnfardado"))
+        Assert.True(_core.ParametroConfiguracion_bool("PaletizadoAutomatico"))
+        _core.Db.ExecuteWithParameters("UPDATE ParametrosConfiguracion SET Valor=@p0 WHERE Parametro='PaletizadoAutomatico'", "0")
         Assert.False(_core.ParametroConfiguracion_bool("PaletizadoAutomatico"))
         _core.Db.ExecuteWithParameters("UPDATE ParametrosConfiguracion SET Valor=@p0 WHERE Parametro='PaletizadoAutomatico'", "Si")
         Assert.True(_core.ParametroConfiguracion_bool("PaletizadoAutomatico"))
-        _core.Db.ExecuteWithParameters("UPDATE ParametrosConfiguracion SET Valor=@p0 WHERE Parametro='PaletizadoAutomatico'", "0")
     End Sub
 
     <Fact>

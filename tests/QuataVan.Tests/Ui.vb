@@ -11,7 +11,7 @@ Imports StrMaestroDX
 ''' <summary>
 ''' One UI thread for every test, a factory database made from 011_QuataVan/db/QuataVan.sql on the SQL Server
 ''' stand-in (SQLSERVER_TEST_ADDRESS, default 127.0.0.1,1433), the core's setup file pointing at it and at the scales
-''' and label printer of Dispositivos, and
+''' and the line PLCs of Dispositivos, and
 ''' QuataVan started as the program starts (ModSubs.Main).
 ''' </summary>
 Public Module Ui
@@ -65,7 +65,8 @@ Public Module Ui
         File.WriteAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StrTraza.yml"),
             {"Server: " & Direccion, "Database: QuataVan" & BaseDatos, "User: sa", "Password: sa", "Company: CYE", "CompanyBranch: 01",
              "WorkStation: PUESTO1", "AppProfile: PRODUCCION", "Proceso: CYE", "LineaProduccion: C21", "LineasProduccionPosibles: C21;C22", "SGI_Server: " & Direccion, "SGI_Database: SGI" & BaseDatos,
-             "ZonaProd: SALA1", "Bascula: 127.0.0.1:" & PuertoBascula & ";127.0.0.1:" & PuertoSinBascula})
+             "ZonaProd: SALA1", "Bascula: 127.0.0.1:" & PuertoBascula & ";127.0.0.1:" & PuertoSinBascula,
+             $"PlcPaletizador1: 127.0.0.1:{PuertoPlc},0,2,{LineaEncajado.DB_ROBOT}", $"PlcCajasS7: 127.0.0.1:{PuertoPlc},0,2,{LineaEncajado.DB_CAJAS}"})
     End Sub
 
     ''' <summary>Runs a on the UI thread; its exception is the caller's.</summary>
@@ -120,11 +121,11 @@ Public Module Ui
         End While
     End Sub
 
-    ''' <summary>Pumps until cond holds (at most ms).</summary>
+    ''' <summary>Waits until cond holds (at most ms), pumping when on the UI thread (X11 is the UI thread's alone).</summary>
     Public Sub Hasta(cond As Func(Of Boolean), Optional ms As Integer = 5000)
         Dim fin = Date.Now.AddMilliseconds(ms)
         While Not cond() AndAlso Date.Now < fin
-            Application.DoEvents()
+            If Not _invoker.InvokeRequired Then Application.DoEvents()
             Thread.Sleep(10)
         End While
     End Sub
