@@ -957,6 +957,8 @@ INSERT INTO TB_TERCEROS (COD_TERCERO, TIPO_TERCERO, NOMBRE, COD_TIPO_P) VALUES (
 INSERT INTO TB_PEDIDOS (COD_PEDIDO, TIPO_TERCERO, COD_TERCERO, NOMBRE_TERCERO, COD_CENTRO, NOMBRE_CENTRO, FECHA_PEDIDO, FECHA_ENTREGA)
     VALUES ('PV-0003', 'C', '00909', 'Supermercados del Norte', '01', 'Plataforma Norte', CAST(GETDATE() AS DATE), CAST(GETDATE() AS DATE))
 INSERT INTO TB_ELEM_PEDIDO (COD_PEDIDO, SIGES_NMLINEA, COD_ARTICULO, CONCEPTO, UDS, PESO) VALUES ('PV-0003', 1, '1002', 'Panceta en tiras 400 g', 300, 120)
+-- The orders' lines are of fresh product (F), the state FormPlantilla's list of orders shows first.
+UPDATE TB_ELEM_PEDIDO SET ESTADO='F'
 INSERT INTO P_OrdenProdPt (OrdenProd, Plantilla, Fase, Linea, Detalle, Origen, ArtGen, Nombre, CodArticulo, Familia, Unidades, Cajas, Pales, Peso_kg,
                            UdPedido, CajasPedido, PalesPedido, kgPedido, Orden, Destino, CodPedido, LineaPedido, FechaEntrega, TipoCliente, Cliente, Centro, Estado)
     VALUES ('PTE-' + FORMAT(GETDATE(), 'yyMMdd'), 'Corte', '1', 1, 1, 'Pedido', 'LOMO', 'Panceta en tiras 400 g', '1002', 'PANC', 300, 30, 0.5, 120,

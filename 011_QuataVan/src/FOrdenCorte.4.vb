@@ -386,7 +386,7 @@ Partial Public Class FOrdenCorte
             Dim dr As DataRow = _StrP.dbE.DimeDataRow(sql)
             If dr Is Nothing Then Return False
             codPedido = dr(0).ToString
-            lineaPedido = dr(1).A_Integer_O
+            lineaPedido = Extensiones.A_Integer_O(dr(1))
             Return True
         Catch ex As Exception
             MostrarError(ex)

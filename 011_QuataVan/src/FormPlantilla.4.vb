@@ -296,11 +296,11 @@ Partial Public Class FormPlantilla
             If tb IsNot Nothing AndAlso tb.Rows.Count > 0 Then
                 For Each dr As DataRow In tb.Rows
                     Dim CodPedido = dr("Cód.pedido").ToString
-                    Dim CodLinea = dr("Línea").A_Integer_O
+                    Dim CodLinea = Extensiones.A_Integer_O(dr("Línea"))
                     Dim CodArticulo = dr("Cód.artículo").ToString
-                    Dim UdPedido = dr("UdPedido").A_Double_O
-                    Dim kgPedido = dr("kgPedido").A_Double_O
-                    Dim UdPrevistas = dr("UdPrevistas").A_Double_O
+                    Dim UdPedido = Extensiones.A_Double_O(dr("UdPedido"))
+                    Dim kgPedido = Extensiones.A_Double_O(dr("kgPedido"))
+                    Dim UdPrevistas = Extensiones.A_Double_O(dr("UdPrevistas"))
                     ' Ordered units always win over the stored planned units, so the value just
                     ' read is replaced; weight is used only when no units were ordered.
                     UdPrevistas = UdPedido
@@ -349,15 +349,15 @@ Partial Public Class FormPlantilla
             If tb IsNot Nothing AndAlso tb.Rows.Count > 0 Then
                 For Each dr As DataRow In tb.Rows
                     Dim CodPedido = dr("Cód.pedido").ToString
-                    Dim CodLinea = dr("Línea").A_Integer_O
+                    Dim CodLinea = Extensiones.A_Integer_O(dr("Línea"))
                     Dim CodCliente = dr("Cód.cliente").ToString
                     Dim CodArticulo = dr("Cód.artículo").ToString
-                    Dim UdPedido = dr("UdPedido").A_Double_O
-                    Dim kgPedido = dr("kgPedido").A_Double_O
-                    Dim UdPrevistas = dr("UdPrevistas").A_Double_O
-                    Dim PesoMedio = dr("PesoMedio").A_Double_O
-                    Dim UdAsociadas = dr("UdAsociadas").A_Double_O
-                    Dim UdPteProduccion = dr("UdPteProduccion").A_Double_O
+                    Dim UdPedido = Extensiones.A_Double_O(dr("UdPedido"))
+                    Dim kgPedido = Extensiones.A_Double_O(dr("kgPedido"))
+                    Dim UdPrevistas = Extensiones.A_Double_O(dr("UdPrevistas"))
+                    Dim PesoMedio = Extensiones.A_Double_O(dr("PesoMedio"))
+                    Dim UdAsociadas = Extensiones.A_Double_O(dr("UdAsociadas"))
+                    Dim UdPteProduccion = Extensiones.A_Double_O(dr("UdPteProduccion"))
                     ' The user is asked once per selected row. A blank, cancelled or non-numeric
                     ' answer skips that row, and CInt rounds any fraction.
                     Dim ud = InputBox("Unidades a asignar: Artículo:" & CodArticulo)

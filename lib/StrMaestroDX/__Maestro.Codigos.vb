@@ -389,10 +389,27 @@ Partial Public Class __Maestro
         Return True
     End Function
 
-    ''' <summary>Prints (or previews) the document of the row of Codigo; Documento gets what was sent.</summary>
+    ''' <summary>
+    ''' Prints on Impresora (the default printer when empty), or previews, the document of the row of Codigo with the master's
+    ''' report layout, Informes/(Nombre).repx beside the program; Documento gets the layout's name. False when the row doesn't exist.
+    ''' </summary>
     Public Function WinImprimir(Codigo As String, Optional ByRef Documento As String = "", Optional VistaPrevia As Boolean = False, Optional Impresora As String = "",
                                 Optional b1 As Boolean = False, Optional s1 As String = "", Optional b2 As Boolean = False, Optional s2 As String = "") As Boolean
-        Throw New NotImplementedException()
+        Dim dr = DataRow(Codigo)
+        If dr Is Nothing Then Return False
+        Dim datos = dr.Table.Clone()
+        datos.ImportRow(dr)
+        Documento = Nombre
+        Dim informe As New DevExpress.XtraReports.UI.XtraReport()
+        informe.LoadLayout(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Informes", Nombre & ".repx"))
+        informe.DisplayName = Titulo & " " & Codigo
+        informe.DataSource = datos
+        If VistaPrevia Then
+            informe.ShowPreviewDialog()
+        Else
+            Call New DevExpress.XtraReports.UI.ReportPrintTool(informe).Print(Impresora)
+        End If
+        Return True
     End Function
 
     ''' <summary>Fills a search editor with the rows of Filtro (value: the code; shown: Mostrar); ColumnasExtra are read too.</summary>

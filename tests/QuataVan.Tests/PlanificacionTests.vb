@@ -350,4 +350,44 @@ Public Class PlanificacionTests
         Assert.Equal("1:1001:6:3:PV-0001", String.Join(";", det.Select(Function(r) r("Detalle").ToString() & ":" & r("CodArticulo").ToString() & ":" & CDbl(r("Unidades")) & ":" & CDbl(r("Peso_kg")) & ":" & r("CodPedido").ToString())))
     End Sub
 
+    <Fact>
+    Public Sub OrdenSeVeEnVistaPreviaYSeImprime()
+        Run(Sub()
+                Dim vista As String = Nothing, impresos = 0
+                Dim cola = IO.Path.Combine(IO.Path.GetTempPath(), "printer", "default")
+                Responder(Of FOrdenCorte)(Sub(fc)
+                                              Responder(Of Form)(Sub(p)
+                                                                     vista = String.Join("|", p.Controls.OfType(Of ListView)().Single().Items.Cast(Of ListViewItem)().Select(Function(x) x.SubItems(0).Text & " " & x.SubItems(1).Text))
+                                                                     p.Close()
+                                                                 End Sub, Function(p) p.Text.StartsWith("Vista previa"))
+                                              Pulsar(fc, "BBI_VistaPrevia")
+                                              Dim antes = If(IO.Directory.Exists(cola), IO.Directory.GetFiles(cola).Length, 0)
+                                              Pulsar(fc, "BBI_Imprimir")
+                                              impresos = IO.Directory.GetFiles(cola).Length - antes
+                                              Pulsar(fc, "BBI_Cancelar")
+                                          End Sub)
+                QV.OrdenesProd.WinPantallaEditar("OPC-0000001")
+                Assert.Contains("OPC-0000001 Corte de hoy", vista)
+                Assert.Equal(1, impresos)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UnidadesPrevistasDeLosPedidosSeCalculan()
+        Run(Sub()
+                QV.OrdenesProd.Nuevo({"OrdenProd", "Nombre", "Plantilla", "TipoOrden", "Fecha", "Estado"}, {"OPD-0000950", "Despiece con pedidos", "Corte", "Despiece", Date.Today, "Pendiente"})
+                Responder(Of FormPlantilla)(Sub(p)
+                                                ' The orders' tab, all the fresh orders' lines (not only those of the current line's articles).
+                                                Buscar(Of DevExpress.XtraTab.XtraTabControl)(p, "XtraTabControlDetalle").SelectedTabPage = Buscar(Of DevExpress.XtraTab.XtraTabPage)(p, "XtraTabPagePedidos")
+                                                Buscar(Of DevExpress.XtraEditors.CheckEdit)(p, "ChPedVerSoloFilaActual").Checked = False
+                                                Buscar(Of DevExpress.XtraEditors.SimpleButton)(p, "BRehacerListaPed").PerformClick()
+                                                Seleccionar(Vista(p, "GridPedidos"), "Cód.pedido", "PV-0003")
+                                                Buscar(Of DevExpress.XtraEditors.SimpleButton)(p, "BCalcularUnidades").PerformClick()
+                                                p.Close()
+                                            End Sub)
+                QV.OrdenesProd.WinPantallaEditar("OPD-0000950")
+                Assert.Equal(300, QV.Core.Db.GetQueryValue_int("SELECT UdPrevistas FROM TB_ELEM_PEDIDO WHERE COD_PEDIDO='PV-0003' AND SIGES_NMLINEA=1"))
+            End Sub)
+    End Sub
+
 End Class

@@ -169,6 +169,22 @@ namespace DevExpress.XtraReports.UI
         }
     }
 
+    /// <summary>
+    /// Prints a report. Printers are devices not had here: a printer stands in as a folder in the temp folder's "printer" folder,
+    /// named after it ("default" when no name is given), where each document printed is stored as a PDF.
+    /// </summary>
+    public class ReportPrintTool
+    {
+        public ReportPrintTool(XtraReport report) { Report = report; }
+        public XtraReport Report { get; }
+        public void Print(string printerName = "")
+        {
+            var folder = Path.Combine(Path.GetTempPath(), "printer", string.IsNullOrEmpty(printerName) ? "default" : printerName);
+            Directory.CreateDirectory(folder);
+            Report.ExportToPdf(Path.Combine(folder, DateTime.Now.ToString("yyyyMMdd-HHmmss-fff") + ".pdf"));
+        }
+    }
+
     public class ReportDesignTool
     {
         public ReportDesignTool(XtraReport report) { Report = report; }
