@@ -244,6 +244,8 @@ Public Class PlanificacionTests
                 Assert.Equal("OT-0000900", activada)
                 Assert.Equal("Activa", QV.OrdenesTrabajo.ValorCampo_s("OT-0000900", "Estado"))
                 f.Close()
+                ' Line 21 keeps only the seed's active work order for the other tests.
+                QV.Core.Db.ExecuteWithParameters("DELETE FROM P_OrdenTrabajo WHERE OrdenTrabajo=@p0", "OT-0000900")
             End Sub)
     End Sub
 
