@@ -11,19 +11,24 @@ Public Class EntradaTransformacionTests
         Assert.NotNull(Principal)
     End Sub
 
-    ''' <summary>Opens the window from the ribbon as the user does (the transformation entry's line leader chosen first), runs act in it and closes it.</summary>
+    ''' <summary>
+    ''' Opens the window from the ribbon as the user does (the transformation entry's line leader chosen first), runs act in it and
+    ''' closes it; all on the UI thread, as the windows are the UI thread's.
+    ''' </summary>
     Friend Shared Sub EnVentana(Of T As Form)(boton As String, act As Action(Of T))
         Dim err As Exception = Nothing
-        If GetType(T) Is GetType(FEntradaTransformacion) Then Responder(Of FGridLista)(Sub(g) Buscar(Of SimpleButton)(g, "BAceptar").PerformClick(), Function(g) g.Text = "Seleccione mando")
-        Responder(Of T)(Sub(f)
-                            Try
-                                act(f)
-                            Catch e As Exception
-                                err = e
-                            End Try
-                            f.Close()
-                        End Sub, Function(f) Obtener(Of Boolean)(f, "_formCargado") AndAlso Not Application.OpenForms.OfType(Of FGridLista)().Any(Function(g) g.Visible))
-        Pulsar(Principal, boton)
+        Run(Sub()
+                If GetType(T) Is GetType(FEntradaTransformacion) Then Responder(Of FGridLista)(Sub(g) Buscar(Of SimpleButton)(g, "BAceptar").PerformClick(), Function(g) g.Text = "Seleccione mando")
+                Responder(Of T)(Sub(f)
+                                    Try
+                                        act(f)
+                                    Catch e As Exception
+                                        err = e
+                                    End Try
+                                    f.Close()
+                                End Sub, Function(f) Obtener(Of Boolean)(f, "_formCargado") AndAlso Not Application.OpenForms.OfType(Of FGridLista)().Any(Function(g) g.Visible))
+                Pulsar(Principal, boton)
+            End Sub)
         If err IsNot Nothing Then ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
 
