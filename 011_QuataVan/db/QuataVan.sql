@@ -445,7 +445,7 @@ CREATE TABLE P_LotesEncolados (
     IdLote INT,
     LineaProdFinal VARCHAR(15),
     Tarifa VARCHAR(15),
-    PVP Decimal,
+    PVP DECIMAL(12,4),
     FechaEnvasado DATETIME,
     UsuarioCrea VARCHAR(20),
     FechaCrea DATETIME,

@@ -58,6 +58,7 @@ Public Class __Paletizador
     Private WithEvents _reloj As New Timer With {.Interval = 300}
     Private _cargado, _ocupado As Boolean
     Private _estado As Estados = Estados.sinconexionPlc
+    Private _estadoAvisado As Estados = Estados.sinconexionPlc
     Private _palet As String = ""
     Private _cajas As Integer
 
@@ -121,9 +122,11 @@ Public Class __Paletizador
                 _cargado = True
                 RaiseEvent FormularioCargado()
             End If
-            Dim antes = _estado
             Dim b = Leer()
-            If _estado <> antes Then RaiseEvent CambioEstado(_estado)
+            If _estado <> _estadoAvisado Then
+                _estadoAvisado = _estado
+                RaiseEvent CambioEstado(_estado)
+            End If
             If b Is Nothing Then Return
             If Tomar(b, INICIADO) Then RaiseEvent PaletIniciado(_palet)
             If Tomar(b, CAJA_ENTRANDO) Then RaiseEvent CajaEntrandoRobot(__EcmPlc.Texto(b, QR, 100), __EcmPlc.Int(b, NO_LECTURA) <> 0)

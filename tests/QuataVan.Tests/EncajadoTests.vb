@@ -66,7 +66,10 @@ Public Class EncajadoTests
     <Fact>
     Public Sub PaletDelRobotSeFinalizaCuandoElPlcLoDice()
         _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, 0, 3)
         Dim f = Abrir(True)
+        ' The robot's state as its PLC tells it (3: Preparado).
+        LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LEstadoRobot").Text = "Preparado")
         Apretar(f, "BUltimoEncolado")
         Apretar(f, "BFinalizarPale", LineaEncajado.Escribir("12"), LineaEncajado.Escribir("96"))
         ' Queued to the robot: order 1, the pallet's code, its boxes, the robot's box number, article and lot.
