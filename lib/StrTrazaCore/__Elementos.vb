@@ -41,25 +41,14 @@ Partial Public Class __Core
                 Return Actualizar(Id, {"PESO_BRUTO"}, {PesoBruto})
             End Function
 
-            Public Function CambiarUbicacion(Id As String, Ubicacion As String, Optional b As Boolean = False, Optional ByRef Mensaje As String = "",
-                                             Optional s1 As String = "", Optional s2 As String = "") As Boolean
-                Throw New NotImplementedException()
-            End Function
             Public Function DimePesoNeto(Id As String, ByRef Peso As Double, Optional n1 As Integer = 0, Optional n2 As Integer = 0, Optional n3 As Integer = 0,
                                          Optional n4 As Integer = 0, Optional x As Object = Nothing) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function EnfardadoSacarEtiquetaManual(CodArticulo As String, Cajas As Integer) As Boolean
                 Throw New NotImplementedException()
             End Function
             Public Function EnfardadoSacarEtiquetaManual(Ids As DataTable) As Boolean
                 Throw New NotImplementedException()
             End Function
             Public Function EnfardadoSacarEtiquetaManual(Ids As String()) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function IdDadoPale(Codigo As String, Optional b As Boolean = False, Optional Tipo As __ProduccionAgrupaciones.TipoAgrupaciones = __ProduccionAgrupaciones.TipoAgrupaciones.Palet,
-                                       Optional ByRef Ids As DataTable = Nothing) As String
                 Throw New NotImplementedException()
             End Function
         End Class
@@ -109,26 +98,6 @@ Partial Public Class __Core
 
             Public Property UltimoIdEtiquetado As String = ""
 
-            Public Function DimeCondicionPT(OrdenProd As String, OrdenTrabajo As String, Art As DefArticulo, Exp As DefExpedicion, LineaProduccion As String) As String
-                Throw New NotImplementedException()
-            End Function
-            Public Function EnviarEtiqueta(Id As String, EstadoConservacion As String, s As String) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function EtiquetarPaletCYE(Id As String, Exp As DefExpedicion, Art As DefArticulo, Cajas As Integer, Unidades As Integer, OrdenProd As String,
-                                              OrdenTrabajo As String, Palet As String) As Boolean
-                Throw New NotImplementedException()
-            End Function
-            Public Function GrabarRegistroPaletParcialCYE(Palet As String, LineaProduccion As String, Fecha As Date, Exp As DefExpedicion, Art As DefArticulo, n As Integer,
-                                                          Cajas As Integer, Unidades As Integer, OrdenProd As String, OrdenTrabajo As String, Lote As String,
-                                                          Ubicacion As String, b As Boolean) As String
-                Throw New NotImplementedException()
-            End Function
-            Public Function NuevoPaletCYE(LineaProduccion As String, Fecha As Date, Exp As DefExpedicion, Art As DefArticulo, Cajas As Integer, Unidades As Integer,
-                                          OrdenProd As String, OrdenTrabajo As String, Lotes As String(), CajasLote As Integer(), Ubicacion As String, Manual As Boolean,
-                                          NumEnfardado As String, SSCC As String, b As Boolean, n As Integer) As String()
-                Throw New NotImplementedException()
-            End Function
         End Class
 
     End Class
