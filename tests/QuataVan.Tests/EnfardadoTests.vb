@@ -14,6 +14,7 @@ Public Class EnfardadoTests
 
     Public Sub New(l As LineaEncajado)
         _l = l
+        LineaEncajado.Empezar()
         For Each orden In {__Enfardado.PESADO, __Enfardado.ETIQUETADO1_OK, __Enfardado.ETIQUETADO2_OK, __Enfardado.ENTRADA}
             _l.EscribirInt(LineaEncajado.DB_ENFARDADO, orden, 0)
         Next
@@ -29,9 +30,8 @@ Public Class EnfardadoTests
         Return f
     End Function
 
-    ''' <summary>Enfardado closed (disconnected from its PLC), also after a test that failed.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        Run(Sub() Application.OpenForms.OfType(Of FEnfardado)().ToList().ForEach(Sub(f) f.Close()))
+        LineaEncajado.Terminar()
     End Sub
 
     ''' <summary>The PLC says the pallet is at the position (its flag at Desde) and waits for the program's answer at Respuesta.</summary>

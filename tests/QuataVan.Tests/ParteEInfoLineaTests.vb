@@ -7,11 +7,11 @@ Public Class ParteEInfoLineaTests
     Implements IDisposable
 
     Public Sub New(l As LineaEncajado)
+        LineaEncajado.Empezar()
     End Sub
 
-    ''' <summary>The windows closed, also after a test that failed.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        Run(Sub() Application.OpenForms.OfType(Of Form)().Where(Function(f) TypeOf f Is FParteProduccion OrElse TypeOf f Is FrmInfoLinea OrElse TypeOf f Is FEncajado).Reverse().ToList().ForEach(Sub(f) f.Close()))
+        LineaEncajado.Terminar()
     End Sub
 
     ''' <summary>Opens the window of type T with FEncajado's button, once it has filled its grid Grid.</summary>

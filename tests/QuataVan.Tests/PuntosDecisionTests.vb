@@ -6,11 +6,17 @@ Imports AppPLCsToSTR
 ''' </summary>
 <Collection("Línea de encajado")>
 Public Class PuntosDecisionTests
+    Implements IDisposable
 
     Private ReadOnly _l As LineaEncajado
 
     Public Sub New(l As LineaEncajado)
         _l = l
+        LineaEncajado.Empezar()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        LineaEncajado.Terminar()
     End Sub
 
     ''' <summary>The PLC reads the box at the point and waits for the destination: its point, destination and box.</summary>
@@ -29,17 +35,13 @@ Public Class PuntosDecisionTests
         LineaEncajado.Lanzar(Sub() QV.IniciarPuntosDeDecision())
         LineaEncajado.Esperar(Function() LineaEncajado.Ventana(Of XF_PuntosDecision)() IsNot Nothing AndAlso LineaEncajado.Ventana(Of XF_PuntosDecision)().Enabled)
         Dim f = Run(Function() LineaEncajado.Ventana(Of XF_PuntosDecision)())
-        Try
         ' Point 1 sends what goes to the warehouse (MECALUX) to the PLC's destination 3; the tower is now at point 1.
-            Assert.Equal("1 3 CJ000102", Destino("CJ000102", 1))
-            Assert.Equal("1", QV.Core.Db.GetValue_s("SELECT UltimoPuntoDecision FROM P_InventarioCajas WHERE IdCaja='CJ000101'"))
-            Assert.Equal("Todo OK!", Run(Function() Obtener(Of Control)(f, "LInfo").Text))
-            ' Point 4, the exit: destination 1, and the warehouse has the tower's exit.
-            Assert.Equal("4 1 CJ000101", Destino("CJ000101", 4))
-            Assert.Equal(1, QV.Core.Db.GetQueryValue_int("SELECT COUNT(*) FROM SGA" & BaseDatos & ".dbo.SalidasContenedores WHERE Contenedor='T0001'"))
-        Finally
-            Run(Sub() f.Close())
-        End Try
+        Assert.Equal("1 3 CJ000102", Destino("CJ000102", 1))
+        Assert.Equal("1", QV.Core.Db.GetValue_s("SELECT UltimoPuntoDecision FROM P_InventarioCajas WHERE IdCaja='CJ000101'"))
+        Assert.Equal("Todo OK!", Run(Function() Obtener(Of Control)(f, "LInfo").Text))
+        ' Point 4, the exit: destination 1, and the warehouse has the tower's exit.
+        Assert.Equal("4 1 CJ000101", Destino("CJ000101", 4))
+        Assert.Equal(1, QV.Core.Db.GetQueryValue_int("SELECT COUNT(*) FROM SGA" & BaseDatos & ".dbo.SalidasContenedores WHERE Contenedor='T0001'"))
     End Sub
 
 End Class
