@@ -5,15 +5,15 @@ Imports DevExpress.XtraEditors
 
 ''' <summary>
 ''' A packing line for the tests of its windows, on the devices' stand-ins (Dispositivos): the S7 PLC stand-in (the robot
-''' palletiser's block DB101, the towers' reader's DB102, named in the program's setup file) and the label printer of
-''' line 21; its labeller's Bizerba folder (P_Maquinas) is a folder of the test's; the windows run in Spanish, as at the
-''' plant. Helpers to write the PLC's block as the PLC does, to answer the windows that show one after another, and to
+''' palletiser's block DB101, the towers' reader's DB102, the wrapping line's DB103, the decision points' DB104, named in
+''' the program's setup file) and the label printer of line 21; its labeller's Bizerba folder (P_Maquinas) is a folder of
+''' the test's; the windows run in Spanish, as at the plant. Helpers to write the PLC's block as the PLC does, to answer the windows that show one after another, and to
 ''' close what a test opened.
 ''' </summary>
 Public Class LineaEncajado
     Implements IDisposable
 
-    Public Const DB_ROBOT = 101, DB_CAJAS = 102
+    Public Const DB_ROBOT = 101, DB_CAJAS = 102, DB_ENFARDADO = 103, DB_PUNTOS = 104
     Public ReadOnly Bizerba As String = Path.Combine(Path.GetTempPath(), "qv-bizerba-" & Guid.NewGuid().ToString("N"))
     Private Shared ReadOnly _lanzados As New List(Of IAsyncResult)
     Private Shared _abiertas As Form()
@@ -47,6 +47,13 @@ Public Class LineaEncajado
         Dim b(1) As Byte
         Assert.Equal(0, _dc.readBytes(libnodave.daveDB, DB, Desde, 2, b))
         Return b(0) * 256 + b(1)
+    End Function
+
+    Public Function LeerReal(DB As Integer, Desde As Integer) As Single
+        Dim b(3) As Byte
+        Assert.Equal(0, _dc.readBytes(libnodave.daveDB, DB, Desde, 4, b))
+        Array.Reverse(b)
+        Return BitConverter.ToSingle(b, 0)
     End Function
 
     Public Function LeerTexto(DB As Integer, Desde As Integer, Largo As Integer) As String
