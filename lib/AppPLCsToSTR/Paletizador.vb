@@ -29,6 +29,7 @@ Imports EcmPlcBase
 ''' takes it (a new order writes over one not yet taken). Events are raised on the thread that started the PLC.
 ''' </summary>
 Public Class __Paletizador
+    Inherits __PlcLinea
 
     Public Enum Estados
         [Error]
@@ -51,16 +52,16 @@ Public Class __Paletizador
     Public Event CajasColocadas(palet As String, cajas As Integer)
     Public Event PaletIniciado(palet As String)
     Public Event PaletFinalizado(palet As String, cajas As Integer)
-    Public Event FormularioCargado()
     Public Event CajaEntrandoRobot(inputQr As String, nolectura As Boolean)
 
-    Private _plc As __EcmPlc
-    Private WithEvents _reloj As New Timer With {.Interval = 300}
-    Private _cargado, _ocupado As Boolean
     Private _estado As Estados = Estados.sinconexionPlc
     Private _estadoAvisado As Estados = Estados.sinconexionPlc
     Private _palet As String = ""
     Private _cajas As Integer
+
+    Public Sub New()
+        MyBase.New("", QR + 100)
+    End Sub
 
     ''' <summary>The pallet the robot is making ("" when none); the last one read when the PLC doesn't answer.</summary>
     Public ReadOnly Property PaletActual As String
@@ -86,10 +87,10 @@ Public Class __Paletizador
     End Property
 
     ''' <summary>The block read from the start to the end of the QR; Nothing (state sinconexionPlc) when the PLC doesn't answer.</summary>
-    Private Function Leer() As Byte()
+    Protected Overrides Function Leer() As Byte()
         If _plc Is Nothing Then Return Nothing
         Try
-            Dim b = _plc.Leer(0, QR + 100)
+            Dim b = MyBase.Leer()
             _estado = CType(__EcmPlc.Int(b, ESTADO), Estados)
             _palet = __EcmPlc.Texto(b, PALET, 20)
             _cajas = __EcmPlc.Int(b, CAJAS)
@@ -101,50 +102,22 @@ Public Class __Paletizador
     End Function
 
     ''' <summary>Connects to the PLC of the robot Linea; an error that says why when it can't. FormularioCargado follows.</summary>
-    Public Function IniciarPLCNET(Linea As Integer) As Boolean
-        _plc = __EcmPlc.DeAjuste("PlcPaletizador" & Linea)
-        _plc.Conectar()
-        _reloj.Start()
-        Return True
+    Public Overloads Function IniciarPLCNET(Linea As Integer) As Boolean
+        _ajuste = "PlcPaletizador" & Linea
+        Return IniciarPLCNET()
     End Function
 
-    Public Function FinalizarPlcNet() As Boolean
-        _reloj.Stop()
-        If _plc IsNot Nothing Then _plc.Desconectar()
-        Return True
-    End Function
-
-    Private Sub _reloj_Tick(sender As Object, e As EventArgs) Handles _reloj.Tick
-        If _ocupado Then Return
-        _ocupado = True
-        Try
-            If Not _cargado Then
-                _cargado = True
-                RaiseEvent FormularioCargado()
-            End If
-            Dim b = Leer()
-            If _estado <> _estadoAvisado Then
-                _estadoAvisado = _estado
-                RaiseEvent CambioEstado(_estado)
-            End If
-            If b Is Nothing Then Return
-            If Tomar(b, INICIADO) Then RaiseEvent PaletIniciado(_palet)
-            If Tomar(b, CAJA_ENTRANDO) Then RaiseEvent CajaEntrandoRobot(__EcmPlc.Texto(b, QR, 100), __EcmPlc.Int(b, NO_LECTURA) <> 0)
-            If Tomar(b, COLOCADAS) Then RaiseEvent CajasColocadas(_palet, _cajas)
-            If Tomar(b, FINALIZADO) Then RaiseEvent PaletFinalizado(__EcmPlc.Texto(b, PALET_FIN, 20), __EcmPlc.Int(b, CAJAS_FIN))
-        Catch ex As Exception
-            VALRITO.Log.Logger.Error(ex)
-        Finally
-            _ocupado = False
-        End Try
+    Protected Overrides Sub Leido(b As Byte())
+        If _estado <> _estadoAvisado Then
+            _estadoAvisado = _estado
+            RaiseEvent CambioEstado(_estado)
+        End If
+        If b Is Nothing Then Return
+        If Tomar(b, INICIADO) Then RaiseEvent PaletIniciado(_palet)
+        If Tomar(b, CAJA_ENTRANDO) Then RaiseEvent CajaEntrandoRobot(__EcmPlc.Texto(b, QR, 100), __EcmPlc.Int(b, NO_LECTURA) <> 0)
+        If Tomar(b, COLOCADAS) Then RaiseEvent CajasColocadas(_palet, _cajas)
+        If Tomar(b, FINALIZADO) Then RaiseEvent PaletFinalizado(__EcmPlc.Texto(b, PALET_FIN, 20), __EcmPlc.Int(b, CAJAS_FIN))
     End Sub
-
-    ''' <summary>Whether the flag at Desde is set; it is put back to 0.</summary>
-    Private Function Tomar(b As Byte(), Desde As Integer) As Boolean
-        If __EcmPlc.Int(b, Desde) = 0 Then Return False
-        _plc.EscribirInt(Desde, 0)
-        Return True
-    End Function
 
     Private Function Ordenar(Orden_ As Integer, Palet_ As String) As Boolean
         _plc.EscribirTexto(ORDEN_PALET, 20, Palet_)

@@ -14,7 +14,8 @@ Public MustInherit Class __PlcLinea
     Protected _plc As __EcmPlc
     Private WithEvents _reloj As New Timer With {.Interval = 300}
     Private _cargado, _ocupado As Boolean
-    Private ReadOnly _ajuste As String
+    ''' <summary>The setting that names the PLC's address and block.</summary>
+    Protected _ajuste As String
     Private ReadOnly _largo As Integer
 
     ''' <summary>Largo: the bytes read from the start of the block.</summary>
@@ -41,7 +42,7 @@ Public MustInherit Class __PlcLinea
         If _ocupado Then Return
         _ocupado = True
         Try
-            Dim b = _plc.Leer(0, _largo)
+            Dim b = Leer()
             If Not _cargado Then
                 _cargado = True
                 RaiseEvent FormularioCargado()
@@ -53,6 +54,11 @@ Public MustInherit Class __PlcLinea
             _ocupado = False
         End Try
     End Sub
+
+    ''' <summary>The block's first Largo bytes; an error when the PLC doesn't answer.</summary>
+    Protected Overridable Function Leer() As Byte()
+        Return _plc.Leer(0, _largo)
+    End Function
 
     Protected MustOverride Sub Leido(b As Byte())
 

@@ -30,6 +30,15 @@ Partial Public Class __Core
         Return AppSetup.GetValue(Clave, True, Defecto)
     End Function
 
+    ''' <summary>
+    ''' The database of the setup's keys Nombre_Server, Nombre_Database, Nombre_User and Nombre_Password (by default the
+    ''' factory database's server and user, and the database Nombre).
+    ''' </summary>
+    Private Function ConectorAjuste(Nombre As String) As IDb
+        Return VALRITO.Tools.__Tools.GetDbConnector(Nombre, DbTypes.SQLServer, VALRITO.Data.Db.GetConnectionString(DbTypes.SQLServer, Ajuste(Nombre & "_Server", Ajuste("Server", "")),
+                                                    Ajuste(Nombre & "_Database", Nombre), Ajuste(Nombre & "_User", Ajuste("User", "")), Ajuste(Nombre & "_Password", Ajuste("Password", ""))))
+    End Function
+
     Public ReadOnly Property CompanyCode As String
         Get
             Return Ajuste("Company", "")

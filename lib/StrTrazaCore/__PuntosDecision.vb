@@ -71,10 +71,7 @@ Partial Public Class __Core
 
                     ''' <summary>Tells the warehouse that the container (box tower) leaves it: an exit in its table of exits.</summary>
                     Public Function ERP_SalidaContenedorAlmacen(IdTorre As String) As Boolean
-                        If _db Is Nothing Then
-                            _db = VALRITO.Tools.__Tools.GetDbConnector("SGA", DbTypes.SQLServer, VALRITO.Data.Db.GetConnectionString(DbTypes.SQLServer, _core.Ajuste("SGA_Server", _core.Ajuste("Server", "")),
-                                      _core.Ajuste("SGA_Database", "SGA"), _core.Ajuste("SGA_User", _core.Ajuste("User", "")), _core.Ajuste("SGA_Password", _core.Ajuste("Password", ""))))
-                        End If
+                        If _db Is Nothing Then _db = _core.ConectorAjuste("SGA")
                         Return _db.ExecuteWithParameters("INSERT INTO SalidasContenedores (Contenedor, Fecha, Puesto) VALUES (@p0, @p1, @p2)", IdTorre, Date.Now, _core.WorkStationCode) > 0
                     End Function
                 End Class

@@ -14,9 +14,7 @@ Partial Public Class __Core
         Public ReadOnly Property db As SW.__DB
             Get
                 If _db Is Nothing Then
-                    Dim cs = VALRITO.Data.Db.GetConnectionString(DbTypes.SQLServer, _core.Ajuste("SGI_Server", _core.Ajuste("Server", "")), _core.Ajuste("SGI_Database", "SGI"),
-                                                                 _core.Ajuste("SGI_User", _core.Ajuste("User", "")), _core.Ajuste("SGI_Password", _core.Ajuste("Password", "")))
-                    _db = New SW.__DB(VALRITO.Tools.__Tools.GetDbConnector("SGI", DbTypes.SQLServer, cs), SL.__DB.TiposConexion.Oracle)
+                    _db = New SW.__DB(_core.ConectorAjuste("SGI"), SL.__DB.TiposConexion.Oracle)
                 End If
                 Return _db
             End Get
