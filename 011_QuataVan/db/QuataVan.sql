@@ -915,6 +915,15 @@ INSERT INTO P_Plantillas (Plantilla, Nombre) VALUES ('Corte', 'Corte y envasado 
 INSERT INTO P_PlantillaFases (Plantilla, Fase, Nombre, Orden) VALUES ('Corte', '1', 'Corte y envasado', 1)
 INSERT INTO P_PlantillaMp (Plantilla, Fase, Linea, ArtGen, Nombre, Unidades, Peso_kg, Orden) VALUES ('Corte', '1', 1, 'LOMO', 'Lomo de cerdo', 1, 6, 1)
 INSERT INTO P_PlantillaPt (Plantilla, Fase, Linea, ArtGen, Nombre, Unidades, Peso_kg, Orden) VALUES ('Corte', '1', 1, 'LOMO', 'Lomo fileteado', 1, 0.5, 1)
+-- Templates of the cutting (Despiece: half carcasses into loins) and trabucado orders.
+INSERT INTO P_Plantillas (Plantilla, Nombre) VALUES ('Despiece', 'Despiece de media canal')
+INSERT INTO P_PlantillaFases (Plantilla, Fase, Nombre, Orden) VALUES ('Despiece', '1', 'Despiece', 1)
+INSERT INTO P_PlantillaMp (Plantilla, Fase, Linea, ArtGen, Nombre, Unidades, Peso_kg, Orden) VALUES ('Despiece', '1', 1, 'CANAL', 'Media canal de cerdo', 1, 42.5, 1)
+INSERT INTO P_PlantillaPt (Plantilla, Fase, Linea, ArtGen, Nombre, Unidades, Peso_kg, Orden, ArtGenMP) VALUES ('Despiece', '1', 1, 'LOMO', 'Lomo de cerdo', 1, 6, 1, 'CANAL')
+INSERT INTO P_Plantillas (Plantilla, Nombre) VALUES ('Trabucado', 'Trabucado de lomo')
+INSERT INTO P_PlantillaFases (Plantilla, Fase, Nombre, Orden) VALUES ('Trabucado', '1', 'Trabucado', 1)
+INSERT INTO P_PlantillaMp (Plantilla, Fase, Linea, ArtGen, Nombre, Unidades, Peso_kg, Orden) VALUES ('Trabucado', '1', 1, 'LOMO', 'Lomo de cerdo', 1, 6, 1)
+INSERT INTO P_PlantillaPt (Plantilla, Fase, Linea, ArtGen, Nombre, Unidades, Peso_kg, Orden, ArtGenMP) VALUES ('Trabucado', '1', 1, 'LOMO', 'Lomo adobado', 1, 6, 1, 'LOMO')
 
 INSERT INTO P_OrdenProd (OrdenProd, Nombre, Plantilla, TipoOrden, Fecha, ZonaProd, TurnoProd, Proceso, Estado)
     VALUES ('OPC-0000001', 'Corte de hoy', 'Corte', 'Corte', CAST(GETDATE() AS DATE), 'SALA1', 'M', 'CYE', 'OT_Generadas')

@@ -60,7 +60,9 @@ Public Class EncajadoTests
         Dim palet = Texto(f, "LPaletStr")
         Dim e = QV.Core.Db.GetDataTableWithParameters("SELECT NUM_BULTOS, CONT_ET, Lote2, COD_UBICACION, OtOrigen, USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET=@p0", palet).Rows.Cast(Of DataRow)().Single()
         Assert.Equal({"10", "80", "L21001", "PT01", "OT-0000001", ""}, e.ItemArray.Select(Function(x) x.ToString()).ToArray())
-        Assert.Contains(_l.EtiquetasImpresas(), Function(t) t.Contains(palet) AndAlso t.Contains("Lote: L21001") AndAlso t.Contains("Cajas: 10"))
+        Dim etiqueta As Func(Of String, Boolean) = Function(t) t.Contains(palet) AndAlso t.Contains("Lote: L21001") AndAlso t.Contains("Cajas: 10")
+        Hasta(Function() _l.EtiquetasImpresas().Any(etiqueta))
+        Assert.True(_l.EtiquetasImpresas().Any(etiqueta))
     End Sub
 
     <Fact>

@@ -17,10 +17,24 @@ Public Class JobTests
                 Dim f = Principal
                 Assert.True(f.IsMdiContainer)
                 Assert.Contains(f.MdiChildren, Function(c) TypeOf c Is FProcesoCYE AndAlso c.Text = "Proceso CYE")
-                Assert.Equal("Empresa: CYE", Obtener(Of BarStaticItem)(f, "BSI_Empresa").Caption)
+                Assert.Equal("Empresa: ECM", Obtener(Of BarStaticItem)(f, "BSI_Empresa").Caption)
                 Assert.Equal("Puesto: PUESTO1", Obtener(Of BarStaticItem)(f, "BSI_Puesto").Caption)
                 Assert.Equal("Usuario: " & Environment.UserName, Obtener(Of BarStaticItem)(f, "BSI_Usuario").Caption)
                 Assert.Equal(BarItemVisibility.Never, Obtener(Of BarItem)(f, "BBI_NuevaOrdenDespiece").Visibility)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ModoDeInicioDesconocidoLoDiceYTermina()
+        Run(Sub()
+                Dim aviso = ""
+                Responder(Of Form)(Sub(f)
+                                       aviso = Obtener(Of String)(f, "msgbox_text")
+                                       f.Close()
+                                   End Sub, Function(f) f.GetType().Name = "MessageBoxForm")
+                ModSubs.Main({"Nada"})
+                Assert.StartsWith("Modo de inicio desconocido: Nada", aviso)
+                Assert.Single(Application.OpenForms.OfType(Of FormProduccion)())
             End Sub)
     End Sub
 

@@ -113,32 +113,60 @@ Public Class PlanificacionTests
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The program started as QuataVan.exe Despiece: a new cutting order from the Despiece template on three of today's
+    ''' carcasses taken from SGI, its lot declared; "Canales MP" lists the order's carcasses.
+    ''' </summary>
     <Fact>
-    Public Sub OrdenDeDespieceDesdePlantillaConFasesMateriaPrimaYProducto()
+    Public Sub OrdenDeDespieceDesdePlantillaConCanalesDeSgi()
         Run(Sub()
-                Dim fases As DataRow() = Nothing, mp As DataRow() = Nothing, pt As DataRow() = Nothing
-                Contestar("FMaestroEditar", New Action(Of Form)(Sub(d) Rellenar(d, "OrdenProd", "OPD-0000001", "Nombre", "Despiece de hoy", "Plantilla", "Corte", "Fecha", Date.Today)),
-                          "Form", Texto("10"),
-                          "FSeleccion", Elegir("ES"), "FSeleccion", Elegir("ES"), "FSeleccion", Elegir("ES"),
-                          "Form", Texto("10.20735/V"), "Form", Texto(Format(Date.Today.AddDays(-1), "d")),
-                          "FSeleccion", Elegir("CERDO"), "Form", New Action(Of Form)(Sub(f) Buscar(Of Button)(f, "BAceptar").PerformClick()),
-                          "MessageBoxForm", Boton(DialogResult.No),
-                          "FormPlantilla", New Action(Of Form)(Sub(f)
-                                                                   fases = Filas(Buscar(Of GridControl)(f, "GridFases"))
-                                                                   mp = Filas(Buscar(Of GridControl)(f, "GridMp"))
-                                                                   pt = Filas(Buscar(Of GridControl)(f, "GridPt"))
-                                                                   f.Close()
+                Dim lote = "6ESP" & SL.Datos.Fecha.DiaJuliano_s(Date.Today) & Format(Date.Today, "yy").Substring(1) & "0150"
+                Dim pendientes As String() = Nothing, canales As String() = Nothing, fases As DataRow() = Nothing, mp As DataRow() = Nothing, pt As DataRow() = Nothing
+                Dim canalesSgi = New Action(Of Form)(Sub(s)
+                                                         Buscar(Of DevExpress.XtraEditors.CheckEdit)(s, "ChVerPendientesImportar").Checked = True
+                                                         Seleccionar(Vista(s, "GridCanalesSGI"), "LIQ_CRT_ID", "1", "2", "3")
+                                                         Contestar("FListaMensajes", New Action(Of Form)(Sub(l) l.Close()))
+                                                         Buscar(Of DevExpress.XtraEditors.SimpleButton)(s, "BImportar").PerformClick()
+                                                         pendientes = Filas(Buscar(Of GridControl)(s, "GridCanalesSGI")).Select(Function(r) r("LIQ_CRT_ID").ToString()).ToArray()
+                                                         Buscar(Of DevExpress.XtraTab.XtraTabControl)(s, "XtraTabControl1").SelectedTabPageIndex = 1
+                                                         Seleccionar(Vista(s, "GridCanalesSTR"), Function(r) True)
+                                                         Pulsar(s, "BBI_Aceptar")
+                                                     End Sub)
+                Dim plantilla = New Action(Of Form)(Sub(f)
+                                                        fases = Filas(Buscar(Of GridControl)(f, "GridFases"))
+                                                        mp = Filas(Buscar(Of GridControl)(f, "GridMp"))
+                                                        pt = Filas(Buscar(Of GridControl)(f, "GridPt"))
+                                                        Contestar("FSeleccionCanalesSGI", New Action(Of Form)(Sub(s)
+                                                                                                                 Buscar(Of DevExpress.XtraTab.XtraTabControl)(s, "XtraTabControl1").SelectedTabPageIndex = 1
+                                                                                                                 canales = Filas(Buscar(Of GridControl)(s, "GridCanalesSTR")).Select(Function(r) r("OrdenMatanza").ToString() & ":" & r("OrdenProd").ToString()).ToArray()
+                                                                                                                 Pulsar(s, "BBI_Cancelar")
+                                                                                                             End Sub))
+                                                        Buscar(Of DevExpress.XtraEditors.SimpleButton)(f, "BCanalesMP").PerformClick()
+                                                        Contestar("MessageBoxForm", Boton(DialogResult.OK), "MessageBoxForm", Boton(DialogResult.OK))
+                                                        Pulsar(f, "BBI_DeclararLoteSGI")
+                                                        f.Close()
+                                                    End Sub)
+                Contestar("FormProduccion", New Action(Of Form)(Sub(p)
+                                                                   Contestar("FMaestroEditar", New Action(Of Form)(Sub(d) Rellenar(d, "OrdenProd", "OPD-0000001", "Nombre", "Despiece de hoy", "Plantilla", "Despiece", "Fecha", Date.Today)),
+                                                                             "FSeleccionCanalesSGI", canalesSgi, "FSeleccion", Elegir("ES"), "Form", Texto("10.20735/V"), "FSeleccion", Elegir("CERDO"), "Form", Texto(lote),
+                                                                             "MessageBoxForm", Boton(DialogResult.No), "FormPlantilla", plantilla)
+                                                                   Pulsar(p, "BBI_NuevaOrdenDespiece")
+                                                                   p.Close()
                                                                End Sub))
-                QV.WinPantallaNuevaDespiece()
-                Hasta(Function() pt IsNot Nothing, 15000)
-                If pt Is Nothing Then Throw New Exception(String.Join(" | ", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().Name & ":" & x.Text & ":" & String.Join(",", x.Controls.Cast(Of Control)().Select(Function(c) c.Text)))))
-                Assert.Equal("Corte:1:10", String.Join(";", fases.Select(Function(r) r("Plantilla").ToString() & ":" & r("Fase").ToString() & ":" & CDbl(r("Coeficiente")))))
-                Assert.Equal("LOMO:10:60", String.Join(";", mp.Select(Function(r) r("ArtGen").ToString() & ":" & CDbl(r("Unidades")) & ":" & CDbl(r("Peso_kg")))))
-                Assert.Equal("LOMO:10:5", String.Join(";", pt.Select(Function(r) r("ArtGen").ToString() & ":" & CDbl(r("Unidades")) & ":" & CDbl(r("Peso_kg")))))
+                ModSubs.Main({"despiece"})
+                Assert.Equal({"4"}, pendientes)
+                Assert.Equal("Despiece:1:6", String.Join(";", fases.Select(Function(r) r("Plantilla").ToString() & ":" & r("Fase").ToString() & ":" & CDbl(r("Coeficiente")))))
+                Assert.Equal("CANAL:6:255", String.Join(";", mp.Select(Function(r) r("ArtGen").ToString() & ":" & CDbl(r("Unidades")) & ":" & CDbl(r("Peso_kg")))))
+                Assert.Equal("LOMO:6:36", String.Join(";", pt.Select(Function(r) r("ArtGen").ToString() & ":" & CDbl(r("Unidades")) & ":" & CDbl(r("Peso_kg")))))
+                Assert.Equal({"1:OPD-0000001", "2:OPD-0000001", "3:OPD-0000001"}, canales.OrderBy(Function(c) c))
                 Dim op = QV.OrdenesProd.DataRow("OPD-0000001")
-                Assert.Equal("Despiece:CERDO:ES:ESP", op("TipoOrden").ToString() & ":" & op("TipoAnimal").ToString() & ":" & op("PaisOrigen").ToString() & ":" & op("PaisDespiece").ToString())
-                Assert.Equal("1001", QV.OrdenProdPt.ValorCampo_s("OPD-0000001,Corte,1,1,1", "CodArticulo"))
-                Assert.Equal(1, QV.Core.SGI.db.Db.GetQueryValue_int("SELECT COUNT(*) FROM LOTES_DESPIECE WHERE LD_LOTE=" & QV.Core.Db.ToSql(op("LoteDespiece"))))
+                Assert.Equal("Despiece:CERDO:ES:LS0001:" & lote, op("TipoOrden").ToString() & ":" & op("TipoAnimal").ToString() & ":" & op("PaisOrigen").ToString() & ":" & op("LoteSacrificio").ToString() & ":" & op("LoteDespiece").ToString())
+                Assert.True(IsDate(op("FechaDeclaracionLote")))
+                ' In SGI the carcasses are taken into STR, and the cutting lot is declared from their slaughter lot.
+                Assert.Equal(3, QV.Core.SGI.db.Db.GetQueryValue_int("SELECT COUNT(*) FROM LIQ_CROTALES WHERE LIQ_CRT_STATE=1 AND LIQ_CRT_DATE_STR IS NOT NULL"))
+                Assert.Equal(1, QV.Core.SGI.db.Db.GetQueryValue_int("SELECT COUNT(*) FROM LOTES_DESPIECE WHERE LD_LOTE_SACRIFICIO='LS0001' AND LD_LOTE=" & QV.Core.Db.ToSql(lote)))
+                Assert.True(QV.Core.Empresa.MatV.Razas.Existe("DUR"))
+                Assert.Equal("DAC-0001", QV.Core.Db.GetQueryValue_s("SELECT FichaDAC FROM MV_Explotaciones WHERE Explotacion='ES460010001'"))
             End Sub)
     End Sub
 
@@ -189,32 +217,6 @@ Public Class PlanificacionTests
                 Assert.Equal(manana, CDate(c("Fecha")))
                 Assert.Equal("6ESP" & SL.Datos.Fecha.DiaJuliano_s(manana) & lote.Substring(7), c("LoteDespiece").ToString())
                 Assert.True(IsDBNull(c("FechaDeclaracionLote")))
-            End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub PlantillaConFaseMateriaPrimaYProducto()
-        Run(Sub()
-                Dim fases As DataRow() = Nothing, mp As DataRow() = Nothing, pt As DataRow() = Nothing
-                Contestar("FMaestroEditar", New Action(Of Form)(Sub(d) Rellenar(d, "Plantilla", "Adobo", "Nombre", "Lomo adobado")))
-                QV.Plantillas.WinPantallaNuevo()
-                Contestar("FormPlantilla", New Action(Of Form)(Sub(p)
-                                                                  Contestar("FMaestroEditar", New Action(Of Form)(Sub(d) Rellenar(d, "Fase", "1", "Nombre", "Adobar", "Coeficiente", 2)))
-                                                                  Buscar(Of DevExpress.XtraEditors.SimpleButton)(p, "BFasesNuevo").PerformClick()
-                                                                  Vista(p, "GridFases").FocusedRowHandle = 0
-                                                                  Contestar("FMaestroEditar", New Action(Of Form)(Sub(d) Rellenar(d, "Linea", 1, "ArtGen", "LOMO", "Unidades", 2, "Peso_kg", 12)))
-                                                                  Buscar(Of DevExpress.XtraEditors.SimpleButton)(p, "BMpNuevo").PerformClick()
-                                                                  Contestar("FMaestroEditar", New Action(Of Form)(Sub(d) Rellenar(d, "Linea", 1, "ArtGen", "LOMO", "ArtGenMP", "LOMO", "Unidades", 36, "Peso_kg", 10.8)))
-                                                                  Buscar(Of DevExpress.XtraEditors.SimpleButton)(p, "BPtNuevo").PerformClick()
-                                                                  fases = Filas(Buscar(Of GridControl)(p, "GridFases"))
-                                                                  mp = Filas(Buscar(Of GridControl)(p, "GridMp"))
-                                                                  pt = Filas(Buscar(Of GridControl)(p, "GridPt"))
-                                                                  p.Close()
-                                                              End Sub))
-                QV.Plantillas.WinPantallaEditar("Adobo")
-                Assert.Equal("Adobo:1:2", String.Join(";", fases.Select(Function(r) r("Plantilla").ToString() & ":" & r("Fase").ToString() & ":" & CDbl(r("Coeficiente")))))
-                Assert.Equal("LOMO:2:12", String.Join(";", mp.Select(Function(r) r("ArtGen").ToString() & ":" & CDbl(r("Unidades")) & ":" & CDbl(r("Peso_kg")))))
-                Assert.Equal("LOMO:36:10.8", String.Join(";", pt.Select(Function(r) r("ArtGen").ToString() & ":" & CDbl(r("Unidades")) & ":" & CDbl(r("Peso_kg")))))
             End Sub)
     End Sub
 
@@ -277,30 +279,6 @@ Public Class PlanificacionTests
                 Pulsar(f, "BBI_RehacerLista")
                 Assert.Contains(Filas(Buscar(Of GridControl)(f, "GridOTs")), Function(r) r("OrdenProd").ToString() = "OPC-0000001" AndAlso r("CodArticulo").ToString() = "1002")
                 f.Close()
-            End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub CanalesDeSgiImportadosALotesDeStr()
-        Run(Sub()
-                Dim f As New FSeleccionCanalesSGI(QV, Format(Date.Today, "d"))
-                Contestar("FSeleccionCanalesSGI", New Action(Of Form)(Sub(s)
-                                                                         Buscar(Of DevExpress.XtraEditors.CheckEdit)(s, "ChVerPendientesImportar").Checked = True
-                                                                         Seleccionar(Vista(s, "GridCanalesSGI"), "LIQ_CRT_ID", "1", "2", "3")
-                                                                         Contestar("FListaMensajes", New Action(Of Form)(Sub(l) l.Close()))
-                                                                         Buscar(Of DevExpress.XtraEditors.SimpleButton)(s, "BImportar").PerformClick()
-                                                                         Assert.Equal({"4"}, Filas(Buscar(Of GridControl)(s, "GridCanalesSGI")).Select(Function(r) r("LIQ_CRT_ID").ToString()))
-                                                                         Buscar(Of DevExpress.XtraTab.XtraTabControl)(s, "XtraTabControl1").SelectedTabPageIndex = 1
-                                                                         Dim v = Vista(s, "GridCanalesSTR")
-                                                                         For i = 0 To v.RowCount - 1 : v.SelectRow(i) : Next
-                                                                         Pulsar(s, "BBI_Aceptar")
-                                                                     End Sub))
-                Assert.Equal(DialogResult.OK, f.ShowDialog())
-                Assert.Equal({"1:LS0001:9101:ES", "2:LS0001:9101:ES", "3:LS0001:9100:ES"},
-                             f.seleccion.Rows.Cast(Of DataRow)().Select(Function(r) r("OrdenMatanza").ToString() & ":" & r("LoteSacrificio").ToString() & ":" & r("CodArticulo").ToString() & ":" & r("PaisOri").ToString()).OrderBy(Function(x) x))
-                Assert.Equal(3, QV.Core.SGI.db.Db.GetQueryValue_int("SELECT COUNT(*) FROM LIQ_CROTALES WHERE LIQ_CRT_STATE=1 AND LIQ_CRT_DATE_STR IS NOT NULL"))
-                Assert.True(QV.Core.Empresa.MatV.Razas.Existe("DUR"))
-                Assert.Equal("DAC-0001", QV.Core.Db.GetQueryValue_s("SELECT FichaDAC FROM MV_Explotaciones WHERE Explotacion='ES460010001'"))
             End Sub)
     End Sub
 

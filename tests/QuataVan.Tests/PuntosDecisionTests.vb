@@ -1,7 +1,7 @@
 Imports AppPLCsToSTR
 
 ''' <summary>
-''' The conveyor's decision points (XF_PuntosDecision, as __QuataVan.IniciarPuntosDeDecision opens it) on the PLC stand-in:
+''' The conveyor's decision points (XF_PuntosDecision, as QuataVan.exe PuntosDecision opens it) on the PLC stand-in:
 ''' a box of the seeded tower bound for the automatic warehouse at a point, then at the warehouse's exit.
 ''' </summary>
 <Collection("Línea de encajado")>
@@ -32,7 +32,7 @@ Public Class PuntosDecisionTests
 
     <Fact>
     Public Sub CajaEnUnPuntoVaASuDestinoYEnLaSalidaSaleDelAlmacen()
-        LineaEncajado.Lanzar(Sub() QV.IniciarPuntosDeDecision())
+        LineaEncajado.Lanzar(Sub() ModSubs.Main({"PuntosDecision"}))
         LineaEncajado.Esperar(Function() LineaEncajado.Ventana(Of XF_PuntosDecision)() IsNot Nothing AndAlso LineaEncajado.Ventana(Of XF_PuntosDecision)().Enabled)
         Dim f = Run(Function() LineaEncajado.Ventana(Of XF_PuntosDecision)())
         ' Point 1 sends what goes to the warehouse (MECALUX) to the PLC's destination 3; the tower is now at point 1.

@@ -63,7 +63,7 @@ Public Module Ui
             End Using
         End Using
         File.WriteAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StrTraza.yml"),
-            {"Server: " & Direccion, "Database: QuataVan" & BaseDatos, "User: sa", "Password: sa", "Company: CYE", "CompanyBranch: 01",
+            {"Server: " & Direccion, "Database: QuataVan" & BaseDatos, "User: sa", "Password: sa", "Company: ECM", "CompanyBranch: 01",
              "WorkStation: PUESTO1", "AppProfile: PRODUCCION", "Proceso: CYE", "LineaProduccion: C21", "LineasProduccionPosibles: C21;C22", "SGI_Server: " & Direccion, "SGI_Database: SGI" & BaseDatos, "SGA_Server: " & Direccion, "SGA_Database: SGA" & BaseDatos,
              "ZonaProd: SALA1", "Bascula: 127.0.0.1:" & PuertoBascula & ";127.0.0.1:" & PuertoSinBascula,
              $"PlcPaletizador1: 127.0.0.1:{PuertoPlc},0,2,{LineaEncajado.DB_ROBOT}", $"PlcCajasS7: 127.0.0.1:{PuertoPlc},0,2,{LineaEncajado.DB_CAJAS}",
@@ -93,7 +93,7 @@ Public Module Ui
     Public ReadOnly Property Principal As FormProduccion
         Get
             If _main Is Nothing Then
-                _invoker.BeginInvoke(New Action(AddressOf ModSubs.Main))
+                _invoker.BeginInvoke(New Action(Sub() ModSubs.Main({})))
                 Dim limite = Date.Now.AddSeconds(30)
                 While _main Is Nothing AndAlso Date.Now < limite
                     Thread.Sleep(100)
