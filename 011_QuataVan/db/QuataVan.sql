@@ -1060,7 +1060,7 @@ INSERT INTO Contadores (Tipo, Clave, Numero) VALUES ('SSCC', '843602', 5)
 INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('CmdEtiPalet', 'stubs/StrTrazabilidad/StrTrazabilidad.sh')
 
 -- Wrapping line and decision points: when a pallet was wrapped, line 21's PLC and scale among its machines (pinged by
--- address), the seeded pallet of the order counted in the production report, a full pallet packed today on line 21
+-- address), the seeded pallet of the order counted in the production report, a full pallet (two elements) packed today on line 21
 -- waiting to be wrapped and its wrapping label (Datamax), the conveyor's decision points with the PLC's destinations
 -- by final destination, and a tower of two boxes bound for the automatic warehouse.
 ALTER TABLE ELEM_RECEPCION ADD FechaEnfardado DATETIME
@@ -1072,7 +1072,11 @@ INSERT INTO P_Maquinas (Maquina, Nombre, TipoMaquina, LineaProduccion, IP, Orden
 UPDATE ELEM_RECEPCION SET ParteOrigen='OPC-0000001', ParteDestino='OT-0000001', CONT_ET=240 WHERE ID='0000000000001'
 INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, CONT_ET, NumCajas, NumUnidades, NumPalets, Lote2, LoteOrigen, FECHA_PROD, FechaEnvasado,
                             DESTINO, LineaProduccion, COD_PEDIDO_VENTA, LIN_PEDIDO, COD_CLIENTE, COD_UBICACION, TipoRegistro, ESTADO)
-    VALUES ('0000000000009', 'C21900001021', '1001', 285.5, 45.5, 60, 480, 60, 480, 1, 'L21001', 'L21001', GETDATE(), CAST(GETDATE() AS DATE),
+    VALUES ('0000000000009', '82190001021', '1001', 190, 30, 40, 320, 40, 320, 1, 'L21001', 'L21001', GETDATE(), CAST(GETDATE() AS DATE),
+            'Almacen', 'C21', 'PV-0001', 1, '00909', 'PT01', 'ProductoTerminado', 'Correcto')
+INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, CONT_ET, NumCajas, NumUnidades, NumPalets, Lote2, LoteOrigen, FECHA_PROD, FechaEnvasado,
+                            DESTINO, LineaProduccion, COD_PEDIDO_VENTA, LIN_PEDIDO, COD_CLIENTE, COD_UBICACION, TipoRegistro, ESTADO)
+    VALUES ('0000000000010', '82190001021', '1001', 95.5, 15.5, 20, 160, 20, 160, 0, 'L21001', 'L21001', GETDATE(), CAST(GETDATE() AS DATE),
             'Almacen', 'C21', 'PV-0001', 1, '00909', 'PT01', 'ProductoTerminado', 'Correcto')
 INSERT INTO P_Etiquetas (Etiqueta, Nombre, Plantilla) VALUES ('DATAMAX', 'Palet enfardado (Datamax)',
     CHAR(2) + 'L' + CHAR(13) + 'D11' + CHAR(13) + '1911A1800300020{NombreArticulo}' + CHAR(13) + '1911A1200700020Art: {COD_ARTICULO}  Lote: {Lote2}  Cajas: {NumCajas}' + CHAR(13) +
@@ -1088,3 +1092,10 @@ INSERT INTO P_InventarioCajas (IdCaja, TipoCaja, IdTorre, PosTorre, CajasTorre, 
     VALUES ('CJ000101', 'CJ40', 'T0001', 1, 2, '0000000000001', GETDATE(), 1, 'MECALUX')
 INSERT INTO P_InventarioCajas (IdCaja, TipoCaja, IdTorre, PosTorre, CajasTorre, IdElemento, FechaAsignacion, Usos, DestinoFinal)
     VALUES ('CJ000102', 'CJ40', 'T0001', 2, 2, '0000000000001', GETDATE(), 1, 'MECALUX')
+
+-- A hand line of the wrapping line's "Crear nuevo palet" (lines 05, 06, 11-18) with its label printer, line 21's second
+-- printer (the manual label at the end of the wrapping line) and the copies of that label.
+INSERT INTO P_LineasProduccion (LineaProduccion, Nombre, ZonaProd, Orden, LineaRobotPaletizado) VALUES ('C12', 'Línea 12 (manual)', 'SALA1', 3, 0)
+INSERT INTO P_Maquinas (Maquina, Nombre, TipoMaquina, LineaProduccion, IP, Orden, Marca, Modelo) VALUES ('ET12', 'Etiquetadora línea 12', 'Etiquetadora', 'C12', '127.0.0.1', 1, 'Zebra', 'ZT230')
+INSERT INTO P_Maquinas (Maquina, Nombre, TipoMaquina, LineaProduccion, IP, Orden, Marca, Modelo) VALUES ('ET21B', 'Etiquetadora final de línea 21', 'Etiquetadora', 'C21', '127.0.0.1', 4, 'Zebra', 'ZT230')
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('EtiEnfardado2_Copias', '2')

@@ -80,9 +80,10 @@ Namespace DataForms
                         Fila = _maestro.Table.GetRow(_maestro.DataRow(_maestro.CamposClave.Select(Function(c) If(dr.ContainsKey(c), dr(c), Fila.GetDataRow(c))).ToArray()))
                     End If
                 ElseIf Fila Is Nothing Then
-                    Fila = _maestro.Table.InsertNewRow(campos.ToArray(), valores.ToArray(), True, True, False)
+                    ' A master by id: written through the master too (which signs the row), read back by its id.
+                    Fila = _maestro.Table.GetRow(CType(_maestro.Nuevo(campos.ToArray(), valores.ToArray()), DataRow))
                 Else
-                    _maestro.Table.UpdateRow(Fila.Id, campos.ToArray(), valores.ToArray())
+                    _maestro.Actualizar(Fila.Id, campos.ToArray(), valores.ToArray())
                     Fila.Invalidate()
                 End If
                 DialogResult = DialogResult.OK

@@ -10,6 +10,14 @@ Public Class FrmFormularioTab
         WindowState = FormWindowState.Maximized
     End Sub
 
+    ''' <summary>The window closes with the last of the forms it holds.</summary>
+    Protected Overrides Sub OnShown(e As EventArgs)
+        MyBase.OnShown(e)
+        For Each f In MdiChildren
+            AddHandler f.FormClosed, Sub(cerrada, ev) If MdiChildren.All(Function(c) c Is cerrada OrElse c.IsDisposed) Then Close()
+        Next
+    End Sub
+
 End Class
 
 ''' <summary>

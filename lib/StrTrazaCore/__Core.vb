@@ -99,10 +99,10 @@ Partial Public Class __Core
         End Get
     End Property
 
-    ''' <summary>The factory database.</summary>
-    Public ReadOnly Property Db As IDb
+    ''' <summary>The factory database (its GetValue_* convert the value given, also a text).</summary>
+    Public ReadOnly Property Db As Db
         Get
-            Return AppDb
+            Return CType(AppDb, Db)
         End Get
     End Property
 

@@ -100,7 +100,16 @@ Partial Public Class __Core
 
             ''' <summary>Prints the label Plantilla of the element on the workstation's printer number Impresora (0: the first); Info tells how it went.</summary>
             Public Function EnviarEtiqueta(s As String, Id As String, Plantilla As String, Info As Control, Optional Palet As String = "", Optional Impresora As Integer = 0) As Boolean
-                Return _core.Utilidades.Etiquetado.Imprimir(Plantilla, DatosEtiqueta(Id), Impresora, Info)
+                Dim datos = DatosEtiqueta(Id)
+                If Palet <> "" AndAlso datos IsNot Nothing Then
+                    ' A pallet's label carries the totals of all its elements.
+                    Dim total = Db.GetDataTableWithParameters("SELECT SUM(NumCajas) NumCajas, SUM(NumUnidades) NumUnidades, SUM(NUM_BULTOS) NUM_BULTOS, SUM(CONT_ET) CONT_ET," &
+                                                              " SUM(PESO_BRUTO) PESO_BRUTO, SUM(TARA) TARA, SUM(PESO_BRUTO-TARA) PesoNeto FROM " & Tabla & " WHERE COD_PALET=@p0", Palet).Rows(0)
+                    For Each c As DataColumn In total.Table.Columns
+                        If Not IsDBNull(total(c)) Then datos(c.ColumnName) = total(c)
+                    Next
+                End If
+                Return _core.Utilidades.Etiquetado.Imprimir(Plantilla, datos, Impresora, Info)
             End Function
 
             ''' <summary>Prints the element's label of that kind (the label named as the kind) on the printer Impresora (its code).</summary>

@@ -61,7 +61,11 @@ Partial Public Class __Core
             Public Function NuevoPaletCYE(LineaProduccion As String, Fecha As Date, Exp As DefExpedicion, Art As DefArticulo, Cajas As Integer, Unidades As Integer,
                                           OrdenProd As String, OrdenTrabajo As String, Lotes As String(), CajasLote As Integer(), Ubicacion As String, Manual As Boolean,
                                           NumEnfardado As String, ByRef SSCC As String, b As Boolean, n As Integer) As String()
-                If SSCC = "" Then SSCC = LineaProduccion & Format(_core.Empresa.Contadores.DimeNumero("PaletCYE", LineaProduccion), "000000") & NumEnfardado
+                If SSCC = "" Then
+                    ' 8, the line's two digits, its five-digit "CE" counter and the recipe: C21's 42nd pallet of recipe 021 is 82100042021.
+                    Dim linea = Format(CInt("0" & New String(LineaProduccion.Where(AddressOf Char.IsDigit).ToArray())), "00")
+                    SSCC = "8" & linea & Format(_core.Empresa.Contadores.DimeNumero("CE", linea), "00000") & NumEnfardado
+                End If
                 Dim pt = LineaPT(OrdenProd, OrdenTrabajo, Art.codArticulo, Exp.codPedido)
                 Dim ids As New List(Of String), resto = Unidades
                 For i = 0 To Lotes.Length - 1
@@ -236,7 +240,7 @@ Partial Public Class __Core
                     Public Function ImprimirEncolado(IdEncolado As Integer, Optional SoloLeidos As Boolean = False) As Boolean
                         Dim r = Db.GetDataTableWithParameters("SELECT E.*, A.NOMBRE Articulo, A.COD_EAN, A.Dias_Caducidad_Fresco, M.ArchivoDatos FROM P_LotesEncolados E" &
                             " LEFT JOIN ARTICULOS A ON A.COD_ARTICULO=E.CodArticulo LEFT JOIN P_Maquinas M ON M.LineaProduccion=E.LineaProdFinal AND M.TipoMaquina='Etiquetadora'" &
-                            " AND M.FechaAnulacion IS NULL WHERE E.IdEncolado=@p0", IdEncolado).Rows.Cast(Of DataRow)().FirstOrDefault()
+                            " AND M.FechaAnulacion IS NULL WHERE E.IdEncolado=@p0 ORDER BY M.Orden, M.Maquina", IdEncolado).Rows.Cast(Of DataRow)().FirstOrDefault()
                         If r Is Nothing Then Return False
                         Dim carpeta = DataRow_.GetValue_s(r("ArchivoDatos"))
                         If carpeta = "" Then Throw New Exception("La etiquetadora de la línea " & r("LineaProdFinal").ToString() & " no tiene carpeta (P_Maquinas.ArchivoDatos)")

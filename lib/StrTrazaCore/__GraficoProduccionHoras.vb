@@ -16,11 +16,11 @@ Partial Public Class __Core
                     End Get
                 End Property
 
-                ''' <summary>One column an hour, the boxes of the packed elements of the day's orders stacked by line (or delivery point), and the legend with their totals.</summary>
+                ''' <summary>One column an hour, the boxes packed (the line's production, not waste) for the day's orders stacked by line (or delivery point), and the legend with their totals.</summary>
                 Private Sub DibujarCajasPorHoras(g As Graphics, Ancho As Single, Alto As Single)
                     Dim grupo = If(_tipo = tiposGrafico._CajasPorHorasPorPlataformas, "COALESCE(P.NOMBRE_CENTRO,'')", "COALESCE(E.LineaProduccion,'')")
                     Dim sql = "SELECT " & grupo & " Grupo, DATEPART(HOUR, E.FECHA_PROD) Hora, SUM(E.NUM_BULTOS) Cajas FROM ELEM_RECEPCION E JOIN P_OrdenProd OP ON OP.OrdenProd=E.OpOrigen" &
-                              " LEFT JOIN TB_PEDIDOS P ON P.COD_PEDIDO=E.COD_PEDIDO_VENTA WHERE CAST(E.FECHA_PROD AS DATE)=" & _db.ToSql(fecha.Date)
+                              " LEFT JOIN TB_PEDIDOS P ON P.COD_PEDIDO=E.COD_PEDIDO_VENTA WHERE E.TipoRegistro='ProductoTerminado' AND CAST(E.FECHA_PROD AS DATE)=" & _db.ToSql(fecha.Date)
                     If _lineaForzada <> "" Then sql &= " AND E.LineaProduccion=" & _db.ToSql(_lineaForzada)
                     If filtroArticulo <> "" Then sql &= _db.GetSqlFilter("E", "COD_ARTICULO", filtroArticulo, Type_.BasicDataTypes.StringType)
                     Dim filas = _db.GetDataTable(sql & " GROUP BY " & grupo & ", DATEPART(HOUR, E.FECHA_PROD)").Rows.Cast(Of DataRow)().ToArray()

@@ -58,6 +58,8 @@ Public Class EncajadoTests
         ' F3: a pallet of 10 boxes and 80 units.
         Apretar(f, "BFinalizarPale", LineaEncajado.Escribir("10"), LineaEncajado.Escribir("80"))
         Dim palet = Texto(f, "LPaletStr")
+        ' 8, the line's two digits, its counter and the wrapping recipe: a code the wrapping line can type.
+        Assert.Matches("^821\d{5}021$", palet)
         Dim e = QV.Core.Db.GetDataTableWithParameters("SELECT NUM_BULTOS, CONT_ET, Lote2, COD_UBICACION, OtOrigen, USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET=@p0", palet).Rows.Cast(Of DataRow)().Single()
         Assert.Equal({"10", "80", "L21001", "PT01", "OT-0000001", ""}, e.ItemArray.Select(Function(x) x.ToString()).ToArray())
         Dim etiqueta As Func(Of String, Boolean) = Function(t) t.Contains(palet) AndAlso t.Contains("Lote: L21001") AndAlso t.Contains("Cajas: 10")
@@ -79,7 +81,7 @@ Public Class EncajadoTests
         Assert.Equal(palet, Texto(f, "LPaletStr"))
         Assert.Equal({1, 12, 1}, {_l.LeerInt(LineaEncajado.DB_ROBOT, 160), _l.LeerInt(LineaEncajado.DB_ROBOT, 182), _l.LeerInt(LineaEncajado.DB_ROBOT, 184)})
         Assert.Equal("1001L21001", _l.LeerTexto(LineaEncajado.DB_ROBOT, 186, 20) & _l.LeerTexto(LineaEncajado.DB_ROBOT, 206, 20))
-        Assert.Equal("ROBOT_1", QV.Core.Db.GetValue_s("SELECT USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET='" & palet & "'"))
+        Assert.Equal("ROBOT_1", QV.Core.Db.GetQueryValue_s("SELECT USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET='" & palet & "'"))
         ' The robot starts it, places its boxes and finishes it.
         _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, palet)
         _l.EscribirInt(LineaEncajado.DB_ROBOT, 24, 1)

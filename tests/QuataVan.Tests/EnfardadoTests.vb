@@ -9,7 +9,7 @@ Imports AppPLCsToSTR
 Public Class EnfardadoTests
     Implements IDisposable
 
-    Private Const Palet = "C21900001021"
+    Private Const Palet = "82190001021"
     Private ReadOnly _l As LineaEncajado
 
     Public Sub New(l As LineaEncajado)
@@ -46,7 +46,7 @@ Public Class EnfardadoTests
     End Function
 
     Private Shared Function PesoBruto() As Decimal
-        Return QV.Core.Db.GetValue_decimal(QV.Core.Db.GetQueryValueWithParameters("SELECT PESO_BRUTO FROM ELEM_RECEPCION WHERE ID='0000000000009'"))
+        Return QV.Core.Db.GetValue_decimal(QV.Core.Db.GetQueryValueWithParameters("SELECT SUM(PESO_BRUTO) FROM ELEM_RECEPCION WHERE COD_PALET=@p0", Palet))
     End Function
 
     <Fact>
@@ -64,8 +64,24 @@ Public Class EnfardadoTests
         Assert.Equal(Palet, _l.LeerTexto(LineaEncajado.DB_ENFARDADO, __Enfardado.ETIQUETADO2_OK + 2, 20))
         Dim etiquetas = _l.EtiquetasImpresas().Skip(n).ToArray()
         Assert.Equal(2, etiquetas.Length)
+        ' The pallet's label: the totals of its two elements.
         Dim texto = "Bruto: " & Run(Function() Format(Peso, "0.00")) & " kg"
-        Assert.All(etiquetas, Sub(t) Assert.True(t.Contains(Palet) AndAlso t.Contains(texto) AndAlso t.Contains("Lote: L21001"), t))
+        Assert.All(etiquetas, Sub(t) Assert.True(t.Contains(Palet) AndAlso t.Contains(texto) AndAlso t.Contains("Cajas: 60") AndAlso t.Contains("Lote: L21001"), t))
+    End Sub
+
+    <Fact>
+    Public Sub EtiquetaManualAlFinalDeLineaConSusCopias()
+        Dim f = Abrir()
+        Dim n = _l.EtiquetasImpresas().Length
+        ' The manual label forced: weighed, it goes to the line's second printer with the copies of EtiEnfardado2_Copias (2).
+        Run(Sub()
+                Obtener(Of CheckEdit)(f, "ChEtiManual").Checked = True
+                LineaEncajado.Contestar(LineaEncajado.Boton(DialogResult.OK))
+            End Sub)
+        Llega(__Enfardado.PESAJE, Palet, __Enfardado.PESADO)
+        LineaEncajado.Esperar(Function() _l.EtiquetasImpresas().Length >= n + 2)
+        Assert.Equal(2, _l.EtiquetasImpresas().Skip(n).Count(Function(t) t.StartsWith("^XA") AndAlso t.Contains(Palet) AndAlso t.Contains("Cajas: 60")))
+        Assert.Contains("Etiquetadora:2 OK", Registro(f))
     End Sub
 
     <Fact>
@@ -93,9 +109,8 @@ Public Class EnfardadoTests
         LineaEncajado.Esperar(Function() LineaEncajado.Ventana(Of FEnfardadoManual)() IsNot Nothing)
         Dim m = Run(Function() LineaEncajado.Ventana(Of FEnfardadoManual)())
         Run(Sub()
-                ' Line 12, recipe 1, label on side 1, a pallet of 30 boxes of the order PV-0001 made on line 21.
+                ' The hand line 12, recipe 1, label on side 1, a pallet of 30 boxes of the order PV-0001.
                 Obtener(Of CheckButton)(m, "Ch_L12").Checked = True
-                StrDX.ClXtraEditors.ComboBoxEdit.Situar(Obtener(Of ComboBoxEdit)(m, "CoLineaProduccion"), "C21")
                 StrDX.ClXtraEditors.ComboBoxEdit.Situar(Obtener(Of ComboBoxEdit)(m, "CoCentro"), "01")
                 StrDX.ClXtraEditors.ComboBoxEdit.Situar(Obtener(Of ComboBoxEdit)(m, "CoPedido"), "PV-0001")
                 StrDX.ClXtraEditors.ComboBoxEdit.Situar(Obtener(Of ComboBoxEdit)(m, "CoArticulo"), "1001")
@@ -109,7 +124,7 @@ Public Class EnfardadoTests
         Assert.Matches("^812\d{5}011$", codigo)
         Dim e = QV.Core.Db.GetDataTableWithParameters("SELECT COD_ARTICULO, LoteOrigen, COD_PEDIDO_VENTA, COD_CLIENTE, NumCajas, COD_UBICACION, LineaProduccion FROM ELEM_RECEPCION WHERE COD_PALET=@p0",
                                                       codigo).Rows.Cast(Of DataRow)().Single()
-        Assert.Equal({"1001", "L21001", "PV-0001", "00909", "30", "PT01", "C21"}, e.ItemArray.Select(Function(x) x.ToString()).ToArray())
+        Assert.Equal({"1001", "L21001", "PV-0001", "00909", "30", "PT01", "C12"}, e.ItemArray.Select(Function(x) x.ToString()).ToArray())
     End Sub
 
 End Class

@@ -35,22 +35,41 @@ Public Class ParteEInfoLineaTests
         Dim p = detalle.Single(Function(r) r("Pale").ToString() = "384360200000000018")
         Assert.Equal({"30", "240", "1001", "OT-0000001", "PV-0001"}, {"Cajas", "Unidades", "CodArticulo", "OT", "Cod_Pedido"}.Select(Function(c) p(c).ToString()).ToArray())
         ' The chart of boxes by hour, drawn: its legend.
-        Dim imagen = Run(Function()
-                             Obtener(Of DevExpress.XtraTab.XtraTabControl)(f, "XtraTabC").SelectedTabPageIndex = 2
-                             Obtener(Of SimpleButton)(f, "BRefrescarGrafico").PerformClick()
-                             Dim pict = Obtener(Of PictureBox)(f, "Pict1")
-                             Dim b As New Bitmap(Math.Max(200, pict.Width), Math.Max(200, pict.Height))
-                             pict.DrawToBitmap(b, New Rectangle(Point.Empty, b.Size))
-                             Return b
-                         End Function)
-        Assert.Equal(Color.SteelBlue.ToArgb(), imagen.GetPixel(5, 10).ToArgb())
+        Assert.Equal(Color.SteelBlue.ToArgb(), Grafico(f).GetPixel(5, 10).ToArgb())
+    End Sub
+
+    ''' <summary>The chart of boxes by hour of the report, drawn as large as its picture box.</summary>
+    Private Shared Function Grafico(f As FParteProduccion) As Bitmap
+        Return Run(Function()
+                       Obtener(Of DevExpress.XtraTab.XtraTabControl)(f, "XtraTabC").SelectedTabPageIndex = 2
+                       Obtener(Of SimpleButton)(f, "BRefrescarGrafico").PerformClick()
+                       Dim pict = Obtener(Of PictureBox)(f, "Pict1")
+                       Dim b As New Bitmap(pict.ClientSize.Width, pict.ClientSize.Height)
+                       pict.DrawToBitmap(b, New Rectangle(Point.Empty, b.Size))
+                       Return b
+                   End Function)
+    End Function
+
+    <Fact>
+    Public Sub GraficoDeCajasPorHoraSinLasMermas()
+        ' Waste of the order weighed on line 21 at an hour when nothing was packed: no column at that hour.
+        Dim hora = (Date.Now.Hour + 12) Mod 24
+        QV.Core.Db.ExecuteWithParameters("INSERT INTO ELEM_RECEPCION (ID, COD_ARTICULO, NUM_BULTOS, FECHA_PROD, OpOrigen, LineaProduccion, TipoRegistro, DESTINO)" &
+                                         " VALUES ('0000000000990', '9901', 20, @p0, 'OPC-0000001', 'C21', 'merma', 'Almacen')", Date.Today.AddHours(hora))
+        Try
+            Dim imagen = Grafico(Abrir(Of FParteProduccion)("BParte", "GridParte"))
+            Dim x = CInt(50 + (hora + 0.5) * (imagen.Width - 60) / 24)
+            Assert.Equal(Color.White.ToArgb(), imagen.GetPixel(x, imagen.Height - 32).ToArgb())
+        Finally
+            QV.Core.Db.ExecuteWithParameters("DELETE FROM ELEM_RECEPCION WHERE ID='0000000000990'")
+        End Try
     End Sub
 
     <Fact>
     Public Sub InfoDeLaLineaConSusMaquinasYSuProduccion()
         Dim f = Abrir(Of FrmInfoLinea)("BInfo", "GridMaquinas")
         Dim maquinas = Obtener(Of GridControl)(f, "GridMaquinas")
-        Assert.Equal({"ET21", "PLC21", "BAS21"}, Run(Function() Filas(maquinas).Select(Function(r) r("Maquina").ToString()).ToArray()))
+        Assert.Equal({"ET21", "PLC21", "BAS21", "ET21B"}, Run(Function() Filas(maquinas).Select(Function(r) r("Maquina").ToString()).ToArray()))
         ' Today's production of line 21, by day.
         Dim hoy = Run(Function() Filas(Obtener(Of GridControl)(f, "GridProduccion"))).Single(Function(r) CDate(r("FechaProduccion")) = Date.Today)
         Assert.Equal(QV.Core.Db.GetQueryValue_int("SELECT COUNT(*) FROM ELEM_RECEPCION WHERE LineaProduccion='C21' AND CAST(FECHA_PROD AS DATE)=CAST(GETDATE() AS DATE)"), CInt(hoy("Pales")))

@@ -37,7 +37,7 @@ Public Class PuntosDecisionTests
         Dim f = Run(Function() LineaEncajado.Ventana(Of XF_PuntosDecision)())
         ' Point 1 sends what goes to the warehouse (MECALUX) to the PLC's destination 3; the tower is now at point 1.
         Assert.Equal("1 3 CJ000102", Destino("CJ000102", 1))
-        Assert.Equal("1", QV.Core.Db.GetValue_s("SELECT UltimoPuntoDecision FROM P_InventarioCajas WHERE IdCaja='CJ000101'"))
+        Assert.Equal("1", QV.Core.Db.GetQueryValue_s("SELECT UltimoPuntoDecision FROM P_InventarioCajas WHERE IdCaja='CJ000101'"))
         Assert.Equal("Todo OK!", Run(Function() Obtener(Of Control)(f, "LInfo").Text))
         ' Point 4, the exit: destination 1, and the warehouse has the tower's exit.
         Assert.Equal("4 1 CJ000101", Destino("CJ000101", 4))

@@ -57,8 +57,8 @@ Public Module Ui
                     cmd.ExecuteNonQuery()
                 End Using
             Next
-            ' The workstation's label printer: the printer stand-in.
-            Using cmd As New SqlClient.SqlCommand("UPDATE QuataVan" & BaseDatos & ".dbo.P_Maquinas SET IP='127.0.0.1:" & PuertoEtiquetadora & "' WHERE Maquina='ET21'", cn)
+            ' The workstation's label printers: the printer stand-in.
+            Using cmd As New SqlClient.SqlCommand("UPDATE QuataVan" & BaseDatos & ".dbo.P_Maquinas SET IP='127.0.0.1:" & PuertoEtiquetadora & "' WHERE Maquina IN ('ET21','ET21B')", cn)
                 cmd.ExecuteNonQuery()
             End Using
         End Using

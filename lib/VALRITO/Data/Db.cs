@@ -205,9 +205,10 @@ namespace VALRITO.Data
             return DataRow_.GetValue_int(row[columnIndex]);
         }
 
-        public string GetValue_s(string sql) => GetQueryValue_s(sql);
-        public int GetValue_int(string sql) => GetQueryValue_int(sql);
-        public bool GetValue_bool(string sql) => DataRow_.GetValue_bool(GetQueryValueWithParameters(sql));
+        // The query forms through IDb alone: on the class itself a text is a value to convert.
+        string IDb.GetValue_s(string sql) => GetQueryValue_s(sql);
+        int IDb.GetValue_int(string sql) => GetQueryValue_int(sql);
+        bool IDb.GetValue_bool(string sql) => DataRow_.GetValue_bool(GetQueryValueWithParameters(sql));
 
         public string GetSqlFilter(string alias, string column, string values, Type_.BasicDataTypes type, bool like = false, char separator = ';', string prefix = " AND ")
         {
