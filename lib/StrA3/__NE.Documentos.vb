@@ -77,13 +77,18 @@ Partial Public Class __NE
                              ByRef IdDoc As Long, ByRef NumInterno As Integer, ByRef Serie As String, ByRef Numero As Integer, ByRef TotalDoc As Double,
                              MaximaDiferencia As Double) As Boolean
         Dim lineas = Enumerable.Range(1, NumLineas).ToList()
-        ' A line with no VAT type takes the supplier's.
+        ' A line with no VAT type takes the supplier's, as a3ERP gives it; one with no article either, which FrmDoc counts
+        ' without VAT (it gives a line its article's type), takes the company's exempt type.
         Dim tipoProveedor = DbEmpresa.GetValue_s(DbEmpresa.GetQueryValueWithParameters("SELECT TIPIVA FROM PROVEED WHERE CODPRO = @p0", Proveedor)).Trim()
-        ' The total as a3ERP works it out: each line's base rounded, and the VAT of each type on the base of its lines.
-        Dim bases = lineas.Select(Function(i) (Tipo:=If(TiposIva(i) <> "", TiposIva(i), tipoProveedor), Base:=Math.Round(Cantidades(i) * Precios(i) * (1 - Dto1(i) / 100) * (1 - Dto2(i) / 100) * (1 - Dto3(i) / 100) * (1 - Dto4(i) / 100), 2)))
-        Dim calculado = bases.GroupBy(Function(b) b.Tipo).Sum(Function(g) g.Sum(Function(b) b.Base) * (1 + StrNax.DB_IvaDimePorcentaje(DbEmpresa, g.Key) / 100))
-        If Math.Abs(Math.Round(calculado, 2) - Total) > MaximaDiferencia + 0.005 Then
-            Throw New Exception($"Las líneas suman {calculado:N2} y el total del documento es {Total:N2}")
+        Dim exento = DbEmpresa.GetValue_s(DbEmpresa.GetQueryValueWithParameters("SELECT MIN(TIPIVA) FROM TIPOIVA WHERE PORIVA = 0")).Trim()
+        Dim tipos = lineas.ToDictionary(Function(i) i, Function(i) If(TiposIva(i) <> "", TiposIva(i), If(Articulos(i) <> "", tipoProveedor, exento)))
+        ' The total as a3ERP works it out, money rounded half away from zero: each line's base, and the VAT of each type
+        ' on the base of its lines.
+        Dim redondear = Function(d As Decimal) Math.Round(d, 2, MidpointRounding.AwayFromZero)
+        Dim bases = lineas.Select(Function(i) (Tipo:=tipos(i), Base:=redondear(CDec(Cantidades(i)) * CDec(Precios(i)) * (1 - CDec(Dto1(i)) / 100) * (1 - CDec(Dto2(i)) / 100) * (1 - CDec(Dto3(i)) / 100) * (1 - CDec(Dto4(i)) / 100))))
+        Dim calculado = bases.GroupBy(Function(b) b.Tipo).Sum(Function(g) g.Sum(Function(b) b.Base) + redondear(g.Sum(Function(b) b.Base) * CDec(StrNax.DB_IvaDimePorcentaje(DbEmpresa, g.Key)) / 100))
+        If Math.Abs(calculado - CDec(Total)) > MaximaDiferencia + 0.005 Then
+            Throw New Exception($"Las líneas suman {calculado:N2} y el total del documento es {CDec(Total):#,##0.00####}")
         End If
         Dim campos = {"FORPAG", "DOCPAG", "CODBAN"}.Concat(If(CamposGenericos, New String() {})).ToArray()
         Dim valores = {FormaPago, DocPago, Banco}.Concat(If(ValoresGenericos, New String() {})).ToArray()
@@ -118,7 +123,7 @@ Partial Public Class __NE
                 doc.set_AsFloatLin("DESC2", Dto2(i))
                 doc.set_AsFloatLin("DESC3", Dto3(i))
                 doc.set_AsFloatLin("DESC4", Dto4(i))
-                If TiposIva(i) <> "" Then doc.set_AsStringLin("TIPIVA", TiposIva(i))
+                doc.set_AsStringLin("TIPIVA", tipos(i))
                 doc.AnadirLinea()
                 x.TodoOk($"Línea {i}: {Articulos(i)}")
             Next

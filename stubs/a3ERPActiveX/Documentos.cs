@@ -187,7 +187,7 @@ namespace a3ERPActiveX
             decimal b = Num("UNIDADES") * Num("PRECIO");
             for (int i = 1; i <= 4; i++) b *= 1 - Num("DESC" + i) / 100;
             if (ValidarPrecios && Num("PRECIO") < 0) throw new Exception("El precio de la línea no es válido");
-            l["BASELIN"] = Math.Round(b, 2);
+            l["BASELIN"] = Math.Round(b, 2, MidpointRounding.AwayFromZero);
             _lines.Rows.Add(l);
             _line = null;
         });
@@ -207,7 +207,7 @@ namespace a3ERPActiveX
             var h = Header;
             var lines = _lines.Rows.Cast<DataRow>().ToList();
             decimal b = lines.Sum(l => Convert.ToDecimal(l["BASELIN"]));
-            decimal iva = lines.GroupBy(l => l["TIPIVA"].ToString()).Sum(g => Math.Round(g.Sum(l => Convert.ToDecimal(l["BASELIN"])) * Rate(g.Key) / 100, 2));
+            decimal iva = lines.GroupBy(l => l["TIPIVA"].ToString()).Sum(g => Math.Round(g.Sum(l => Convert.ToDecimal(l["BASELIN"])) * Rate(g.Key) / 100, 2, MidpointRounding.AwayFromZero));
             h["BASE"] = b; h["TOTIVA"] = iva; h["TOTDOC"] = b + iva;
             if (_header.Columns.Contains("BORRADOR")) h["BORRADOR"] = borrador;
             string table = HeaderTable(_kind, _compra), linesTable = LineTables[_kind];

@@ -1,6 +1,6 @@
 // Stands in for the a3ERP automation component (see Enlace.cs). This file: the masters (suppliers, customers,
 // articles, accounts, banks, payment methods and documents, journal entries), read and written row by row in the
-// active company's database.
+// active company's database; a new customer or supplier with its account.
 using System;
 using System.Collections.Generic;
 using System.Data;
@@ -139,7 +139,13 @@ namespace a3ERPActiveX
                 Data.Execute($"UPDATE {_table} SET " + string.Join(",", cols.Select((c, i) => $"{c.ColumnName}=@p{i}")) + $" WHERE {_key}=@p{cols.Count}", values.ToArray());
             }
             else
+            {
                 Data.Execute($"INSERT INTO {_table} (" + string.Join(",", cols.Select(c => c.ColumnName)) + ") VALUES (" + string.Join(",", cols.Select((c, i) => "@p" + i)) + ")", values.ToArray());
+                // A new customer or supplier has its account opened, named after it.
+                string side = _table == "PROVEED" ? "PRO" : _table == "CLIENTES" ? "CLI" : null, cuenta = side == null ? "" : Convert.ToString(_current["CUENTA"]).Trim();
+                if (cuenta != "" && Convert.ToInt32(Data.Value("SELECT COUNT(*) FROM CUENTAS WHERE CUENTA=@p0", cuenta)) == 0)
+                    Data.Execute("INSERT INTO CUENTAS (CUENTA, DESCCUE) VALUES (@p0, @p1)", cuenta, Convert.ToString(_current["NOM" + side]).Trim());
+            }
             Estado = EstadoMaestro.EsActivo;
             Load(key);
         });

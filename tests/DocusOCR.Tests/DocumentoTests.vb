@@ -200,6 +200,60 @@ Public Class DocumentoTests
         End Try
     End Sub
 
+    ''' <summary>A document of supplier prov with that total typed, posted with F3: the messages shown (none when it posts).</summary>
+    Private Shared Function ProcesarTotal(doc As FrmDoc, prov As String, referencia As String, total As Double) As String()
+        Escribir(doc, "TProveedor", prov)
+        Escribir(doc, "TFecha", New Date(2023, 5, 10).ToShortDateString())
+        Escribir(doc, "TReferencia", referencia)
+        Escribir(doc, "TTotal", total.ToString())
+        Assert.Equal(Format(total, "#,###,##0.00"), Texto(doc, "LTotal"))
+        Return Avisos(Sub() Invocar(doc, "FMain_KeyDown", doc, New KeyEventArgs(Keys.F3)))
+    End Function
+
+    <Fact>
+    Public Sub ATotalWhoseVatEndsInHalfACentPostsAsTheFormShowsIt()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            ' 130.08 is 107.50 and its 21% VAT, 22.575, rounded half away from zero.
+            Assert.Empty(ProcesarTotal(doc, "1", "FC-HALF", 130.08))
+            Dim h = Fila(doc, "SELECT H.TOTDOC, L.BASELIN FROM CABEFACC H JOIN LINEFACT L ON L.IDFACC = H.IDFACC WHERE H.REFERENCIA = @p0", "FC-HALF")
+            Assert.Equal({130.08D, 107.5D}, {CDec(h(0)), CDec(h(1))})
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ALineWithNoVatTypeIsPostedWithoutVatAsTheFormCountsIt()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            ' Supplier 2 has no default article: its line takes the total as its price, with no VAT type.
+            Assert.Empty(ProcesarTotal(doc, "2", "FC-NOVAT", 130.08))
+            Dim h = Fila(doc, "SELECT H.TOTDOC, L.TIPIVA FROM CABEFACC H JOIN LINEFACT L ON L.IDFACC = H.IDFACC WHERE H.REFERENCIA = @p0", "FC-NOVAT")
+            Assert.Equal({"130.08", "EXE"}, {CDec(h(0)).ToString(Globalization.CultureInfo.InvariantCulture), h(1).ToString()})
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AClosedDocumentWindowTakesItsTabAwayAndAnyCompanySwitchQuietly()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            Dim pestanas = Function() Run(Function() f.Controls.OfType(Of ToolStrip)().SelectMany(Function(t) t.Items.Cast(Of ToolStripItem)()).Count(Function(i) i.Text = "PRUEBAS - Nuevo doc."))
+            Assert.Equal(1, pestanas())
+            Cerrar(doc)
+            Assert.Equal(0, pestanas())
+            Assert.Empty(Avisos(Sub() f.CoEmpresa.EditValue = "DEMO"))
+            Assert.EndsWith(" - DEMO", Run(Function() f.Text))
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TheLastDocumentItsEntryAndItsCarteraOpenInTheErp()
         Dim f As FrmMain = Nothing

@@ -31,11 +31,13 @@ Public Class ImportarTests
     Public Sub TheMailboxsSuppliersCustomersAndArticlesAreCreatedAndOverwrittenWhenAsked()
         Dim f = Abrir()
         Try
-            Buzon("Proveedores", "CODPRO;NOMPRO;NIFPRO;TIPIVA", "7;FERRETERIA NUEVA S.L.;B70000007;ORD21")
+            Buzon("Proveedores", "CODPRO;NOMPRO;NIFPRO;TIPIVA;CUENTA", "7;FERRETERIA NUEVA S.L.;B70000007;ORD21;40000007")
             Dim avisos = Mensajes(2, DialogResult.Yes)
             Pulsar(f, "BBI_ImportarBuzonProveedores")
             Assert.Equal("Finalizado Ok", Esperar(avisos)(1))
             Assert.Equal({"FERRETERIA NUEVA S.L. B70000007 ORD21"}, Valores(f, "SELECT NOMPRO, NIFPRO, TIPIVA FROM PROVEED WHERE CODPRO = '7'"))
+            ' Its account is opened with it.
+            Assert.Equal({"FERRETERIA NUEVA S.L."}, Valores(f, "SELECT DESCCUE FROM CUENTAS WHERE CUENTA = '40000007'"))
 
             ' Only new ones: the supplier that is there stays as it was.
             Buzon("Proveedores", "CODPRO;NOMPRO;NIFPRO;TIPIVA", "7;FERRETERIA RENOVADA S.L.;B70000007;ORD21")

@@ -136,6 +136,27 @@ Public Module Ui
         Return hecho.Task
     End Function
 
+    ''' <summary>Runs a on the UI thread, answering the message boxes it shows meanwhile; what they said.</summary>
+    Public Function Avisos(a As Action) As String()
+        Dim textos As New List(Of String)
+        Run(Sub()
+                Dim reloj As New Windows.Forms.Timer With {.Interval = 50}
+                AddHandler reloj.Tick, Sub()
+                                           For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "MessageBoxForm" AndAlso x.DialogResult = DialogResult.None).ToList()
+                                               textos.Add(Obtener(Of String)(f, "msgbox_text"))
+                                               f.DialogResult = DialogResult.OK
+                                           Next
+                                       End Sub
+                reloj.Start()
+                Try
+                    a()
+                Finally
+                    reloj.Dispose()
+                End Try
+            End Sub)
+        Return textos.ToArray()
+    End Function
+
     ''' <summary>The text of the next message box, answered with boton.</summary>
     Public Function Mensaje(Optional boton As DialogResult = DialogResult.OK) As Tasks.Task(Of String)
         Return Mensajes(1, boton).ContinueWith(Function(t) t.Result(0))

@@ -5,6 +5,7 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Drawing;
 using System.Linq;
+using System.Reflection;
 using System.Windows.Forms;
 using DevExpress.Utils;
 using DevExpress.Utils.Menu;
@@ -640,20 +641,39 @@ namespace DevExpress.XtraBars.Docking2010
                 parent.MdiChildActivate += (s, e) => ShowTabs();
             }
         }
-        void ShowTabs()
+        readonly HashSet<Form> known = new HashSet<Form>();
+        /// <summary>A tab for each child window open; closing, a child that is closing, has none.</summary>
+        void ShowTabs(Form closing = null)
         {
             foreach (var old in tabs.Items.Cast<ToolStripItem>().ToArray()) old.Dispose();
-            var active = parent.ActiveMdiChild;
+            var active = parent.ActiveMdiChild == closing ? null : parent.ActiveMdiChild;
             foreach (var child in parent.MdiChildren)
             {
-                if (child.IsDisposed || child.Disposing) continue;
+                if (child.IsDisposed || child.Disposing || child == closing) continue;
                 var f = child;
+                if (known.Add(f)) f.FormClosed += (s, e) => { known.Remove(f); Detach(f); ShowTabs(f); };
                 var b = new ToolStripButton(f.Text) { Checked = f == active };
                 b.Click += (s, e) => f.Activate();
                 tabs.Items.Add(b);
             }
             tabs.Visible = tabs.Items.Count > 0;
             if (active != null && active.WindowState != FormWindowState.Maximized && View is Views.Tabbed.TabbedView) active.WindowState = FormWindowState.Maximized;
+        }
+
+        /// <summary>
+        /// A closed window takes a new title, size or place quietly, as on Windows: Mono's MDI window manager stays on
+        /// those events of its closed child and throws there, reading the parent that the child no longer has.
+        /// </summary>
+        static void Detach(Form f)
+        {
+            var manager = typeof(Form).GetField("window_manager", BindingFlags.Instance | BindingFlags.NonPublic)?.GetValue(f);
+            if (manager == null) return;
+            foreach (var (name, remove) in new (string, Action<EventHandler>)[] { ("FormTextChangedHandler", h => f.TextChanged -= h),
+                ("FormSizeChangedHandler", h => f.SizeChanged -= h), ("FormLocationChangedHandler", h => f.LocationChanged -= h) })
+            {
+                var m = manager.GetType().GetMethod(name, BindingFlags.Instance | BindingFlags.NonPublic);
+                if (m != null) remove((EventHandler)Delegate.CreateDelegate(typeof(EventHandler), manager, m));
+            }
         }
     }
 }
