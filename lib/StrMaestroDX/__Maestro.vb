@@ -81,9 +81,12 @@ Partial Public Class __Maestro
         Return GetRow(Id) IsNot Nothing
     End Function
 
-    ''' <summary>Sets Campos of the row Id to Valores (its modification date too); the texts "NULL" and "GETDATE()" stand for those SQL values.</summary>
+    ''' <summary>Sets Campos of the row Id to Valores (its modification date and user too); the texts "NULL" and "GETDATE()" stand for those SQL values.</summary>
     Public Function Actualizar(Id As Integer, Campos As String(), Valores As Object()) As Boolean
-        Return Table.UpdateRow(Id, Campos, Valores.Select(AddressOf ValorSql).ToArray())
+        Dim c = Campos.ToList(), v = Valores.Select(AddressOf ValorSql).ToList()
+        Dim usuario = Table.TableDefinition.UpdateUserColumn
+        If TieneColumna(usuario) AndAlso Not c.Contains(usuario, StringComparer.OrdinalIgnoreCase) Then c.Add(usuario) : v.Add(Me.Usuario())
+        Return Table.UpdateRow(Id, c.ToArray(), v.ToArray())
     End Function
 
     Public Function Actualizar(Fila As IRow, Campos As String(), Valores As Object()) As Boolean
