@@ -724,14 +724,14 @@ CREATE TABLE ARTICULOS (
     PorcProdAdicional DECIMAL(6,2), FactorCalculoUd DECIMAL(10,4), Halal BIT, TipoAnimal VARCHAR(15),
     Dias_Caducidad_Fresco INT, DiasRetirada INT, TipoEscPT VARCHAR(15), UTIL_CORTE DECIMAL(6,4), Estado VARCHAR(15),
     CYE_GenerarLotes BIT, TipoAux VARCHAR(15), DESTINO VARCHAR(15), FECHA_BLOQUEO DATETIME, LINEA_PR VARCHAR(15), LINEAS_PR VARCHAR(60),
-    ArtDefecto BIT, FECHAANULACION DATETIME
+    ArtDefecto BIT, FECHAANULACION DATETIME, CH_ETI_CONTINUO BIT
 )
 
 CREATE TABLE TB_FAMILIAS (CODIGO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60))
 CREATE TABLE TB_CLASES (CODIGO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60))
 CREATE TABLE TB_TIPOS_ARTICULO (CODIGO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60))
 CREATE TABLE TB_PAISES (CODIGO VARCHAR(3) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60), Pais VARCHAR(3), PaisOrigen BIT, PaisCrianza BIT, PaisMatanza BIT)
-CREATE TABLE TB_UBICACIONES (COD_UBICACION VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60))
+CREATE TABLE TB_UBICACIONES (COD_UBICACION VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60), MateriaPrima BIT)
 CREATE TABLE TB_ENVASES (COD_ENVASE VARCHAR(15) NOT NULL PRIMARY KEY, Descripcion VARCHAR(60))
 CREATE TABLE TB_TIPOS_CAJA (CODIGO VARCHAR(15) NOT NULL PRIMARY KEY, NOMBRE VARCHAR(60), TARA DECIMAL(10,3), NumCajaRobot INT, CajasTorre INT)
 CREATE TABLE TB_ART_TIPOS_ESCANDALLO (TipoEsc VARCHAR(15) NOT NULL PRIMARY KEY, Principal BIT)
@@ -774,7 +774,8 @@ CREATE TABLE ELEM_RECEPCION (
     NRS_MATADERO VARCHAR(20), NRS_DESPIECE VARCHAR(20), ObsDesglose VARCHAR(255), PartidaT VARCHAR(20),
     ESTADO VARCHAR(15), PROVEEDOR VARCHAR(15), Marca VARCHAR(15), CodPedidoCompra VARCHAR(20), FECHACREA DATETIME,
     NetoDestino DECIMAL(12,3), FechaRec DATETIME, CC VARCHAR(15), UtilidadDesde DATETIME, UtilidadHasta DATETIME, FechaPrevista DATETIME,
-    DestinoDetalle VARCHAR(60)
+    DestinoDetalle VARCHAR(60), TaraCajas DECIMAL(12,3), TaraUnidades DECIMAL(12,3), TaraOrigen DECIMAL(12,3), TaraDestino DECIMAL(12,3),
+    ORIGEN VARCHAR(20), CodArticuloCaja VARCHAR(15), Provisional BIT
 )
 
 CREATE TABLE ELEM_AUX (
@@ -783,7 +784,7 @@ CREATE TABLE ELEM_AUX (
     LoteOrigen VARCHAR(20), FECHA_PROD DATETIME, FECHA_ENTRADA DATETIME, FechaEnvasado DATETIME, DESTINO VARCHAR(20),
     OpOrigen VARCHAR(15), OtOrigen VARCHAR(15), OpDestino VARCHAR(15), OtDestino VARCHAR(15), LineaProduccion VARCHAR(15),
     USUBLOQUEO VARCHAR(20), TipoRegistro VARCHAR(20), ESTADO VARCHAR(15), Lote2Destino VARCHAR(20), LineaProdDestino VARCHAR(15),
-    CodArticuloFinal VARCHAR(15)
+    CodArticuloFinal VARCHAR(15), FECHA_MATANZA DATETIME, FECHA_CAD DATETIME
 )
 
 CREATE TABLE MRP_Formulas (Formula VARCHAR(15) NOT NULL, Version INT, TipoFormula VARCHAR(20), Estado VARCHAR(15), CodArticulo VARCHAR(15), FechaDesde DATETIME, Cantidad DECIMAL(12,4))
@@ -1099,3 +1100,9 @@ INSERT INTO P_LineasProduccion (LineaProduccion, Nombre, ZonaProd, Orden, LineaR
 INSERT INTO P_Maquinas (Maquina, Nombre, TipoMaquina, LineaProduccion, IP, Orden, Marca, Modelo) VALUES ('ET12', 'Etiquetadora línea 12', 'Etiquetadora', 'C12', '127.0.0.1', 1, 'Zebra', 'ZT230')
 INSERT INTO P_Maquinas (Maquina, Nombre, TipoMaquina, LineaProduccion, IP, Orden, Marca, Modelo) VALUES ('ET21B', 'Etiquetadora final de línea 21', 'Etiquetadora', 'C21', '127.0.0.1', 4, 'Zebra', 'ZT230')
 INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('EtiEnfardado2_Copias', '2')
+-- The days of ageing (from slaughter) and of vacuum (from packing) within which raw material is used, when its PLU's
+-- formula gives none.
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('CYE_DiasMadMin', '2')
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('CYE_DiasMadMax', '20')
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('CYE_DiasVacioMin', '1')
+INSERT INTO ParametrosConfiguracion (Parametro, Valor) VALUES ('CYE_DiasVacioMax', '21')

@@ -324,8 +324,7 @@ Partial Public Class FEncajado
 
                 If _StrP.OrdenesTrabajo.CambiarEstado(nuevaOT, StrTrazaCore.__Core.__Empresa.__Produccion.EstadosOrdenesTrabajo.Fabricacion) Then
 
-                    _OT = nuevaOT
-                    RellenarOT(_OT)
+                    RellenarOT(nuevaOT)
                     resultado = True
                 Else
                     _StrP.Core.Utilidades.W_Ko("Error cambiando estado de la orden de trabajo " & _OT)

@@ -346,12 +346,12 @@ Partial Public Class __Maestro
         Return r
     End Function
 
-    ''' <summary>A window with the rows of Filtro to choose one: the values of Campos of the row chosen, joined by commas; "" when none is.</summary>
+    ''' <summary>A window with the rows of Filtro to choose one: the code (the first of Campos) of the row chosen, those of the rows chosen joined by Separador (";"); "" when none is.</summary>
     Public Function WinPantallaSeleccionar(Optional Campos As String = "*", Optional Titulo As String = "", Optional Multiple As Boolean = False, Optional Filtro As String = "",
                                            Optional Orden As String = "", Optional OmitirAnulados As Boolean = False, Optional Separador As String = "") As String
         Dim sel = Seleccionar(Campos, Titulo, Multiple, Filtro, Orden)
         If sel Is Nothing OrElse sel.Rows.Count = 0 Then Return ""
-        Return String.Join(If(Separador = "", ";", Separador), sel.Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray.Select(Function(x) DataRow_.GetValue_s(x)))))
+        Return String.Join(If(Separador = "", ";", Separador), sel.Rows.Cast(Of DataRow)().Select(Function(r) DataRow_.GetValue_s(r(0))))
     End Function
 
     ''' <summary>The same for an editor: the code(s) chosen go into its text (several joined by ";"); Seleccion gets the rows chosen.</summary>

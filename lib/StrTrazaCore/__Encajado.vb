@@ -268,7 +268,8 @@ Partial Public Class __Core
             ''' <summary>
             ''' Reads GS1-128 / DataMatrix codes of the boxes' labels: their application identifiers (01 or 02 the GTIN of the
             ''' article, 10 the lot, 17 the expiry date yyMMdd, 91 the line of the labeller), either "(01)...(10)..." or the raw
-            ''' form whose fields of variable length end with GS (char 29), after a symbology mark such as "]C1".
+            ''' form whose fields of variable length end with GS (char 29), after a symbology mark such as "]C1", or a GS1 Digital
+            ''' Link (a URL with the identifiers in its path and query, as the QR codes read by the robot's camera).
             ''' </summary>
             Partial Public Class __Ean128
 
@@ -276,6 +277,14 @@ Partial Public Class __Core
                 Public Shared Function Leer(Codigo As String) As Dictionary(Of String, String)
                     Dim r As New Dictionary(Of String, String)
                     Dim c = If(Codigo, "").Trim()
+                    If c.StartsWith("http", StringComparison.OrdinalIgnoreCase) Then
+                        Dim q As New VALRITO.Tools.__GS1DigitalLink(c)
+                        For Each par In {"01=" & q.Ean13, "10=" & q.Lote, "17=" & q.FechaCaducidad}.Concat(q.R.Split(";"c))
+                            Dim igual = par.IndexOf("="c)
+                            If igual > 0 AndAlso igual < par.Length - 1 Then r(par.Substring(0, igual)) = par.Substring(igual + 1)
+                        Next
+                        Return r
+                    End If
                     If c.StartsWith("]") AndAlso c.Length > 3 Then c = c.Substring(3)
                     If c.StartsWith("(") Then
                         For Each m As Match In Regex.Matches(c, "\((\d{2,4})\)([^(]*)")

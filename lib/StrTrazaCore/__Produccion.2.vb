@@ -34,6 +34,12 @@ Partial Public Class __Core
                     Return Estados.Inicio
                 End Function
 
+                ''' <summary>A new line (Filtro: the values it starts with) starts Pendiente, as the order's other new lines do.</summary>
+                Public Overrides Function WinPantallaNuevo(Optional ByRef NuevoId As Integer = -1, Optional ByRef CodigoNuevo As String = "", Optional Tabs() As String = Nothing,
+                                                           Optional CamposTab() As String = Nothing, Optional Filtro As String = "") As DialogResult
+                    Return MyBase.WinPantallaNuevo(NuevoId, CodigoNuevo, Tabs, CamposTab, If(Filtro = "", "", Filtro & " AND ") & "Estado=" & Db.ToSql(Estados.Pendiente.ToString()))
+                End Function
+
             End Class
 
             ''' <summary>The lots (P_Lotes), the lot labels queued to the labellers, and the rules that change a line's lot.</summary>

@@ -70,16 +70,10 @@ Partial Public Class __Core
                                             Cliente As String, Centro As String) As Boolean
             Dim codigo = ""
             If Not SW.Util.StrInputBox("Datamatrix de una caja del artículo " & CodArticulo, codigo) Then Return False
-            Dim gtin = "", caducidad = ""
-            If codigo.Trim().ToUpper().StartsWith("HTTP") Then
-                Dim q As New VALRITO.Tools.__GS1DigitalLink(codigo)
-                gtin = q.Ean13 : Lote = q.Lote : caducidad = q.FechaCaducidad
-            Else
-                Dim ai = __Empresa.__Produccion.__Ean128.Leer(codigo)
-                gtin = If(ai.ContainsKey("01"), ai("01"), If(ai.ContainsKey("02"), ai("02"), ""))
-                Lote = If(ai.ContainsKey("10"), ai("10"), "")
-                caducidad = If(ai.ContainsKey("17"), ai("17"), "")
-            End If
+            Dim ai = __Empresa.__Produccion.__Ean128.Leer(codigo)
+            Dim gtin = If(ai.ContainsKey("01"), ai("01"), If(ai.ContainsKey("02"), ai("02"), ""))
+            Lote = If(ai.ContainsKey("10"), ai("10"), "")
+            Dim caducidad = If(ai.ContainsKey("17"), ai("17"), "")
             Dim f As Date
             If Date.TryParseExact(caducidad, "yyMMdd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, f) Then FechaCaducidad = f
             Dim articulo = _core.Empresa.Produccion.Ean128.DimeArticuloGtin(gtin)

@@ -131,6 +131,9 @@ CREATE TEMP TABLE sys_databases (name nvarchar(128) COLLATE NOCASE, database_id 
         cn.CreateFunction("TO_DATE", (string s, string f) => s == null ? null : V.Date(V.TryDate(s, out var d) ? d : DateTime.ParseExact(s, f.Replace("YYYY", "yyyy")
             .Replace("DD", "dd").Replace("HH24", "HH").Replace("MI", "mm").Replace("SS", "ss"), CultureInfo.InvariantCulture)), true);
         cn.CreateFunction("T_TYPE", (string t, long what) => TypeInfo(t, (int)what), true);
+        // A DATETIME column's check: SQL Server refuses a value out of the type's range (error 242).
+        cn.CreateFunction("T_DATETIME", (object v) => !V.TryDate(V.N(v), out var d) || d >= new DateTime(1753, 1, 1) && d <= new DateTime(9999, 12, 31, 23, 59, 59, 997)
+            ? 1L : throw new SqlError(SqlError.FueraDeRango), true);
         Exec(cn, Views);
         foreach (var t in Types)
             Exec(cn, "INSERT INTO sys_types VALUES (@n, @i, @i, @l, @p, 0)", ("@n", t.Name), ("@i", t.Id), ("@l", t.Len), ("@p", t.Prec));

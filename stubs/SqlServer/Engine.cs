@@ -76,7 +76,7 @@ sealed class Engine : IDisposable
         {
             failed = true;
             Console.Error.WriteLine("error: " + (ex is SqlError || ex is SqliteException ? ex.Message : ex.ToString()) + " [" + sql.Trim() + "]");
-            o.Err(ex.Message);
+            o.Err(ex.Message, ex.Message == SqlError.FueraDeRango ? 242 : 50000);
         }
         o.End(failed);
     }

@@ -595,6 +595,7 @@ sealed class Rewriter
         if (baseType == "DECIMAL" || baseType == "NUMERIC" || baseType == "MONEY" || baseType == "SMALLMONEY") type = "REAL " + type;
         r.Add(new Tok(TK.Word, type));
         if (TextTypes.Contains(baseType)) { r.Add(new Tok(TK.Word, "COLLATE")); r.Add(new Tok(TK.Word, "NOCASE")); }
+        if (baseType == "DATETIME") r.Add(new Tok(TK.Word, "CHECK (T_DATETIME(" + d[0].T + "))"));
         if (alter && !hasDefault)
             for (int n = rest.Count - 2; n >= 0; n--)
                 if (rest[n].Up == "NOT" && rest[n + 1].Up == "NULL") rest.RemoveRange(n, 2);

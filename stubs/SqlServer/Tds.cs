@@ -8,7 +8,13 @@ using System.Numerics;
 using System.Text;
 
 /// <summary>An error that goes back to the client as a TDS ERROR token (SqlException there).</summary>
-sealed class SqlError : Exception { public SqlError(string m) : base(m) { } }
+sealed class SqlError : Exception
+{
+    public SqlError(string m, int number = 50000) : base(m) { Number = number; }
+    public int Number { get; }
+    /// <summary>SQL Server's error 242: a DATETIME outside 1753-01-01 to 9999-12-31 23:59:59.997.</summary>
+    public const string FueraDeRango = "The conversion of a varchar data type to a datetime data type resulted in an out-of-range value.";
+}
 
 /// <summary>One result set: column names, SQLite declared types and the rows as SQLite gave them.</summary>
 sealed class Result
@@ -54,9 +60,9 @@ sealed class TdsOut
         t.B(15); t.B(0); t.B(0x07); t.B(0xD0);              // 15.0.2000
     });
 
-    public void Err(string msg) => Token(0xAA, t =>
+    public void Err(string msg, int number = 50000) => Token(0xAA, t =>
     {
-        t.I32(50000); t.B(1); t.B(16);
+        t.I32(number); t.B(1); t.B(16);
         t.UsVar(msg.Length > 4000 ? msg.Substring(0, 4000) : msg);
         t.BVar("SqlServerStandIn"); t.BVar(""); t.I32(1);
     });

@@ -75,28 +75,37 @@ Public Class EncajadoTests
         ' The robot's state as its PLC tells it (3: Preparado).
         LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LEstadoRobot").Text = "Preparado")
         Apretar(f, "BUltimoEncolado")
-        Apretar(f, "BFinalizarPale", LineaEncajado.Escribir("12"), LineaEncajado.Escribir("96"))
+        Apretar(f, "BFinalizarPale", LineaEncajado.Escribir("3"), LineaEncajado.Escribir("24"))
         ' Queued to the robot: order 1, the pallet's code, its boxes, the robot's box number, article and lot.
         Dim palet = _l.LeerTexto(LineaEncajado.DB_ROBOT, 162, 20)
         Assert.Equal(palet, Texto(f, "LPaletStr"))
-        Assert.Equal({1, 12, 1}, {_l.LeerInt(LineaEncajado.DB_ROBOT, 160), _l.LeerInt(LineaEncajado.DB_ROBOT, 182), _l.LeerInt(LineaEncajado.DB_ROBOT, 184)})
+        Assert.Equal({1, 3, 1}, {_l.LeerInt(LineaEncajado.DB_ROBOT, 160), _l.LeerInt(LineaEncajado.DB_ROBOT, 182), _l.LeerInt(LineaEncajado.DB_ROBOT, 184)})
         Assert.Equal("1001L21001", _l.LeerTexto(LineaEncajado.DB_ROBOT, 186, 20) & _l.LeerTexto(LineaEncajado.DB_ROBOT, 206, 20))
         Assert.Equal("ROBOT_1", QV.Core.Db.GetQueryValue_s("SELECT USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET='" & palet & "'"))
-        ' The robot starts it, places its boxes and finishes it.
+        ' The robot starts it, its camera reads two boxes of lot L21001 and one of L21002, it places the 3 boxes and finishes it.
         _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, palet)
         _l.EscribirInt(LineaEncajado.DB_ROBOT, 24, 1)
         LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LPaletRobot").Text = palet)
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 22, 12)
+        For Each lote In {"L21001", "L21001", "L21002"}
+            _l.EscribirTexto(LineaEncajado.DB_ROBOT, 56, 100, "]C10108436020010019" & "10" & lote & ChrW(29) & "91C21")
+            _l.EscribirInt(LineaEncajado.DB_ROBOT, 54, 0)
+            _l.EscribirInt(LineaEncajado.DB_ROBOT, 52, 1)
+            LineaEncajado.Esperar(Function() _l.LeerInt(LineaEncajado.DB_ROBOT, 52) = 0)
+        Next
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, 22, 3)
         _l.EscribirInt(LineaEncajado.DB_ROBOT, 26, 1)
-        LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LPaleCajasProd").Text = "12")
+        LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LPaleCajasProd").Text = "3")
         _l.EscribirTexto(LineaEncajado.DB_ROBOT, 30, 20, palet)
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 50, 12)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, 50, 3)
         _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
         _l.EscribirInt(LineaEncajado.DB_ROBOT, 28, 1)
         LineaEncajado.Esperar(Function() _l.EtiquetasImpresas().Any(Function(t) t.Contains(palet)))
         Assert.Equal(0, _l.LeerInt(LineaEncajado.DB_ROBOT, 28))
-        Dim e = QV.Core.Db.GetDataTableWithParameters("SELECT NUM_BULTOS, CONT_ET, USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET=@p0", palet).Rows.Cast(Of DataRow)().Single()
-        Assert.Equal({"12", "96", ""}, e.ItemArray.Select(Function(x) x.ToString()).ToArray())
+        ' An element a lot, free again, with the boxes and units of the pallet; each box's tare (0.45 kg) in TaraCajas of the first.
+        Dim e = QV.Core.Db.GetDataTableWithParameters("SELECT Lote2, NUM_BULTOS, CONT_ET, TaraCajas, USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET=@p0 ORDER BY ID", palet).Rows.Cast(Of DataRow)().ToArray()
+        Assert.Equal({"L21001:2:16", "L21002:1:8"}, e.Select(Function(r) r("Lote2").ToString() & ":" & r("NUM_BULTOS").ToString() & ":" & r("CONT_ET").ToString()))
+        Assert.Equal(CDec(e(0)("NUM_BULTOS")) * 0.45D, CDec(e(0)("TaraCajas")))
+        Assert.All(e, Sub(r) Assert.Equal("", r("USUBLOQUEO").ToString()))
         Assert.Equal("", Texto(f, "LPaletRobot"))
     End Sub
 
@@ -110,6 +119,57 @@ Public Class EncajadoTests
         _l.EscribirInt(LineaEncajado.DB_ROBOT, 52, 1)
         LineaEncajado.Esperar(Function() Obtener(Of ListBoxControl)(f, "ListLotesPalet").Items.Count > 0)
         Assert.Equal({"L21001 x1"}, Run(Function() Obtener(Of ListBoxControl)(f, "ListLotesPalet").Items.Cast(Of Object)().Select(Function(x) x.ToString()).ToArray()))
+    End Sub
+
+    <Fact>
+    Public Sub CajaDeOtroArticuloLeidaComoEnlaceDigitalAvisa()
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
+        Dim f = Abrir(True)
+        Dim vistos As New List(Of String)
+        Run(Sub() LineaEncajado.Contestar(LineaEncajado.Boton(DialogResult.OK, vistos)))
+        ' The camera's QR code as a GS1 Digital Link: a box of article 1002 (its GTIN), its lot and expiry date.
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 56, 100, "https://qrs.cye.example.test/01/08436020010026/10/L21001000000/17/271231")
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, 54, 0)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, 52, 1)
+        LineaEncajado.Esperar(Function() vistos.Count > 0)
+        Assert.Contains("COMPRUEBE EL PALET", vistos(0))
+    End Sub
+
+    <Fact>
+    Public Sub SinLoteSeOfrecenLosLotesEncoladosDelDia()
+        Dim f = Abrir(False)
+        Dim lotes As String() = Nothing
+        ' F3 with no lot: it says so and offers today's queued lots of the article.
+        Apretar(f, "BFinalizarPale", LineaEncajado.Boton(DialogResult.OK), Sub(g)
+                                                                              lotes = Filas(Buscar(Of DevExpress.XtraGrid.GridControl)(g, "GridLista")).Select(Function(r) r("LOTE").ToString()).ToArray()
+                                                                              g.Close()
+                                                                          End Sub)
+        LineaEncajado.Esperar(Function() lotes IsNot Nothing)
+        Assert.Contains("L21001", lotes)
+    End Sub
+
+    <Fact>
+    Public Sub OtraOrdenDeTrabajoSeActivaYSeEncaja()
+        ' A paused work order of the same order on line 21, for article 1002.
+        QV.OrdenesTrabajo.Nuevo({"OrdenTrabajo", "Nombre", "Estado", "CodArticulo", "Fecha", "LineaProduccion", "Orden", "OrdenProd"},
+                                {"OT-0000901", "Panceta en tiras 400 g", "Pausada", "1002", Date.Today, "C21", 2, "OPC-0000001"})
+        QV.OrdenProdPt.Nuevo({"OrdenProd", "Plantilla", "Fase", "Linea", "Detalle", "Orden", "CodArticulo", "Unidades", "Cajas", "Peso_kg", "LineaProduccion", "OrdenTrabajo", "Estado"},
+                             {"OPC-0000001", "Corte", "1", 9, 1, 9, "1002", 100, 10, 40, "C21", "OT-0000901", "OT_GENERADA"})
+        Try
+            Dim f = Abrir(False)
+            Run(Sub()
+                    Obtener(Of DevExpress.XtraTab.XtraTabControl)(f, "XtraTabC").SelectedTabPageIndex = 1
+                    Dim v = CType(Obtener(Of DevExpress.XtraGrid.GridControl)(f, "GridOts").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+                    v.FocusedRowHandle = Enumerable.Range(0, v.RowCount).First(Function(i) v.GetDataRow(i)("OrdenTrabajo").ToString() = "OT-0000901")
+                End Sub)
+            Apretar(f, "BActivarOTSeleccionada", LineaEncajado.Boton(DialogResult.OK))
+            Assert.Equal({"OT-0000901", "1002"}, {Texto(f, "LOT"), Texto(f, "LCodArticulo")})
+            Assert.Equal("Pausada", QV.OrdenesTrabajo.ValorCampo_s("OT-0000001", "Estado"))
+        Finally
+            QV.Core.Db.ExecuteWithParameters("DELETE FROM P_OrdenProdPt WHERE OrdenTrabajo=@p0", "OT-0000901")
+            QV.Core.Db.ExecuteWithParameters("DELETE FROM P_OrdenTrabajo WHERE OrdenTrabajo=@p0", "OT-0000901")
+            QV.Core.Db.ExecuteWithParameters("UPDATE P_OrdenTrabajo SET Estado='Activa' WHERE OrdenTrabajo=@p0", "OT-0000001")
+        End Try
     End Sub
 
     <Fact>

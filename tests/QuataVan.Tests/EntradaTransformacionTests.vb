@@ -90,7 +90,7 @@ Public Class EntradaTransformacionTests
                 Responder(Of FPesajeProducto)(Sub(p)
                                                   ClXtraEditors.ComboBoxEdit.Situar(Obtener(Of ComboBoxEdit)(p, "CoArticulo"), "9901")
                                                   Obtener(Of Button)(p, "BPesoBruto").PerformClick()
-                                                  Obtener(Of ComboBox)(p, "CoTara").Text = "2.5"
+                                                  Obtener(Of ComboBox)(p, "CoTara").Text = CStr(2.5D)
                                                   Obtener(Of SimpleButton)(p, "BGrabar").PerformClick()
                                               End Sub)
                 Obtener(Of SimpleButton)(f, "BLogMermas").PerformClick()

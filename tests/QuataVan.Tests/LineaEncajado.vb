@@ -7,7 +7,7 @@ Imports DevExpress.XtraEditors
 ''' A packing line for the tests of its windows, on the devices' stand-ins (Dispositivos): the S7 PLC stand-in (the robot
 ''' palletiser's block DB101, the towers' reader's DB102, the wrapping line's DB103, the decision points' DB104, named in
 ''' the program's setup file) and the label printer of line 21; its labeller's Bizerba folder (P_Maquinas) is a folder of
-''' the test's; the windows run in Spanish, as at the plant. Helpers to write the PLC's block as the PLC does, to answer the windows that show one after another, and to
+''' the test's. Helpers to write the PLC's block as the PLC does, to answer the windows that show one after another, and to
 ''' close what a test opened.
 ''' </summary>
 Public Class LineaEncajado
@@ -17,15 +17,12 @@ Public Class LineaEncajado
     Public ReadOnly Bizerba As String = Path.Combine(Path.GetTempPath(), "qv-bizerba-" & Guid.NewGuid().ToString("N"))
     Private Shared ReadOnly _lanzados As New List(Of IAsyncResult)
     Private Shared _abiertas As Form()
-    Private ReadOnly _cultura As Globalization.CultureInfo
     Private ReadOnly _fds As libnodave.daveOSserialType
     Private ReadOnly _dc As libnodave.daveConnection
 
     Public Sub New()
         Assert.NotNull(Principal)
         QV.Core.Db.ExecuteWithParameters("UPDATE P_Maquinas SET ArchivoDatos=@p0 WHERE Maquina='ET21'", Bizerba)
-        _cultura = Run(Function() Thread.CurrentThread.CurrentCulture)
-        Run(Sub() Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES"))
         _fds.rfd = libnodave.openSocket(PuertoPlc, "127.0.0.1")
         _fds.wfd = _fds.rfd
         _dc = New libnodave.daveConnection(New libnodave.daveInterface(_fds, "test", 0, libnodave.daveProtoISOTCP, libnodave.daveSpeed187k), 0, 0, 2)
@@ -68,7 +65,6 @@ Public Class LineaEncajado
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Run(Sub() Thread.CurrentThread.CurrentCulture = _cultura)
         _dc.disconnectPLC()
         libnodave.closeSocket(_fds.rfd)
     End Sub

@@ -228,6 +228,9 @@ Public Class PlanificacionTests
                 Pulsar(Principal, "BBI_SecuenciarOT")
                 Dim f = Principal.MdiChildren.OfType(Of FSecuenciarOT)().Last()
                 Seleccionar(Vista(f, "GridOTs"), "OrdenTrabajo", "OT-0000900")
+                Contestar("FSeleccion", Elegir("C22"), "MessageBoxForm", Boton(DialogResult.OK))
+                Buscar(Of DevExpress.XtraEditors.SimpleButton)(f, "BAsignarLinea").PerformClick()
+                Assert.Equal("C22", QV.OrdenesTrabajo.ValorCampo_s("OT-0000900", "LineaProduccion"))
                 Contestar("MessageBoxForm", Boton(DialogResult.OK))
                 Buscar(Of DevExpress.XtraEditors.SimpleButton)(f, "BAsignarLineaDefecto").PerformClick()
                 Assert.Equal("C21", QV.OrdenesTrabajo.ValorCampo_s("OT-0000900", "LineaProduccion"))
@@ -264,6 +267,32 @@ Public Class PlanificacionTests
                 Assert.Equal("150:100:50", CDbl(fila("Nec_" & dia)) & ":" & CDbl(fila("Act_" & dia)) & ":" & CDbl(fila("Dif_" & dia)))
                 f.Close()
             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MateriaPrimaConPluEntraEnTransformacion()
+        ' Raw material slaughtered three days ago, given PLU 1001 by hand: its days of use from the parameters, and it enters line 21.
+        QV.Core.Db.Execute("INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, NumCajas, NumUnidades, Lote2Origen, FECHA_PROD, FECHA_MATANZA," &
+                           " PAIS_ORIGEN, PAIS_CRIANZA, PAIS_SACRIFICIO, PAIS_DESPIECE, DESTINO, COD_UBICACION, TipoRegistro, ESTADO, FECHACREA)" &
+                           " VALUES ('0000000000095', '384360200000000950', '9001', 25.2, 1.2, 1, 1, 1, 'LD0101', GETDATE() - 1, GETDATE() - 3, 'ES', 'ES', 'ES', 'ES'," &
+                           " 'Almacen', 'MP01', 'MateriaPrima', 'Correcto', GETDATE() - 1)")
+        Run(Sub()
+                Pulsar(Principal, "BBI_MateriaPrima")
+                Dim f = Principal.MdiChildren.OfType(Of FrmPlanMateriaPrima)().Last()
+                Pulsar(f, "BBI_RehacerLista")
+                Seleccionar(Vista(f, "GridStock"), "Id", "0000000000095")
+                Obtener(Of DevExpress.XtraBars.BarToggleSwitchItem)(f, "BTS_VerPluFormula").Checked = False
+                Contestar("FSeleccion", Elegir("1001"), "MessageBoxForm", Boton(DialogResult.OK))
+                Buscar(Of DevExpress.XtraEditors.SimpleButton)(f, "BAsignarPluMan").PerformClick()
+                f.Close()
+            End Sub)
+        Dim e = QV.Core.Empresa.ProduccionElementos.DataRow("0000000000095")
+        Assert.Equal("1001:" & Date.Today.ToString("d"), e("CodArticuloFinal").ToString() & ":" & CDate(e("UtilidadDesde")).ToString("d"))
+        EntradaTransformacionTests.EnVentana(Of FEntradaTransformacion)("BBI_EntradaTransformacion", Sub(w)
+                                                                                                      EntradaTransformacionTests.Escanear(w, "L-C21")
+                                                                                                      EntradaTransformacionTests.Escanear(w, "0000000000095")
+                                                                                                  End Sub)
+        Assert.Equal("Transformacion", QV.Core.Empresa.ProduccionElementos.ValorCampo_s("0000000000095", "DESTINO"))
     End Sub
 
     <Fact>

@@ -24,6 +24,8 @@ Public Module Ui
     Public ReadOnly Property BaseDatos As String = "T" & Date.Now.ToString("HHmmssfff")
 
     Sub New()
+        ' The program runs under the Spanish culture, as at the plant (LANG=es_ES.UTF-8 in the README's command).
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("es-ES")
         ' The devices' stand-ins start before any other thread of the tests does.
         Dispositivos.Iniciar()
         Dim listo As New ManualResetEventSlim()

@@ -221,9 +221,9 @@ namespace VALRITO.Data
 
         public string GetDateFilter(string column, DateTime from, DateTime to, bool wholeDays = true, bool includeNulls = false)
         {
-            string range = wholeDays
-                ? $"{column}>={ToSql(from.Date)} AND {column}<{ToSql(to.Date.AddDays(1))}"
-                : $"{column}>={ToSql(from)} AND {column}<={ToSql(to)}";
+            // Without wholeDays the bounds are instants, but a to with no time of day still takes in its whole day.
+            string range = $"{column}>={ToSql(wholeDays ? from.Date : from)} AND " +
+                (wholeDays || to.TimeOfDay == TimeSpan.Zero ? $"{column}<{ToSql(to.Date.AddDays(1))}" : $"{column}<={ToSql(to)}");
             return includeNulls ? $" AND ({column} IS NULL OR ({range}))" : " AND " + range;
         }
 

@@ -55,7 +55,7 @@ namespace VALRITO.Data
 
         /// <summary>prefix + "(col=v1 OR col=v2...)" for the values split at separator; empty when there are none.</summary>
         string GetSqlFilter(string alias, string column, string values, Type_.BasicDataTypes type, bool like = false, char separator = ';', string prefix = " AND ");
-        /// <summary>prefix " AND " + a range on column from..to; wholeDays takes the dates from 00:00 of from to the end of to.</summary>
+        /// <summary>prefix " AND " + a range on column from..to: with wholeDays from 00:00 of from to the end of to; without, the instants given, a to with no time of day taking in its whole day.</summary>
         string GetDateFilter(string column, DateTime from, DateTime to, bool wholeDays = true, bool includeNulls = false);
 
         DateTime GetServerDate();
