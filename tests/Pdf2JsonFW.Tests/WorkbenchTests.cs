@@ -112,24 +112,43 @@ namespace Pdf2JsonFW.Tests
         }
 
         [Fact]
-        public void SavedLayoutIsRestoredForTheNextResultOfItsTemplate()
+        public void SavedLayoutIsRestoredAtTheNextStartWithItsEditBoxes()
         {
-            var f = WithInvoice(Folder());
+            string dir = Folder();
+            var f = WithInvoice(dir);
             var layout = F<LayoutControl>(f, "LayoutControlResults");
+            string file = (string)typeof(FPdf2JsonMain).GetMethod("GetXmlLayoutFileName", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(f, new object[] { Template });
             Run(async () =>
             {
-                // What the customization form does: an item hidden, the save button shown.
-                layout.Items.Single(i => i.Name == "TOTAL").Visibility = LayoutVisibility.Never;
+                // What the customization form does: an item of the lines hidden, the save button shown.
+                layout.Items.Single(i => i.Name == "LINEAS[1].CANTIDAD").Visibility = LayoutVisibility.Never;
                 F<Control>(f, "SimpleButtonSaveLayout").Visible = true;
                 Click(f, "SimpleButtonSaveLayout");
-                Click(f, "SimpleButtonResultsRefresh");
-                await Task.Delay(500);
                 f.Close();
                 return true;
             });
-            Assert.StartsWith(UserData, (string)typeof(FPdf2JsonMain).GetMethod("GetXmlLayoutFileName", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(f, new object[] { Template }));
-            Assert.Equal(LayoutVisibility.Never, layout.Items.Single(i => i.Name == "TOTAL").Visibility);
-            Assert.Equal(LayoutVisibility.Always, layout.Items.Single(i => i.Name == "NUMERO").Visibility);
+            Assert.StartsWith(UserData, file);
+            // The next start: the result in the saved layout, the lines group with its edit boxes, the hidden one kept.
+            var g = WithInvoice(dir);
+            try
+            {
+                Run(async () =>
+                {
+                    var item = F<LayoutControl>(g, "LayoutControlResults").Items.Single(i => i.Name == "LINEAS[1].CANTIDAD");
+                    Assert.Equal(LayoutVisibility.Never, item.Visibility);
+                    Assert.True(Field(g, "LINEAS[1].CODIGO").Visible);
+                    Assert.False(Field(g, "LINEAS[1].CANTIDAD").Visible);
+                    item.Visibility = LayoutVisibility.Always;
+                    Assert.True(Field(g, "LINEAS[1].CANTIDAD").Visible);
+                    Assert.Equal("20", Field(g, "LINEAS[1].CANTIDAD").Text);
+                    return true;
+                });
+            }
+            finally
+            {
+                Run(async () => { g.Close(); return true; });
+                File.Delete(file);
+            }
         }
 
         [Fact]

@@ -21,8 +21,8 @@ namespace Satty.Tests
         /// <summary>The ERP's system database of the seed that test.sh loads (stubs/a3ERPActiveX/a3erp.sql): companies DEMO and PRUEBAS.</summary>
         const string SystemDb = "A3ERP$SISTEMA";
 
-        /// <summary>Goes through the wizard page by page as a user would and presses Finish.</summary>
-        static async Task<DialogResult> OnboardAsync(FrmOnboardingAssistant f, string vat)
+        /// <summary>Goes through the wizard page by page as a user would and presses Finish; the quantity after each click on the companies.</summary>
+        static async Task<(DialogResult, string)> OnboardAsync(FrmOnboardingAssistant f, string vat)
         {
             var wizard = F<WizardControl>(f, "WizardOnBoardingControl");
             void Next() => Buttons(wizard).First(b => b.Visible && (b.Text == wizard.NextText || b.Text == wizard.FinishText)).PerformClick();
@@ -44,15 +44,19 @@ namespace Satty.Tests
             Next();
             F<ComboBoxEdit>(f, "CoApp").SelectedIndex = 0;          // Docus
             F<ComboBoxEdit>(f, "CoBaseProduct").SelectedIndex = 1;  // SDoc+
-            var companies = F<GridView>(f, "GridViewCompanies");
-            companies.SelectRow(0);
-            companies.SelectRow(1);
+            // PRUEBAS alone, DEMO added and taken away again, then both, from DEMO (the focused row) to PRUEBAS.
+            var quantities = new List<string>();
+            foreach (var (row, keys) in new[] { (1, Keys.None), (0, Keys.Control), (0, Keys.Control), (1, Keys.Shift) })
+            {
+                ClickRow(F<GridControl>(f, "GridControlCompanies"), row, keys);
+                quantities.Add(F<TextEdit>(f, "TxtQuantity").Text);
+            }
             Next();
             F<CheckEdit>(f, "CheckEditHeLeido").Checked = true;
             Next();
             Next();
             await Until(() => !f.Visible);
-            return f.DialogResult;
+            return (f.DialogResult, string.Join(",", quantities));
         }
 
         static IEnumerable<Button> Buttons(Control c) =>
@@ -109,12 +113,13 @@ namespace Satty.Tests
             string vat = "B" + Unique();
             string guid = __Satty.GetSqlServerGuid(SqlAddress, SystemDb, "sa", "test", out _);
             var admin = Admin;
-            var (result, listed, details, apiKey) = Run(async () =>
+            var (result, quantities, listed, details, apiKey) = Run(async () =>
             {
                 var frm = new FrmLicences(admin);
                 frm.Show();
                 var result = DialogResult.None;
-                Answer(x => x is FrmOnboardingAssistant, async x => result = await OnboardAsync((FrmOnboardingAssistant)x, vat));
+                string quantities = null;
+                Answer(x => x is FrmOnboardingAssistant, async x => (result, quantities) = await OnboardAsync((FrmOnboardingAssistant)x, vat));
                 F<BarButtonItem>(frm, "BBI_LicencesCreate").PerformClick();
                 var view = F<GridView>(frm, "GridViewMyLicences");
                 __LicenceInfo Listed() => Enumerable.Range(0, view.RowCount).Select(i => (__LicenceInfo)view.GetRow(i)).FirstOrDefault(l => l.EndUserName == "Cliente " + vat);
@@ -122,11 +127,12 @@ namespace Satty.Tests
                 var lic = Listed();
                 frm.Close();
                 var endUser = await admin.GetOrganizationFromVatIdAsync(vat);
-                return (result, lic != null, await admin.GetLicenceDetailsAsync(lic?.LicenceULID ?? ""),
+                return (result, quantities, lic != null, await admin.GetLicenceDetailsAsync(lic?.LicenceULID ?? ""),
                         (await admin.GetApiKeyAsync(SattyTests.DocusApp, endUser.OrganizationULID))?.ApiKey);
             });
 
             Assert.Equal(DialogResult.OK, result);
+            Assert.Equal("1,2,1,2", quantities);
             Assert.True(listed);
             Assert.Equal(new[] { guid, "B99999999,A88888888" }, details.Select(d => d.ProductDetail));
             Assert.StartsWith("p2j_", apiKey);

@@ -101,6 +101,18 @@ namespace Satty.Tests
             for (int i = 0; i < 200 && !done(); i++) await Task.Delay(100);
         }
 
+        /// <summary>A left click on a row of a grid with the keys held (Control, Shift), in the message the mouse gives the grid's table.</summary>
+        public static void ClickRow(DevExpress.XtraGrid.GridControl grid, int row, Keys keys = Keys.None)
+        {
+            var table = grid.Controls.OfType<DataGridView>().Single();
+            var cell = table.GetCellDisplayRectangle(0, row, false);
+            var at = (IntPtr)((cell.Y + cell.Height / 2) << 16 | (cell.X + cell.Width / 2));
+            int mk = ((keys & Keys.Control) != 0 ? 0x8 : 0) | ((keys & Keys.Shift) != 0 ? 0x4 : 0);
+            var wndProc = typeof(Control).GetMethod("WndProc", BindingFlags.Instance | BindingFlags.NonPublic);
+            wndProc.Invoke(table, new object[] { Message.Create(table.Handle, 0x201, (IntPtr)(mk | 0x1), at) });   // WM_LBUTTONDOWN
+            wndProc.Invoke(table, new object[] { Message.Create(table.Handle, 0x202, (IntPtr)mk, at) });           // WM_LBUTTONUP
+        }
+
         /// <summary>A private field of a form (its controls).</summary>
         public static T F<T>(object o, string name) =>
             (T)o.GetType().GetField(name, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(o);

@@ -191,6 +191,8 @@ namespace DevExpress.XtraLayout
     {
         LayoutControlGroup root;
         int updating;
+        /// <summary>Holds the controls of the items not shown, which live on until shown again.</summary>
+        readonly Panel hidden = new Panel { Visible = false };
         public LayoutControl() { AutoScroll = true; Root = new LayoutControlGroup { GroupBordersVisible = false, TextVisible = false, Name = "Root" }; }
         public LayoutControlGroup Root { get => root; set { root = value; if (root != null) root.owner = this; Relayout(); } }
         public OptionsCustomizationForm OptionsCustomizationForm { get; } = new OptionsCustomizationForm();
@@ -203,9 +205,12 @@ namespace DevExpress.XtraLayout
         {
             if (updating > 0 || root == null) return;
             SuspendLayout();
-            var old = Controls.Cast<Control>().ToArray();
+            var old = Controls.Cast<Control>().Where(c => c != hidden).ToArray();
             var body = root.Build();
+            // Only the panels and captions built for the last layout go; the items' own controls stay, shown or hidden.
+            foreach (var c in Items.OfType<LayoutControlItem>().Select(i => i.Control).Where(c => c != null && !body.Contains(c))) hidden.Controls.Add(c);
             foreach (var c in old) { Controls.Remove(c); c.Dispose(); }
+            Controls.Add(hidden);
             Controls.Add(body);
             ResumeLayout();
         }

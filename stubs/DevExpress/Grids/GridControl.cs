@@ -1,5 +1,6 @@
 // Stands in for the DevExpress WinForms grid control (DevExpress.XtraGrid), not served by any registry:
 // a UserControl that shows its DataSource in a DataGridView through its main view.
+using System;
 using System.Collections;
 using System.Collections.ObjectModel;
 using System.ComponentModel;
@@ -17,7 +18,7 @@ namespace DevExpress.XtraGrid
         public const int NewItemRowHandle = int.MinValue + 1;
         public const int AutoFilterRowHandle = int.MinValue + 2;
 
-        internal readonly DataGridView Table = new DataGridView
+        internal readonly GridTable Table = new GridTable
         {
             Dock = DockStyle.Fill, AutoGenerateColumns = false, AllowUserToAddRows = false, AllowUserToDeleteRows = false,
             SelectionMode = DataGridViewSelectionMode.FullRowSelect, RowHeadersWidth = 24,
@@ -82,6 +83,28 @@ namespace DevExpress.XtraGrid
         }
 
         internal FindControl FindPanel => Controls.OfType<FindControl>().FirstOrDefault();
+    }
+
+    /// <summary>
+    /// The table that shows a grid's rows. A left click on a row, once the table has handled it, goes to the view with the
+    /// ctrl and shift keys that the click's message carries; the table's own selection meanwhile is the view's to set.
+    /// </summary>
+    internal class GridTable : DataGridView
+    {
+        const int WM_LBUTTONDOWN = 0x201, MK_SHIFT = 0x4, MK_CONTROL = 0x8;
+        internal bool Clicking { get; private set; }
+        internal event Action<int, Keys> RowClicked;
+
+        protected override void WndProc(ref Message m)
+        {
+            if (m.Msg != WM_LBUTTONDOWN) { base.WndProc(ref m); return; }
+            long at = m.LParam.ToInt64(), mk = m.WParam.ToInt64();
+            var hit = HitTest((short)at, (short)(at >> 16));
+            Clicking = true;
+            try { base.WndProc(ref m); } finally { Clicking = false; }
+            if (hit.RowIndex >= 0 && (hit.Type == DataGridViewHitTestType.Cell || hit.Type == DataGridViewHitTestType.RowHeader))
+                RowClicked?.Invoke(hit.RowIndex, ((mk & MK_CONTROL) != 0 ? Keys.Control : Keys.None) | ((mk & MK_SHIFT) != 0 ? Keys.Shift : Keys.None));
+        }
     }
 
     public class ViewRepositoryCollection : Collection<BaseView>

@@ -375,13 +375,14 @@ namespace DevExpress.XtraGrid.Views.Base
         }
 
         bool hooked;
-        void Hook(DataGridView t)
+        void Hook(GridTable t)
         {
             hooked = true;
-            t.CurrentCellChanged += (s, e) => { if (!syncing && Shown && t.CurrentCell != null && t.CurrentCell.RowIndex != focused) SetFocused(t.CurrentCell.RowIndex, false); };
+            t.CurrentCellChanged += (s, e) => { if (!syncing && !t.Clicking && Shown && t.CurrentCell != null && t.CurrentCell.RowIndex != focused) SetFocused(t.CurrentCell.RowIndex, false); };
+            t.RowClicked += RowClicked;
             t.SelectionChanged += (s, e) =>
             {
-                if (syncing || !Shown || !OptionsSelection.MultiSelect) return;
+                if (syncing || t.Clicking || !Shown || !OptionsSelection.MultiSelect) return;
                 selected.Clear();
                 foreach (DataGridViewRow r in t.SelectedRows) selected.Add(r.Index);
                 SelectionChanged?.Invoke(this, new SelectionChangedEventArgs(CollectionChangeAction.Refresh, GridControl.InvalidRowHandle));
@@ -397,6 +398,25 @@ namespace DevExpress.XtraGrid.Views.Base
             };
         }
         bool Shown => GridControl != null && GridControl.MainView == this;
+
+        /// <summary>
+        /// A click on a row focuses it; with MultiSelect it selects the row alone, ctrl adds or takes away the row, shift
+        /// selects the rows from the focused one to it; each click is a selection change.
+        /// </summary>
+        void RowClicked(int row, Keys keys)
+        {
+            if (!Shown || !IsValidRowHandle(row)) return;
+            bool multi = OptionsSelection.MultiSelect;
+            if (multi && (keys & Keys.Shift) != 0 && IsValidRowHandle(focused))
+            {
+                selected.Clear();
+                for (int i = Math.Min(focused, row); i <= Math.Max(focused, row); i++) selected.Add(i);
+            }
+            else if (multi && (keys & Keys.Control) != 0) { if (!selected.Remove(row)) selected.Add(row); }
+            else if (multi) { selected.Clear(); selected.Add(row); }
+            if (row != focused) SetFocused(row, true); else PushState();
+            if (multi) SelectionChanged?.Invoke(this, new SelectionChangedEventArgs(CollectionChangeAction.Refresh, GridControl.InvalidRowHandle));
+        }
 
         /// <summary>Shows the focused row and the selection in the grid's table.</summary>
         void PushState()
