@@ -81,7 +81,7 @@ Namespace DataForms
                     End If
                 ElseIf Fila Is Nothing Then
                     ' A master by id: written through the master too (which signs the row), read back by its id.
-                    Fila = _maestro.Table.GetRow(CType(_maestro.Nuevo(campos.ToArray(), valores.ToArray()), DataRow))
+                    Fila = _maestro.Table.GetRow(CType(_maestro.Nuevo(campos.ToArray(), valores.ToArray(), Nothing, True), DataRow))
                 Else
                     _maestro.Actualizar(Fila.Id, campos.ToArray(), valores.ToArray())
                     Fila.Invalidate()

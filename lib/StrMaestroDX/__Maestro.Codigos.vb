@@ -193,19 +193,19 @@ Partial Public Class __Maestro
 
     Private _columnas As DataColumnCollection
 
-    ''' <summary>Whether the table has the column (the user columns are signed only where the table keeps them).</summary>
+    ''' <summary>Whether the table keeps the user column as text (a user is signed by its code only there).</summary>
     Private Function TieneColumna(Columna As String) As Boolean
         If Columna = "" Then Return False
         If _columnas Is Nothing Then _columnas = Table.TableDefinition.GetSchemaTable()?.Columns
-        Return _columnas IsNot Nothing AndAlso _columnas.Contains(Columna)
+        Return _columnas IsNot Nothing AndAlso _columnas.Contains(Columna) AndAlso _columnas(Columna).DataType Is GetType(String)
     End Function
 
-    ''' <summary>Adds a row (the creation date and user filled in): the new row's code (a master by id: the row as stored).</summary>
-    Public Function Nuevo(Campos As String(), Valores As Object(), Optional Log As Object = Nothing) As Object
+    ''' <summary>Adds a row (the creation date and user filled in; Ordenar: its order column too): the new row's code (a master by id: the row as stored).</summary>
+    Public Function Nuevo(Campos As String(), Valores As Object(), Optional Log As Object = Nothing, Optional Ordenar As Boolean = False) As Object
         Dim def = Table.TableDefinition
         Dim c = Campos.ToList(), v = Valores.Select(AddressOf ValorSql).ToList()
         If TieneColumna(def.CreateUserColumn) AndAlso Not c.Contains(def.CreateUserColumn, StringComparer.OrdinalIgnoreCase) Then c.Add(def.CreateUserColumn) : v.Add(Usuario())
-        Dim fila = Table.InsertNewRow(c.ToArray(), v.ToArray(), True, _campoOrden <> "" AndAlso Not c.Contains(_campoOrden, StringComparer.OrdinalIgnoreCase), False)
+        Dim fila = Table.InsertNewRow(c.ToArray(), v.ToArray(), True, Ordenar OrElse _campoOrden <> "" AndAlso Not c.Contains(_campoOrden, StringComparer.OrdinalIgnoreCase), False)
         If def.IdColumn <> "" Then Return fila.GetDataRow
         Return DimeCodigo(fila.GetDataRow)
     End Function
