@@ -265,8 +265,12 @@ Partial Public Class __Core
         Public Function DimeDatosLote(Lote As String, n As Integer, s As String, ByRef Datos As DatosTrazabilidad) As Boolean
             Throw New NotImplementedException()
         End Function
+        ''' <summary>The packing date (Fecha, and as text) of the lot sent to the labeller for the article (the latest); "" when none was.</summary>
         Public Function DimeFechaEnvasadoBiz(Lote As String, CodArticulo As String, ByRef Fecha As Date) As String
-            Throw New NotImplementedException()
+            Dim f = _core.Db.GetQueryValueWithParameters("SELECT MAX(FechaEnvasado) FROM P_LotesEncolados WHERE Nombre=@p0 AND CodArticulo=@p1 AND FechaAnulacion IS NULL", Lote, CodArticulo)
+            If Not IsDate(f) Then Return ""
+            Fecha = CDate(f)
+            Return Format(Fecha, "d")
         End Function
         Public Function ImportarPaletsAutomaticos(ByRef Errores As String, n As Integer) As Boolean
             Throw New NotImplementedException()

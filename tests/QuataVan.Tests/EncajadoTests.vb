@@ -139,13 +139,13 @@ Public Class EncajadoTests
     Public Sub SinLoteSeOfrecenLosLotesEncoladosDelDia()
         Dim f = Abrir(False)
         Dim lotes As String() = Nothing
-        ' F3 with no lot: it says so and offers today's queued lots of the article.
+        ' F3 with no lot: it says so and offers today's queued lots of the article; the one chosen is the pallet's.
         Apretar(f, "BFinalizarPale", LineaEncajado.Boton(DialogResult.OK), Sub(g)
                                                                               lotes = Filas(Buscar(Of DevExpress.XtraGrid.GridControl)(g, "GridLista")).Select(Function(r) r("LOTE").ToString()).ToArray()
-                                                                              g.Close()
-                                                                          End Sub)
-        LineaEncajado.Esperar(Function() lotes IsNot Nothing)
+                                                                              LineaEncajado.Elegir("LOTE", "L21001")(g)
+                                                                          End Sub, LineaEncajado.Escribir("10"), LineaEncajado.Escribir("80"))
         Assert.Contains("L21001", lotes)
+        Assert.Equal("L21001", QV.Core.Db.GetQueryValue_s("SELECT Lote2 FROM ELEM_RECEPCION WHERE COD_PALET='" & Texto(f, "LPaletStr") & "'"))
     End Sub
 
     <Fact>
