@@ -193,18 +193,18 @@ Partial Public Class __Maestro
 
     Private _columnas As DataColumnCollection
 
-    ''' <summary>Whether the table keeps the user column as text (a user is signed by its code only there).</summary>
-    Private Function TieneColumna(Columna As String) As Boolean
-        If Columna = "" Then Return False
+    ''' <summary>Signs the user column Columna with the user's code where the table keeps it as text and Campos don't set it.</summary>
+    Private Sub Firmar(Columna As String, Campos As List(Of String), Valores As List(Of Object))
+        If Columna = "" OrElse Campos.Contains(Columna, StringComparer.OrdinalIgnoreCase) Then Return
         If _columnas Is Nothing Then _columnas = Table.TableDefinition.GetSchemaTable()?.Columns
-        Return _columnas IsNot Nothing AndAlso _columnas.Contains(Columna) AndAlso _columnas(Columna).DataType Is GetType(String)
-    End Function
+        If _columnas IsNot Nothing AndAlso _columnas.Contains(Columna) AndAlso _columnas(Columna).DataType Is GetType(String) Then Campos.Add(Columna) : Valores.Add(Usuario())
+    End Sub
 
     ''' <summary>Adds a row (the creation date and user filled in; Ordenar: its order column too): the new row's code (a master by id: the row as stored).</summary>
     Public Function Nuevo(Campos As String(), Valores As Object(), Optional Log As Object = Nothing, Optional Ordenar As Boolean = False) As Object
         Dim def = Table.TableDefinition
         Dim c = Campos.ToList(), v = Valores.Select(AddressOf ValorSql).ToList()
-        If TieneColumna(def.CreateUserColumn) AndAlso Not c.Contains(def.CreateUserColumn, StringComparer.OrdinalIgnoreCase) Then c.Add(def.CreateUserColumn) : v.Add(Usuario())
+        Firmar(def.CreateUserColumn, c, v)
         Dim fila = Table.InsertNewRow(c.ToArray(), v.ToArray(), True, Ordenar OrElse _campoOrden <> "" AndAlso Not c.Contains(_campoOrden, StringComparer.OrdinalIgnoreCase), False)
         If def.IdColumn <> "" Then Return fila.GetDataRow
         Return DimeCodigo(fila.GetDataRow)
@@ -218,7 +218,7 @@ Partial Public Class __Maestro
             Dim c = Campos.ToList(), v = Valores.Select(AddressOf ValorSql).ToList()
             If Not SinFechas Then
                 If def.UpdateDateColumn <> "" AndAlso Not c.Contains(def.UpdateDateColumn, StringComparer.OrdinalIgnoreCase) Then c.Add(def.UpdateDateColumn) : v.Add(Date.Now)
-                If TieneColumna(def.UpdateUserColumn) AndAlso Not c.Contains(def.UpdateUserColumn, StringComparer.OrdinalIgnoreCase) Then c.Add(def.UpdateUserColumn) : v.Add(Usuario())
+                Firmar(def.UpdateUserColumn, c, v)
             End If
             Dim sets = String.Join(",", c.Select(Function(x, i) x & "=@p" & i))
             Return Db.ExecuteWithParameters("UPDATE " & Tabla & " SET " & sets & " WHERE " & Condicion(Codigo), v.ToArray()) > 0

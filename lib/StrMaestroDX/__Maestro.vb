@@ -84,8 +84,7 @@ Partial Public Class __Maestro
     ''' <summary>Sets Campos of the row Id to Valores (its modification date and user too); the texts "NULL" and "GETDATE()" stand for those SQL values.</summary>
     Public Function Actualizar(Id As Integer, Campos As String(), Valores As Object()) As Boolean
         Dim c = Campos.ToList(), v = Valores.Select(AddressOf ValorSql).ToList()
-        Dim usuario = Table.TableDefinition.UpdateUserColumn
-        If TieneColumna(usuario) AndAlso Not c.Contains(usuario, StringComparer.OrdinalIgnoreCase) Then c.Add(usuario) : v.Add(Me.Usuario())
+        Firmar(Table.TableDefinition.UpdateUserColumn, c, v)
         Return Table.UpdateRow(Id, c.ToArray(), v.ToArray())
     End Function
 

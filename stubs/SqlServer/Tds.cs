@@ -10,8 +10,7 @@ using System.Text;
 /// <summary>An error that goes back to the client as a TDS ERROR token (SqlException there).</summary>
 sealed class SqlError : Exception
 {
-    public SqlError(string m, int number = 50000) : base(m) { Number = number; }
-    public int Number { get; }
+    public SqlError(string m) : base(m) { }
     /// <summary>SQL Server's error 242: a DATETIME outside 1753-01-01 to 9999-12-31 23:59:59.997.</summary>
     public const string FueraDeRango = "The conversion of a varchar data type to a datetime data type resulted in an out-of-range value.";
 }
