@@ -82,11 +82,11 @@ Partial Public Class __NE
         Dim tipoProveedor = DbEmpresa.GetValue_s(DbEmpresa.GetQueryValueWithParameters("SELECT TIPIVA FROM PROVEED WHERE CODPRO = @p0", Proveedor)).Trim()
         Dim exento = DbEmpresa.GetValue_s(DbEmpresa.GetQueryValueWithParameters("SELECT MIN(TIPIVA) FROM TIPOIVA WHERE PORIVA = 0")).Trim()
         Dim tipos = lineas.ToDictionary(Function(i) i, Function(i) If(TiposIva(i) <> "", TiposIva(i), If(Articulos(i) <> "", tipoProveedor, exento)))
-        ' The total as a3ERP works it out, money rounded half away from zero: each line's base, and the VAT of each type
-        ' on the base of its lines.
+        ' The total as FrmDoc adds it up, money rounded half away from zero: each line's base rounded, and its VAT from that
+        ' base, the sum rounded (what a3ERP books under its own rule comes back in TotalDoc).
         Dim redondear = Function(d As Decimal) Math.Round(d, 2, MidpointRounding.AwayFromZero)
         Dim bases = lineas.Select(Function(i) (Tipo:=tipos(i), Base:=redondear(CDec(Cantidades(i)) * CDec(Precios(i)) * (1 - CDec(Dto1(i)) / 100) * (1 - CDec(Dto2(i)) / 100) * (1 - CDec(Dto3(i)) / 100) * (1 - CDec(Dto4(i)) / 100))))
-        Dim calculado = bases.GroupBy(Function(b) b.Tipo).Sum(Function(g) g.Sum(Function(b) b.Base) + redondear(g.Sum(Function(b) b.Base) * CDec(StrNax.DB_IvaDimePorcentaje(DbEmpresa, g.Key)) / 100))
+        Dim calculado = redondear(bases.GroupBy(Function(b) b.Tipo).Sum(Function(g) g.Sum(Function(b) b.Base) * (1 + CDec(StrNax.DB_IvaDimePorcentaje(DbEmpresa, g.Key)) / 100)))
         If Math.Abs(calculado - CDec(Total)) > MaximaDiferencia + 0.005 Then
             Throw New Exception($"Las líneas suman {calculado:N2} y el total del documento es {CDec(Total):#,##0.00####}")
         End If

@@ -246,7 +246,7 @@ namespace a3ERPActiveX
 
         /// <summary>
         /// The journal entry of a new invoice, its number in the header: a purchase debits the lines' accounts (the
-        /// article's purchase account when the line names none) and the VAT supported and credits the supplier; a sale
+        /// article's purchase account when the line names none) and the VAT supported and credits the supplier's own account; a sale
         /// the other way round, on the sales accounts, the VAT charged and the customer.
         /// </summary>
         object[][] Entry(DataRow h, List<DataRow> lines)
@@ -256,10 +256,10 @@ namespace a3ERPActiveX
             string Account(string prefix) => Convert.ToString(Data.Value("SELECT MIN(CUENTA) FROM CUENTAS WHERE CUENTA LIKE @p0", prefix + "%"));
             string LineAccount(DataRow l) => l.Table.Columns.Contains("CUENTA") && !string.IsNullOrWhiteSpace(l["CUENTA"].ToString()) ? l["CUENTA"].ToString()
                 : _compra && l["CODART"] != DBNull.Value ? Convert.ToString(Data.Value("SELECT CTACOMPRA FROM ARTICULO WHERE LTRIM(CODART)=@p0", l["CODART"].ToString().Trim())) : "";
-            string party = Convert.ToString(Data.Value($"SELECT CUENTA FROM {(_compra ? "PROVEED" : "CLIENTES")} WHERE LTRIM(COD{Side})=@p0", h["COD" + Side].ToString().Trim()));
+            string party = MaestroClass.PartyAccount(Data, Side, h["COD" + Side]);
             var amounts = lines.GroupBy(l => LineAccount(l) is string a && a != "" ? a : Account(_compra ? "600" : "700")).Select(g => (g.Key, g.Sum(l => Convert.ToDecimal(l["BASELIN"])), _compra))
                 .Append((Account(_compra ? "472" : "477"), Convert.ToDecimal(h["TOTIVA"]), _compra))
-                .Append((party != "" ? party : Account(_compra ? "400" : "430"), Convert.ToDecimal(h["TOTDOC"]), !_compra));
+                .Append((party, Convert.ToDecimal(h["TOTDOC"]), !_compra));
             string text = "Fra. " + h["REFERENCIA"];
             return amounts.Where(a => a.Item2 != 0).Select(a => new object[] { number, h["FECHA"], a.Item1, text, a.Item3 ? a.Item2 : 0, a.Item3 ? 0 : a.Item2 }).ToArray();
         }

@@ -1,6 +1,6 @@
 // Stands in for the a3ERP automation component (see Enlace.cs). This file: the masters (suppliers, customers,
 // articles, accounts, banks, payment methods and documents, journal entries), read and written row by row in the
-// active company's database; a new customer or supplier with its account.
+// active company's database; a new customer or supplier with its account (opened when it comes without one).
 using System;
 using System.Collections.Generic;
 using System.Data;
@@ -142,13 +142,30 @@ namespace a3ERPActiveX
             {
                 Data.Execute($"INSERT INTO {_table} (" + string.Join(",", cols.Select(c => c.ColumnName)) + ") VALUES (" + string.Join(",", cols.Select((c, i) => "@p" + i)) + ")", values.ToArray());
                 // A new customer or supplier has its account opened, named after it.
-                string side = _table == "PROVEED" ? "PRO" : _table == "CLIENTES" ? "CLI" : null, cuenta = side == null ? "" : Convert.ToString(_current["CUENTA"]).Trim();
-                if (cuenta != "" && Convert.ToInt32(Data.Value("SELECT COUNT(*) FROM CUENTAS WHERE CUENTA=@p0", cuenta)) == 0)
-                    Data.Execute("INSERT INTO CUENTAS (CUENTA, DESCCUE) VALUES (@p0, @p1)", cuenta, Convert.ToString(_current["NOM" + side]).Trim());
+                if (_table == "PROVEED" || _table == "CLIENTES") PartyAccount(Data, _table == "PROVEED" ? "PRO" : "CLI", key);
             }
             Estado = EstadoMaestro.EsActivo;
             Load(key);
         });
+
+        /// <summary>
+        /// The account of a customer (side CLI) or supplier (PRO), opened with its name: the one it has or, when it has none,
+        /// 430 or 400 and its code in five digits (customer 31: 43000031), stored on it.
+        /// </summary>
+        internal static string PartyAccount(Db data, string side, object code)
+        {
+            string table = side == "PRO" ? "PROVEED" : "CLIENTES", codigo = Convert.ToString(code).Trim();
+            var row = data.Row($"SELECT CUENTA, NOM{side} FROM {table} WHERE LTRIM(COD{side})=@p0", codigo);
+            string cuenta = Convert.ToString(row?["CUENTA"]).Trim();
+            if (cuenta == "")
+            {
+                cuenta = (side == "PRO" ? "400" : "430") + codigo.PadLeft(5, '0');
+                data.Execute($"UPDATE {table} SET CUENTA=@p0 WHERE LTRIM(COD{side})=@p1", cuenta, codigo);
+            }
+            if (Convert.ToInt32(data.Value("SELECT COUNT(*) FROM CUENTAS WHERE CUENTA=@p0", cuenta)) == 0)
+                data.Execute("INSERT INTO CUENTAS (CUENTA, DESCCUE) VALUES (@p0, @p1)", cuenta, Convert.ToString(row?["NOM" + side]).Trim());
+            return cuenta;
+        }
 
         public void Borrar() => Session.Run(() =>
         {

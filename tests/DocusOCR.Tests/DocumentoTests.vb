@@ -239,6 +239,39 @@ Public Class DocumentoTests
     End Sub
 
     <Fact>
+    Public Sub ADocumentOfTwoVatRatesPostsAsTheFormAddsItsLines()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            Escribir(doc, "TProveedor", "1")
+            Escribir(doc, "TFecha", New Date(2023, 5, 10).ToShortDateString())
+            Escribir(doc, "TReferencia", "FC-2IVA")
+            Escribir(doc, "TTotal", "23")
+            ' Two lines of 10.02, at 10% and 21%: base 20.04, VAT 1.002 + 2.1042, total 23.15; the ERP rounds the VAT of
+            ' each type, 1.00 + 2.10, and books 23.14.
+            Run(Sub()
+                    Dim g = Lineas(doc).StrGr
+                    g.Item(6, 0).Value = 10.02
+                    g.Item(13, 0).Value = "RED10"
+                    g.Rows.Add()
+                    Dim i = g.RowCount - 2
+                    g.Item(2, i).Value = "CHA001"
+                    g.Item(5, i).Value = 1
+                    g.Item(6, i).Value = 10.02
+                End Sub)
+            Assert.Equal(Format(23.15, "#,###,##0.00"), Texto(doc, "LTotal"))
+            Assert.Empty(Avisos(Sub() Invocar(doc, "FMain_KeyDown", doc, New KeyEventArgs(Keys.F3))))
+            Dim h = Fila(doc, "SELECT IDFACC, TOTDOC FROM CABEFACC WHERE REFERENCIA = @p0", "FC-2IVA")
+            Assert.Equal(23.14D, CDec(h("TOTDOC")))
+            Assert.Equal({"ORD21 10.02", "RED10 10.02"}, Run(Function() doc.NXE.DbEmpresa.GetDataTableWithParameters("SELECT TIPIVA, BASELIN FROM LINEFACT WHERE IDFACC = @p0 ORDER BY TIPIVA", h("IDFACC")).
+                         Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString() & " " & CDec(r(1)).ToString(Globalization.CultureInfo.InvariantCulture)).ToArray()))
+            Assert.Equal(Format(23.14, "#,###,##0.00"), Texto(doc, "LTotalDoc"))
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AClosedDocumentWindowTakesItsTabAwayAndAnyCompanySwitchQuietly()
         Dim f As FrmMain = Nothing
         Dim doc = Abrir(f)

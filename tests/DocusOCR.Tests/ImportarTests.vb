@@ -60,6 +60,26 @@ Public Class ImportarTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ANewSupplierOrCustomerWithoutAnAccountHasItsOwnOpenedAndItsInvoiceIsBookedOnIt()
+        Dim f = Abrir()
+        Try
+            Buzon("Proveedores", "CODPRO;NOMPRO;NIFPRO;TIPIVA", "20;SUMINISTROS VEINTE S.L.;B20000020;ORD21")
+            Buzon("Clientes", "CODCLI;NOMCLI;NIFCLI;CUENTA", "31;CLIENTE TREINTA Y UNO S.A.;A31000031;")
+            Dim aviso = Mensaje()
+            Pulsar(f, "BBI_ImportarBuzones")
+            Assert.Equal("Finalizado Ok", Esperar(aviso))
+            Assert.Equal({"40000020 SUMINISTROS VEINTE S.L.", "43000031 CLIENTE TREINTA Y UNO S.A."},
+                         Valores(f, "SELECT C.CUENTA, C.DESCCUE FROM CUENTAS C WHERE C.CUENTA IN (SELECT CUENTA FROM PROVEED WHERE CODPRO = '20' UNION SELECT CUENTA FROM CLIENTES WHERE CODCLI = '31') ORDER BY C.CUENTA"))
+
+            Buzon("Facturas", "FECHA;REFERENCIA;CODPRO;CODART;UNIDADES;PRECIO;TIPIVA", "2023-03-05;V-20;20;CHA001;1;55;EXE")
+            Assert.Equal("1 facturas importadas", Importar(f, "BBI_ImportarFacturas", "Facturas"))
+            Assert.Equal({"40000020 55"}, Valores(f, "SELECT A.CUENTA, A.HABER FROM APUNTES A JOIN CABEFACC H ON H.NUMAPUNTE = A.NUMAPUNTE WHERE H.REFERENCIA = 'V-20' AND A.HABER <> 0"))
+        Finally
+            Cerrar(f)
+        End Try
+    End Sub
+
     ''' <summary>Presses "Importar" in the import window of the mailbox's file when it shows, then closes it; what the import said.</summary>
     Private Shared Function Importar(f As FrmMain, boton As String, archivo As String) As String
         Dim aviso = Mensaje()
