@@ -375,11 +375,11 @@ Partial Public Class FEncajado
                     ' The first lot reuses the existing pallet record and also clears UsuBloqueo;
                     ' every other lot gets a new partial record tied to this pallet code.
                     If i = 0 Then
-                        'Actualizamos el actual palet con los datos que se han etiquetado en las cajas y las unidades finales: (tb recalcularemos las taras)
+                        'Actualizamos el actual palet con los datos que se han etiquetado en las cajas y las unidades finales: (tb recalcularemos las taras y el peso bruto)
                         'Solo asignamos las cajas y las uds al primer elemento de ese palet bloqueado, en los siguientes, se completará su cajas y uds al dividir el elemento si hay mas de 1 lote o al asociar a su lote:
                         If _StrP.Core.Empresa.ProduccionElementos.Actualizar({idPaleUnico},
-                                                                         {"NUM_BULTOS", "NumCajas", "CONT_ET", "NumUnidades", "TaraCajas", "TaraUnidades", "TARA", "TaraOrigen", "TaraDestino", "FECHA_PROD", "UsuBloqueo"},
-                                                                         {arrCajas(i), arrCajas(i), arrUnidades(i), arrUnidades(i), cajasTara, udsTara, tara, tara, tara, Now, "NULL"}) Then
+                                                                         {"NUM_BULTOS", "NumCajas", "CONT_ET", "NumUnidades", "TaraCajas", "TaraUnidades", "TARA", "TaraOrigen", "TaraDestino", "PESO_BRUTO", "FECHA_PROD", "UsuBloqueo"},
+                                                                         {arrCajas(i), arrCajas(i), arrUnidades(i), arrUnidades(i), cajasTara, udsTara, tara, tara, tara, tara + CDec(_producto.CalculaPesoNeto(_articulo, arrUnidades(i))), Now, "NULL"}) Then
 
                         End If
                     Else
@@ -413,6 +413,8 @@ Partial Public Class FEncajado
                 _StrP.Core.Utilidades.W_Ok("No sacamos etiqueta cuando hay 0 cajas", 0)
             End If
 
+            ' The order and the work order count the boxes and units the pallet ends with, not the queued ones.
+            _Pale_prod.cajas = cajasReales : _Pale_prod.unidades = udsReales
             ' The lot list is read above, so it must only be cleared after the split and the
             ' refresh have been done.
             PermitirDatosRobot(False)

@@ -54,9 +54,8 @@ Partial Public Class __Core
             ''' <summary>
             ''' A new pallet of the packing line: one element a lot (their boxes, the units of full boxes, the last lot the rest),
             ''' under the code SSCC (when empty it gets the line's next pallet code, ended by the wrapping recipe NumEnfardado),
-            ''' packed on Fecha, at Ubicacion, for the order; its boxes, units and weight counted as produced on the order's
-            ''' product line. A manual pallet is labelled at once (a robot's when it finishes). Its elements' IDs; Nothing when one
-            ''' could not be written.
+            ''' packed on Fecha, at Ubicacion, for the order. A manual pallet is labelled (and counted on the order) at once, a
+            ''' robot's when it finishes, with the boxes it ends with. Its elements' IDs; Nothing when one could not be written.
             ''' </summary>
             Public Function NuevoPaletCYE(LineaProduccion As String, Fecha As Date, Exp As DefExpedicion, Art As DefArticulo, Cajas As Integer, Unidades As Integer,
                                           OrdenProd As String, OrdenTrabajo As String, Lotes As String(), CajasLote As Integer(), Ubicacion As String, Manual As Boolean,
@@ -75,11 +74,6 @@ Partial Public Class __Core
                     If id = "" Then Return Nothing
                     ids.Add(id)
                 Next
-                If pt IsNot Nothing Then
-                    _core.Db.ExecuteWithParameters("UPDATE P_OrdenProdPt SET UnidadesProd=COALESCE(UnidadesProd,0)+@p0, CajasProd=COALESCE(CajasProd,0)+@p1," &
-                                                   " PalesProd=COALESCE(PalesProd,0)+1, kgProd=COALESCE(kgProd,0)+@p2 WHERE OrdenProd=@p3 AND Plantilla=@p4 AND Fase=@p5 AND Linea=@p6 AND Detalle=@p7",
-                                                   Unidades, Cajas, CDec(CalculaPesoNeto(Art, Unidades)), pt("OrdenProd"), pt("Plantilla"), pt("Fase"), pt("Linea"), pt("Detalle"))
-                End If
                 If Manual Then EtiquetarPaletCYE(If(ids.Count > 1, SSCC, ids(0)), Exp, Art, Cajas, Unidades, OrdenProd, OrdenTrabajo, SSCC)
                 Return ids.ToArray()
             End Function
@@ -103,11 +97,18 @@ Partial Public Class __Core
             End Function
 
             ''' <summary>
-            ''' Prints the label of a packed pallet at the line's label printer: of the element Id, or of the whole pallet when Id is
-            ''' its code (several lots); UltimoIdEtiquetado remembers it.
+            ''' The pallet is made: its boxes, units and weight count as produced on the order's product line (a label printed again,
+            ''' with no order, counts nothing), and its label is printed at the line's label printer: of the element Id, or of the
+            ''' whole pallet when Id is its code (several lots); UltimoIdEtiquetado remembers it.
             ''' </summary>
             Public Function EtiquetarPaletCYE(Id As String, Exp As DefExpedicion, Art As DefArticulo, Cajas As Integer, Unidades As Integer, OrdenProd As String,
                                               OrdenTrabajo As String, Palet As String) As Boolean
+                Dim pt = LineaPT(OrdenProd, OrdenTrabajo, Art.codArticulo, Exp.codPedido)
+                If pt IsNot Nothing Then
+                    _core.Db.ExecuteWithParameters("UPDATE P_OrdenProdPt SET UnidadesProd=COALESCE(UnidadesProd,0)+@p0, CajasProd=COALESCE(CajasProd,0)+@p1," &
+                                                   " PalesProd=COALESCE(PalesProd,0)+1, kgProd=COALESCE(kgProd,0)+@p2 WHERE OrdenProd=@p3 AND Plantilla=@p4 AND Fase=@p5 AND Linea=@p6 AND Detalle=@p7",
+                                                   Unidades, Cajas, CDec(CalculaPesoNeto(Art, Unidades)), pt("OrdenProd"), pt("Plantilla"), pt("Fase"), pt("Linea"), pt("Detalle"))
+                End If
                 Dim ok = If(_core.Empresa.ProduccionElementos.Existe(Id), _core.Empresa.ProduccionElementos.EnviarEtiqueta("", Id, "ZEBRA", _info),
                             _core.Empresa.ProduccionAgrupaciones.SacarEtiquetaAgrupacion(Id, If(Exp.codPedido, ""), False))
                 If ok Then UltimoIdEtiquetado = Id

@@ -131,17 +131,18 @@ Partial Public Class __Core
                     End Sub
 
                     ''' <summary>
-                    ''' The lots of the list ("lot xBoxes" each) with their boxes and units (full boxes, the last lot the units
-                    ''' left); Traza tells when their boxes are not the pallet's.
+                    ''' The lots of the list ("lot xBoxes" each) with their boxes and units (full boxes, the last lot the boxes and
+                    ''' units left); Traza tells when the list's boxes are not the pallet's.
                     ''' </summary>
                     Public Function CalcularArrayLotes(Lista As DevExpress.XtraEditors.ListBoxControl, Cajas As Integer, Unidades As Integer, ByRef Lotes As String(),
                                                        ByRef CajasLote As Integer(), ByRef UnidadesLote As Integer(), UnidadesCaja As Integer, ByRef Traza As String) As Boolean
                         Dim items = Enumerable.Range(0, Lista.Items.Count).Select(Function(i) Lista.Items(i).ToString()).ToArray()
                         Lotes = items.Select(Function(t) SL.Datos.VCad(t, " x")).ToArray()
                         CajasLote = items.Select(Function(t) CInt(Val(t.Substring(Math.Max(0, t.LastIndexOf(" x") + 2))))).ToArray()
+                        Traza = If(Lotes.Length = 0 OrElse CajasLote.Sum() = Cajas, "", "Las cajas de los lotes (" & CajasLote.Sum() & ") no son las del palet (" & Cajas & ")")
+                        If CajasLote.Length > 0 Then CajasLote(CajasLote.Length - 1) = Cajas - CajasLote.Take(CajasLote.Length - 1).Sum()
                         UnidadesLote = CajasLote.Select(Function(c) c * UnidadesCaja).ToArray()
                         If UnidadesLote.Length > 0 Then UnidadesLote(UnidadesLote.Length - 1) = Unidades - UnidadesLote.Take(UnidadesLote.Length - 1).Sum()
-                        Traza = If(Lotes.Length = 0 OrElse CajasLote.Sum() = Cajas, "", "Las cajas de los lotes (" & CajasLote.Sum() & ") no son las del palet (" & Cajas & ")")
                         Return Traza = ""
                     End Function
                 End Class

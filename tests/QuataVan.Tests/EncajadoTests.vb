@@ -75,14 +75,18 @@ Public Class EncajadoTests
         ' The robot's state as its PLC tells it (3: Preparado).
         LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LEstadoRobot").Text = "Preparado")
         Apretar(f, "BUltimoEncolado")
-        Apretar(f, "BFinalizarPale", LineaEncajado.Escribir("3"), LineaEncajado.Escribir("24"))
+        Dim pedido = Function() QV.Core.Db.GetDataRow("SELECT CajasProd, UnidadesProd FROM P_OrdenProdPt WHERE OrdenTrabajo='OT-0000001'").ItemArray.Select(Function(x) CInt(x)).ToArray()
+        Dim antes = pedido()
+        Apretar(f, "BFinalizarPale", LineaEncajado.Escribir("6"), LineaEncajado.Escribir("48"))
         ' Queued to the robot: order 1, the pallet's code, its boxes, the robot's box number, article and lot.
         Dim palet = _l.LeerTexto(LineaEncajado.DB_ROBOT, 162, 20)
         Assert.Equal(palet, Texto(f, "LPaletStr"))
-        Assert.Equal({1, 3, 1}, {_l.LeerInt(LineaEncajado.DB_ROBOT, 160), _l.LeerInt(LineaEncajado.DB_ROBOT, 182), _l.LeerInt(LineaEncajado.DB_ROBOT, 184)})
+        Assert.Equal({1, 6, 1}, {_l.LeerInt(LineaEncajado.DB_ROBOT, 160), _l.LeerInt(LineaEncajado.DB_ROBOT, 182), _l.LeerInt(LineaEncajado.DB_ROBOT, 184)})
         Assert.Equal("1001L21001", _l.LeerTexto(LineaEncajado.DB_ROBOT, 186, 20) & _l.LeerTexto(LineaEncajado.DB_ROBOT, 206, 20))
         Assert.Equal("ROBOT_1", QV.Core.Db.GetQueryValue_s("SELECT USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET='" & palet & "'"))
-        ' The robot starts it, its camera reads two boxes of lot L21001 and one of L21002, it places the 3 boxes and finishes it.
+        ' The order line counts the pallet when it ends, not when queued.
+        Assert.Equal(antes, pedido())
+        ' The robot starts it, its camera reads two boxes of lot L21001 and one of L21002, it places 5 boxes and finishes it.
         _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, palet)
         _l.EscribirInt(LineaEncajado.DB_ROBOT, 24, 1)
         LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LPaletRobot").Text = palet)
@@ -92,21 +96,28 @@ Public Class EncajadoTests
             _l.EscribirInt(LineaEncajado.DB_ROBOT, 52, 1)
             LineaEncajado.Esperar(Function() _l.LeerInt(LineaEncajado.DB_ROBOT, 52) = 0)
         Next
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 22, 3)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, 22, 5)
         _l.EscribirInt(LineaEncajado.DB_ROBOT, 26, 1)
-        LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LPaleCajasProd").Text = "3")
+        LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LPaleCajasProd").Text = "5")
         _l.EscribirTexto(LineaEncajado.DB_ROBOT, 30, 20, palet)
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 50, 3)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, 50, 5)
         _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
         _l.EscribirInt(LineaEncajado.DB_ROBOT, 28, 1)
-        LineaEncajado.Esperar(Function() _l.EtiquetasImpresas().Any(Function(t) t.Contains(palet)))
+        ' Fewer boxes than a full pallet: labelled by hand at the wrapping line, under the code of recipe revision 0.
+        palet = palet.Remove(palet.Length - 1) & "0"
+        LineaEncajado.Esperar(Function() _l.EtiquetasImpresas().Any(Function(t) t.Contains(palet) AndAlso t.Contains("Cajas: 5")))
         Assert.Equal(0, _l.LeerInt(LineaEncajado.DB_ROBOT, 28))
-        ' An element a lot, free again, with the boxes and units of the pallet; each box's tare (0.45 kg) in TaraCajas of the first.
-        Dim e = QV.Core.Db.GetDataTableWithParameters("SELECT Lote2, NUM_BULTOS, CONT_ET, TaraCajas, USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET=@p0 ORDER BY ID", palet).Rows.Cast(Of DataRow)().ToArray()
-        Assert.Equal({"L21001:2:16", "L21002:1:8"}, e.Select(Function(r) r("Lote2").ToString() & ":" & r("NUM_BULTOS").ToString() & ":" & r("CONT_ET").ToString()))
+        ' An element a lot, free again, the last lot with the boxes and units left; each box's tare (0.45 kg) in TaraCajas of
+        ' the first; each gross weight that of its units (0.5 kg) and tares, the pallet's (18.5 kg) on the first.
+        Dim e = QV.Core.Db.GetDataTableWithParameters("SELECT Lote2, NUM_BULTOS, CONT_ET, PESO_BRUTO, TaraCajas, USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET=@p0 ORDER BY ID", palet).Rows.Cast(Of DataRow)().ToArray()
+        Assert.Equal({"L21001:2:16", "L21002:3:24"}, e.Select(Function(r) r("Lote2").ToString() & ":" & r("NUM_BULTOS").ToString() & ":" & r("CONT_ET").ToString()))
+        Assert.Equal({27.4D, 13.35D}, e.Select(Function(r) CDec(r("PESO_BRUTO"))))
         Assert.Equal(CDec(e(0)("NUM_BULTOS")) * 0.45D, CDec(e(0)("TaraCajas")))
         Assert.All(e, Sub(r) Assert.Equal("", r("USUBLOQUEO").ToString()))
         Assert.Equal("", Texto(f, "LPaletRobot"))
+        ' The order line made the 5 boxes and 40 units the pallet ended with, and the window says so.
+        Assert.Equal({antes(0) + 5, antes(1) + 40}, pedido())
+        Assert.Equal(CStr(antes(0) + 5), Texto(f, "LPedCajasProd"))
     End Sub
 
     <Fact>
