@@ -13,10 +13,10 @@ Partial Public Class __Core
                 Private Shared ReadOnly Cantidades As String() = {"Unidades", "Cajas", "Pales", "Peso_kg"}
                 Private Shared ReadOnly Producidas As String() = {"UnidadesProd", "CajasProd", "PalesProd", "kgProd"}
 
-                ''' <summary>The lines (alias P) with their article (A) and order (OP), for a WHERE to follow.</summary>
+                ''' <summary>The lines (alias P, whose customer and centre answer also as CodCliente, CodCentro) with their article (A) and order (OP), for a WHERE to follow.</summary>
                 Public Function DimeSqlListaDetallePT() As String
                     Return "SELECT P.*,P.Peso_kg kg,A.NOMBRE NombreArticulo,A.Clase,A.Tipo_Articulo TipoArticulo,OP.Fecha FechaProduccion,OP.Estado EstadoOrden" &
-                           " FROM " & Tabla & " P LEFT JOIN ARTICULOS A ON A.COD_ARTICULO=P.CodArticulo LEFT JOIN P_OrdenProd OP ON OP.OrdenProd=P.OrdenProd"
+                           " FROM (SELECT *,Cliente CodCliente,Centro CodCentro FROM " & Tabla & ") P LEFT JOIN ARTICULOS A ON A.COD_ARTICULO=P.CodArticulo LEFT JOIN P_OrdenProd OP ON OP.OrdenProd=P.OrdenProd"
                 End Function
 
                 ''' <summary>Whether the line may still be changed: it is not yet in production.</summary>

@@ -89,12 +89,20 @@ Public Class PlanificacionTests
 
     <Fact>
     Public Sub OrdenDeCorteConLineasDePedidosSeleccionados()
+        ' A line of today's pending orders for another customer, which the picker's customer filter keeps apart.
+        QV.OrdenProdPt.Nuevo({"OrdenProd", "Plantilla", "Fase", "Linea", "Detalle", "Origen", "CodArticulo", "Unidades", "FechaEntrega", "Cliente", "Centro", "Estado"},
+                             {Pte(0), "Corte", "1", 9, 1, "Pedido", "1001", 80, Date.Today, "00777", "01", "Pendiente"})
         Run(Sub()
-                Dim codigo As String = Nothing, lineas As DataRow() = Nothing
+                Dim codigo As String = Nothing, lineas As DataRow() = Nothing, clientes As String() = Nothing
                 Responder(Of FOrdenCorte)(Sub(fc)
                                               Buscar(Of DevExpress.XtraEditors.TextEdit)(fc, "TNombre").Text = "Corte del pedido PV-0003"
                                               Buscar(Of DevExpress.XtraEditors.ButtonEdit)(fc, "TFecha").Text = Format(Date.Today, "d")
                                               Responder(Of FSeleccionarPedidos)(Sub(sp)
+                                                                                    Buscar(Of DevExpress.XtraEditors.ButtonEdit)(sp, "TCliente").Text = "00777"
+                                                                                    Pulsar(sp, "BBI_RellenaLista")
+                                                                                    clientes = Filas(Buscar(Of GridControl)(sp, "GridPedidos")).Select(Function(r) r("Cliente").ToString()).ToArray()
+                                                                                    Buscar(Of DevExpress.XtraEditors.ButtonEdit)(sp, "TCliente").Text = ""
+                                                                                    Pulsar(sp, "BBI_RellenaLista")
                                                                                     Seleccionar(Vista(sp, "GridPedidos"), "CodPedido", "PV-0003")
                                                                                     Pulsar(sp, "BBI_Aceptar")
                                                                                 End Sub)
@@ -105,6 +113,8 @@ Public Class PlanificacionTests
                                           End Sub)
                 Pulsar(Principal, "BBI_NuevaOrdenCorte")
                 Hasta(Function() lineas IsNot Nothing)
+                QV.OrdenProdPt.Borrar_C("Cliente='00777'")
+                Assert.Equal({"00777"}, clientes)
                 Assert.StartsWith("OPC-", codigo)
                 Assert.Equal("Corte del pedido PV-0003", QV.OrdenesProd.ValorCampo_s(codigo, "Nombre"))
                 Dim l = Assert.Single(lineas)
