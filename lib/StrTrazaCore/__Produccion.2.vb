@@ -34,10 +34,17 @@ Partial Public Class __Core
                     Return Estados.Inicio
                 End Function
 
-                ''' <summary>A new line (Filtro: the values it starts with) starts Pendiente, as the order's other new lines do.</summary>
+                ''' <summary>
+                ''' A new line (Filtro: the values it starts with) starts Pendiente, as the order's other new lines do, and saved with
+                ''' no name takes its article's, as the lines from orders have it.
+                ''' </summary>
                 Public Overrides Function WinPantallaNuevo(Optional ByRef NuevoId As Integer = -1, Optional ByRef CodigoNuevo As String = "", Optional Tabs() As String = Nothing,
                                                            Optional CamposTab() As String = Nothing, Optional Filtro As String = "") As DialogResult
-                    Return MyBase.WinPantallaNuevo(NuevoId, CodigoNuevo, Tabs, CamposTab, If(Filtro = "", "", Filtro & " AND ") & "Estado=" & Db.ToSql(Estados.Pendiente.ToString()))
+                    Dim r = MyBase.WinPantallaNuevo(NuevoId, CodigoNuevo, Tabs, CamposTab, If(Filtro = "", "", Filtro & " AND ") & "Estado=" & Db.ToSql(Estados.Pendiente.ToString()))
+                    If r = DialogResult.OK AndAlso ValorCampo_s(CodigoNuevo, "Nombre") = "" Then
+                        Actualizar(CodigoNuevo, {"Nombre"}, {_core.Empresa.Articulos.DimeNombre(ValorCampo_s(CodigoNuevo, "CodArticulo"))})
+                    End If
+                    Return r
                 End Function
 
             End Class
