@@ -985,8 +985,8 @@ UPDATE ARTICULOS SET LINEA_PR = 'C22', LINEAS_PR = 'C22' WHERE COD_ARTICULO = '1
 INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, PESO_MEDIO, TipoAnimal) VALUES ('9100', 'Canal de cerdo', 'LOMO', 'MP', 'CANAL', 85, 'CERDO')
 INSERT INTO ARTICULOS (COD_ARTICULO, NOMBRE, FAMILIA, Clase, ArtGen, PESO_MEDIO, TipoAnimal) VALUES ('9101', 'Canal de cerdo clase E', 'LOMO', 'MP', 'CANAL', 88, 'CERDO')
 INSERT INTO P_ArtGenerico (ArtGen, Nombre) VALUES ('CANAL', 'Canal')
-INSERT INTO TB_PAISES (CODIGO, NOMBRE, Pais, PaisOrigen, PaisCrianza, PaisMatanza) VALUES ('ES', 'España', 'ES', 1, 1, 1)
-INSERT INTO TB_PAISES (CODIGO, NOMBRE, Pais, PaisOrigen, PaisCrianza, PaisMatanza) VALUES ('FR', 'Francia', 'FR', 1, 1, 0)
+INSERT INTO TB_PAISES (CODIGO, NOMBRE, Pais, PaisOrigen, PaisCrianza, PaisMatanza) VALUES ('ES', 'España', 'ESP', 1, 1, 1)
+INSERT INTO TB_PAISES (CODIGO, NOMBRE, Pais, PaisOrigen, PaisCrianza, PaisMatanza) VALUES ('FR', 'Francia', 'FRA', 1, 1, 0)
 INSERT INTO TB_TERCEROS (COD_TERCERO, TIPO_TERCERO, NOMBRE, COD_TIPO_P) VALUES ('501', 'P', 'Granja La Vega', 'GAN')
 INSERT INTO TB_PEDIDOS (COD_PEDIDO, TIPO_TERCERO, COD_TERCERO, NOMBRE_TERCERO, COD_CENTRO, NOMBRE_CENTRO, FECHA_PEDIDO, FECHA_ENTREGA)
     VALUES ('PV-0003', 'C', '00909', 'Supermercados del Norte', '01', 'Plataforma Norte', CAST(GETDATE() AS DATE), CAST(GETDATE() AS DATE))
@@ -1072,13 +1072,13 @@ INSERT INTO P_Maquinas (Maquina, Nombre, TipoMaquina, LineaProduccion, IP, Orden
 INSERT INTO P_Maquinas (Maquina, Nombre, TipoMaquina, LineaProduccion, IP, Orden, Marca, Modelo) VALUES ('BAS21', 'Báscula de la enfardadora', 'Bascula', 'C21', '127.0.0.1', 3, 'Bizerba', 'ST')
 UPDATE ELEM_RECEPCION SET ParteOrigen='OPC-0000001', ParteDestino='OT-0000001', CONT_ET=240 WHERE ID='0000000000001'
 INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, CONT_ET, NumCajas, NumUnidades, NumPalets, Lote2, LoteOrigen, FECHA_PROD, FechaEnvasado,
-                            DESTINO, LineaProduccion, COD_PEDIDO_VENTA, LIN_PEDIDO, COD_CLIENTE, COD_UBICACION, TipoRegistro, ESTADO)
+                            FECHA_CAD, DESTINO, OpOrigen, LineaProduccion, COD_PEDIDO_VENTA, LIN_PEDIDO, COD_CLIENTE, COD_UBICACION, TipoRegistro, ESTADO)
     VALUES ('0000000000009', '82190001021', '1001', 190, 30, 40, 320, 40, 320, 1, 'L21001', 'L21001', GETDATE(), CAST(GETDATE() AS DATE),
-            'Almacen', 'C21', 'PV-0001', 1, '00909', 'PT01', 'ProductoTerminado', 'Correcto')
+            CAST(GETDATE() + 12 AS DATE), 'Almacen', 'OPC-0000001', 'C21', 'PV-0001', 1, '00909', 'PT01', 'ProductoTerminado', 'Correcto')
 INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, PESO_BRUTO, TARA, NUM_BULTOS, CONT_ET, NumCajas, NumUnidades, NumPalets, Lote2, LoteOrigen, FECHA_PROD, FechaEnvasado,
-                            DESTINO, LineaProduccion, COD_PEDIDO_VENTA, LIN_PEDIDO, COD_CLIENTE, COD_UBICACION, TipoRegistro, ESTADO)
+                            FECHA_CAD, DESTINO, OpOrigen, LineaProduccion, COD_PEDIDO_VENTA, LIN_PEDIDO, COD_CLIENTE, COD_UBICACION, TipoRegistro, ESTADO)
     VALUES ('0000000000010', '82190001021', '1001', 95.5, 15.5, 20, 160, 20, 160, 0, 'L21001', 'L21001', GETDATE(), CAST(GETDATE() AS DATE),
-            'Almacen', 'C21', 'PV-0001', 1, '00909', 'PT01', 'ProductoTerminado', 'Correcto')
+            CAST(GETDATE() + 12 AS DATE), 'Almacen', 'OPC-0000001', 'C21', 'PV-0001', 1, '00909', 'PT01', 'ProductoTerminado', 'Correcto')
 INSERT INTO P_Etiquetas (Etiqueta, Nombre, Plantilla) VALUES ('DATAMAX', 'Palet enfardado (Datamax)',
     CHAR(2) + 'L' + CHAR(13) + 'D11' + CHAR(13) + '1911A1800300020{NombreArticulo}' + CHAR(13) + '1911A1200700020Art: {COD_ARTICULO}  Lote: {Lote2}  Cajas: {NumCajas}' + CHAR(13) +
     '1911A1201000020Bruto: {PESO_BRUTO} kg  Neto: {PesoNeto} kg' + CHAR(13) + '1911A1201300020Pedido: {COD_PEDIDO_VENTA}  Cliente: {COD_CLIENTE}' + CHAR(13) +
