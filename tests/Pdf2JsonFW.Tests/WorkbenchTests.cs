@@ -152,6 +152,60 @@ namespace Pdf2JsonFW.Tests
         }
 
         [Fact]
+        public void ItemMovedInTheCustomizationFormKeepsItsEditBoxAndIsSavedInItsPlace()
+        {
+            string dir = Folder();
+            var f = WithInvoice(dir);
+            var layout = F<LayoutControl>(f, "LayoutControlResults");
+            string file = (string)typeof(FPdf2JsonMain).GetMethod("GetXmlLayoutFileName", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(f, new object[] { Template });
+            int listed = 0;
+            Run(async () =>
+            {
+                // In the customization form, as a user works it: NUMERO picked and moved down twice, past TOTAL and the lines.
+                f.BeginInvoke(new Action(async () =>
+                {
+                    Form dialog = null;
+                    await Until(() => (dialog = Application.OpenForms.Cast<Form>().FirstOrDefault(x => x.Controls.OfType<CheckedListBox>().Any())) != null);
+                    try
+                    {
+                        var list = dialog.Controls.OfType<CheckedListBox>().Single();
+                        list.SelectedIndex = list.Items.IndexOf("NUMERO");
+                        var down = dialog.Controls.OfType<Panel>().Single().Controls.OfType<Button>().Single(b => b.Text == "▼");
+                        down.PerformClick();
+                        down.PerformClick();
+                        listed = list.Items.Count;
+                    }
+                    finally { dialog.Close(); }
+                }));
+                Click(f, "SimpleButtonCustomizeLayout");
+                Assert.True(Field(f, "NUMERO").Visible);
+                Field(f, "NUMERO").Text = "A-18";
+                Assert.Contains("\"NUMERO\":\"A-18\"", DxFW.Layout_.LayoutToJsonConverter.GetJsonFromLayout(layout));
+                Click(f, "SimpleButtonSaveLayout");
+                f.Close();
+                return true;
+            });
+            Assert.Equal(layout.Items.Count(), listed);
+            // The next start: NUMERO last, after the lines, with its edit box and value.
+            var g = WithInvoice(dir);
+            try
+            {
+                Run(async () =>
+                {
+                    Assert.Equal(new[] { "TOTAL", "LINEAS", "NUMERO" }, F<LayoutControl>(g, "LayoutControlResults").Root.Items.Select(i => i.Name));
+                    Assert.True(Field(g, "NUMERO").Visible);
+                    Assert.Equal("A-17", Field(g, "NUMERO").Text);
+                    return true;
+                });
+            }
+            finally
+            {
+                Run(async () => { g.Close(); return true; });
+                File.Delete(file);
+            }
+        }
+
+        [Fact]
         public void ProcessHandsOnTheEditedJsonAndMovesTheRowToProcessed()
         {
             var f = WithInvoice(Folder());

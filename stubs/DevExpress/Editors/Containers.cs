@@ -245,22 +245,29 @@ namespace DevExpress.XtraLayout
         {
             var items = Items.ToList();
             var list = new CheckedListBox { Dock = DockStyle.Fill, CheckOnClick = true };
+            bool filling = false;
+            // Mono raises ItemCheck for each ticked item added: those are no user's ticks.
             void Fill(BaseLayoutItem sel)
             {
+                filling = true;
                 items = Items.ToList();
                 list.Items.Clear();
                 foreach (var i in items) list.Items.Add(string.IsNullOrEmpty(i.Text) ? i.Name : i.Text, i.Shown);
                 list.SelectedIndex = items.IndexOf(sel);
+                filling = false;
             }
             void Move(int d)
             {
                 if (list.SelectedIndex < 0) return;
                 var i = items[list.SelectedIndex]; var g = i.Parent; int k = g.Items.IndexOf(i) + d;
                 if (k < 0 || k >= g.Items.Count) return;
-                g.Items.Remove(i); g.Items.Insert(k, i); Fill(i);
+                // Laid out once, with the item back in its group: a layout without it would dispose its control.
+                BeginUpdate();
+                try { g.Items.Remove(i); g.Items.Insert(k, i); } finally { EndUpdate(); }
+                Fill(i);
             }
             Fill(null);
-            list.ItemCheck += (s, e) => items[e.Index].Visibility = e.NewValue == CheckState.Checked ? LayoutVisibility.Always : LayoutVisibility.Never;
+            list.ItemCheck += (s, e) => { if (!filling) items[e.Index].Visibility = e.NewValue == CheckState.Checked ? LayoutVisibility.Always : LayoutVisibility.Never; };
             var up = new Button { Text = "▲", Dock = DockStyle.Top }; up.Click += (s, e) => Move(-1);
             var down = new Button { Text = "▼", Dock = DockStyle.Top }; down.Click += (s, e) => Move(1);
             var side = new Panel { Dock = DockStyle.Right, Width = 40 };
