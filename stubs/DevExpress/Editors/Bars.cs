@@ -651,14 +651,16 @@ namespace DevExpress.XtraBars.Docking2010
             {
                 if (child.IsDisposed || child.Disposing || child == closing) continue;
                 var f = child;
-                if (known.Add(f)) f.FormClosed += (s, e) => { known.Remove(f); Detach(f); ShowTabs(f); };
-                var b = new ToolStripButton(f.Text) { Checked = f == active };
+                if (known.Add(f)) { f.FormClosed += (s, e) => { known.Remove(f); Detach(f); ShowTabs(f); }; f.TextChanged += Retitle; }
+                var b = new ToolStripButton(f.Text) { Checked = f == active, Tag = f };
                 b.Click += (s, e) => f.Activate();
                 tabs.Items.Add(b);
             }
             tabs.Visible = tabs.Items.Count > 0;
             if (active != null && active.WindowState != FormWindowState.Maximized && View is Views.Tabbed.TabbedView) active.WindowState = FormWindowState.Maximized;
         }
+        /// <summary>A tab reads its window's text as it changes.</summary>
+        void Retitle(object sender, EventArgs e) { foreach (var b in tabs.Items.Cast<ToolStripItem>().Where(b => b.Tag == sender)) b.Text = ((Form)sender).Text; }
 
         /// <summary>
         /// A closed window takes a new title, size or place quietly, as on Windows: Mono's MDI window manager stays on
