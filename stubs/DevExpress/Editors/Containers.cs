@@ -246,7 +246,8 @@ namespace DevExpress.XtraLayout
             var items = Items.ToList();
             var list = new CheckedListBox { Dock = DockStyle.Fill, CheckOnClick = true };
             bool filling = false;
-            // Mono raises ItemCheck for each ticked item added: those are no user's ticks.
+            // Mono raises ItemCheck for each ticked item added: those are no user's ticks. It also leaves the last row
+            // drawn unticked after a refill, so the list is drawn again.
             void Fill(BaseLayoutItem sel)
             {
                 filling = true;
@@ -255,6 +256,7 @@ namespace DevExpress.XtraLayout
                 foreach (var i in items) list.Items.Add(string.IsNullOrEmpty(i.Text) ? i.Name : i.Text, i.Shown);
                 list.SelectedIndex = items.IndexOf(sel);
                 filling = false;
+                list.Invalidate();
             }
             void Move(int d)
             {
