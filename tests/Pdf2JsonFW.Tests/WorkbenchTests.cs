@@ -118,46 +118,6 @@ namespace Pdf2JsonFW.Tests
             var f = WithInvoice(dir);
             var layout = F<LayoutControl>(f, "LayoutControlResults");
             string file = (string)typeof(FPdf2JsonMain).GetMethod("GetXmlLayoutFileName", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(f, new object[] { Template });
-            Run(async () =>
-            {
-                // What the customization form does: an item of the lines hidden, the save button shown.
-                layout.Items.Single(i => i.Name == "LINEAS[1].CANTIDAD").Visibility = LayoutVisibility.Never;
-                F<Control>(f, "SimpleButtonSaveLayout").Visible = true;
-                Click(f, "SimpleButtonSaveLayout");
-                f.Close();
-                return true;
-            });
-            Assert.StartsWith(UserData, file);
-            // The next start: the result in the saved layout, the lines group with its edit boxes, the hidden one kept.
-            var g = WithInvoice(dir);
-            try
-            {
-                Run(async () =>
-                {
-                    var item = F<LayoutControl>(g, "LayoutControlResults").Items.Single(i => i.Name == "LINEAS[1].CANTIDAD");
-                    Assert.Equal(LayoutVisibility.Never, item.Visibility);
-                    Assert.True(Field(g, "LINEAS[1].CODIGO").Visible);
-                    Assert.False(Field(g, "LINEAS[1].CANTIDAD").Visible);
-                    item.Visibility = LayoutVisibility.Always;
-                    Assert.True(Field(g, "LINEAS[1].CANTIDAD").Visible);
-                    Assert.Equal("20", Field(g, "LINEAS[1].CANTIDAD").Text);
-                    return true;
-                });
-            }
-            finally
-            {
-                Run(async () => { g.Close(); return true; });
-                File.Delete(file);
-            }
-        }
-
-        [Fact]
-        public void ItemMovedInTheCustomizationFormKeepsItsEditBoxAndIsSavedInItsPlace()
-        {
-            string dir = Folder();
-            var f = WithInvoice(dir);
-            var layout = F<LayoutControl>(f, "LayoutControlResults");
-            string file = (string)typeof(FPdf2JsonMain).GetMethod("GetXmlLayoutFileName", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(f, new object[] { Template });
             int listed = 0;
             Run(async () =>
             {
@@ -181,12 +141,16 @@ namespace Pdf2JsonFW.Tests
                 Assert.True(Field(f, "NUMERO").Visible);
                 Field(f, "NUMERO").Text = "A-18";
                 Assert.Contains("\"NUMERO\":\"A-18\"", DxFW.Layout_.LayoutToJsonConverter.GetJsonFromLayout(layout));
+                // What the form's tick does: an item of the lines hidden.
+                layout.Items.Single(i => i.Name == "LINEAS[1].CANTIDAD").Visibility = LayoutVisibility.Never;
                 Click(f, "SimpleButtonSaveLayout");
                 f.Close();
                 return true;
             });
             Assert.Equal(layout.Items.Count(), listed);
-            // The next start: NUMERO last, after the lines, with its edit box and value.
+            Assert.StartsWith(UserData, file);
+            // The next start: the result in the saved layout, NUMERO last with its edit box and value, the lines group with
+            // its edit boxes, the hidden one kept.
             var g = WithInvoice(dir);
             try
             {
@@ -195,6 +159,13 @@ namespace Pdf2JsonFW.Tests
                     Assert.Equal(new[] { "TOTAL", "LINEAS", "NUMERO" }, F<LayoutControl>(g, "LayoutControlResults").Root.Items.Select(i => i.Name));
                     Assert.True(Field(g, "NUMERO").Visible);
                     Assert.Equal("A-17", Field(g, "NUMERO").Text);
+                    var item = F<LayoutControl>(g, "LayoutControlResults").Items.Single(i => i.Name == "LINEAS[1].CANTIDAD");
+                    Assert.Equal(LayoutVisibility.Never, item.Visibility);
+                    Assert.True(Field(g, "LINEAS[1].CODIGO").Visible);
+                    Assert.False(Field(g, "LINEAS[1].CANTIDAD").Visible);
+                    item.Visibility = LayoutVisibility.Always;
+                    Assert.True(Field(g, "LINEAS[1].CANTIDAD").Visible);
+                    Assert.Equal("20", Field(g, "LINEAS[1].CANTIDAD").Text);
                     return true;
                 });
             }
