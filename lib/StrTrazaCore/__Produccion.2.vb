@@ -138,8 +138,9 @@ Partial Public Class __Core
                     End Sub
 
                     ''' <summary>
-                    ''' The lots of the list ("lot xBoxes" each) with their boxes and units (full boxes, the last lot the boxes and
-                    ''' units left); Traza tells when the list's boxes are not the pallet's.
+                    ''' The lots of the list ("lot xBoxes" each) with their boxes and units: in the list's order each takes its boxes (and
+                    ''' their units, full boxes) up to those still left on the pallet, the last lot the boxes and units left; a lot left
+                    ''' with no box drops out, but the first of a pallet of no boxes. Traza tells when the list's boxes are not the pallet's.
                     ''' </summary>
                     Public Function CalcularArrayLotes(Lista As DevExpress.XtraEditors.ListBoxControl, Cajas As Integer, Unidades As Integer, ByRef Lotes As String(),
                                                        ByRef CajasLote As Integer(), ByRef UnidadesLote As Integer(), UnidadesCaja As Integer, ByRef Traza As String) As Boolean
@@ -147,9 +148,21 @@ Partial Public Class __Core
                         Lotes = items.Select(Function(t) SL.Datos.VCad(t, " x")).ToArray()
                         CajasLote = items.Select(Function(t) CInt(Val(t.Substring(Math.Max(0, t.LastIndexOf(" x") + 2))))).ToArray()
                         Traza = If(Lotes.Length = 0 OrElse CajasLote.Sum() = Cajas, "", "Las cajas de los lotes (" & CajasLote.Sum() & ") no son las del palet (" & Cajas & ")")
-                        If CajasLote.Length > 0 Then CajasLote(CajasLote.Length - 1) = Cajas - CajasLote.Take(CajasLote.Length - 1).Sum()
-                        UnidadesLote = CajasLote.Select(Function(c) c * UnidadesCaja).ToArray()
-                        If UnidadesLote.Length > 0 Then UnidadesLote(UnidadesLote.Length - 1) = Unidades - UnidadesLote.Take(UnidadesLote.Length - 1).Sum()
+                        Dim lotesLista = Lotes, cajasLeidas = CajasLote
+                        Dim quedan = Cajas, quedanUds = Unidades
+                        Dim cajasPuestas As New List(Of Integer), conCajas As New List(Of Integer)
+                        For i = 0 To cajasLeidas.Length - 1
+                            cajasPuestas.Add(If(i = cajasLeidas.Length - 1, quedan, Math.Min(cajasLeidas(i), quedan)))
+                            quedan -= cajasPuestas(i)
+                            If cajasPuestas(i) > 0 OrElse (i = 0 AndAlso Cajas = 0) Then conCajas.Add(i)
+                        Next
+                        Lotes = conCajas.Select(Function(i) lotesLista(i)).ToArray()
+                        CajasLote = conCajas.Select(Function(i) cajasPuestas(i)).ToArray()
+                        UnidadesLote = New Integer(CajasLote.Length - 1) {}
+                        For i = 0 To CajasLote.Length - 1
+                            UnidadesLote(i) = If(i = CajasLote.Length - 1, quedanUds, Math.Min(CajasLote(i) * UnidadesCaja, quedanUds))
+                            quedanUds -= UnidadesLote(i)
+                        Next
                         Return Traza = ""
                     End Function
                 End Class

@@ -67,14 +67,47 @@ Public Class EncajadoTests
         Assert.True(_l.EtiquetasImpresas().Any(etiqueta))
     End Sub
 
-    <Fact>
-    Public Sub PaletDelRobotSeFinalizaCuandoElPlcLoDice()
+    ''' <summary>Encajado with the robot, once its PLC tells it is ready (state 3: Preparado), on the last glued lot.</summary>
+    Private Function AbrirConElRobotPreparado() As FEncajado
         _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
         _l.EscribirInt(LineaEncajado.DB_ROBOT, 0, 3)
         Dim f = Abrir(True)
-        ' The robot's state as its PLC tells it (3: Preparado).
         LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LEstadoRobot").Text = "Preparado")
         Apretar(f, "BUltimoEncolado")
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' The robot starts the queued pallet, its camera reads a box of each lot given, it places the boxes given and finishes
+    ''' it; once its label is out, the pallet's elements. Short of a full pallet, it is labelled by hand at the wrapping line,
+    ''' under the code of recipe revision 0.
+    ''' </summary>
+    Private Function RobotHaceElPalet(f As FEncajado, palet As String, lotes As String(), cajas As Integer) As DataRow()
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, palet)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, 24, 1)
+        LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LPaletRobot").Text = palet)
+        For Each lote In lotes
+            _l.EscribirTexto(LineaEncajado.DB_ROBOT, 56, 100, "]C10108436020010019" & "10" & lote & ChrW(29) & "91C21")
+            _l.EscribirInt(LineaEncajado.DB_ROBOT, 54, 0)
+            _l.EscribirInt(LineaEncajado.DB_ROBOT, 52, 1)
+            LineaEncajado.Esperar(Function() _l.LeerInt(LineaEncajado.DB_ROBOT, 52) = 0)
+        Next
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, 22, cajas)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, 26, 1)
+        LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LPaleCajasProd").Text = CStr(cajas))
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 30, 20, palet)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, 50, cajas)
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, 28, 1)
+        palet = palet.Remove(palet.Length - 1) & "0"
+        LineaEncajado.Esperar(Function() _l.EtiquetasImpresas().Any(Function(t) t.Contains(palet) AndAlso t.Contains("Cajas: " & cajas)))
+        Return QV.Core.Db.GetDataTableWithParameters("SELECT Lote2, NUM_BULTOS, CONT_ET, PESO_BRUTO, TaraCajas, USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET=@p0 ORDER BY ID", palet).Rows.Cast(Of DataRow)().ToArray()
+    End Function
+
+    <Fact>
+    Public Sub PaletDelRobotSeFinalizaCuandoElPlcLoDice()
+        ' The robot's state as its PLC tells it.
+        Dim f = AbrirConElRobotPreparado()
         Dim pedido = Function() QV.Core.Db.GetDataRow("SELECT CajasProd, UnidadesProd FROM P_OrdenProdPt WHERE OrdenTrabajo='OT-0000001'").ItemArray.Select(Function(x) CInt(x)).ToArray()
         Dim antes = pedido()
         Apretar(f, "BFinalizarPale", LineaEncajado.Escribir("6"), LineaEncajado.Escribir("48"))
@@ -87,29 +120,10 @@ Public Class EncajadoTests
         ' The order line counts the pallet when it ends, not when queued.
         Assert.Equal(antes, pedido())
         ' The robot starts it, its camera reads two boxes of lot L21001 and one of L21002, it places 5 boxes and finishes it.
-        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, palet)
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 24, 1)
-        LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LPaletRobot").Text = palet)
-        For Each lote In {"L21001", "L21001", "L21002"}
-            _l.EscribirTexto(LineaEncajado.DB_ROBOT, 56, 100, "]C10108436020010019" & "10" & lote & ChrW(29) & "91C21")
-            _l.EscribirInt(LineaEncajado.DB_ROBOT, 54, 0)
-            _l.EscribirInt(LineaEncajado.DB_ROBOT, 52, 1)
-            LineaEncajado.Esperar(Function() _l.LeerInt(LineaEncajado.DB_ROBOT, 52) = 0)
-        Next
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 22, 5)
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 26, 1)
-        LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LPaleCajasProd").Text = "5")
-        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 30, 20, palet)
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 50, 5)
-        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 28, 1)
-        ' Fewer boxes than a full pallet: labelled by hand at the wrapping line, under the code of recipe revision 0.
-        palet = palet.Remove(palet.Length - 1) & "0"
-        LineaEncajado.Esperar(Function() _l.EtiquetasImpresas().Any(Function(t) t.Contains(palet) AndAlso t.Contains("Cajas: 5")))
+        Dim e = RobotHaceElPalet(f, palet, {"L21001", "L21001", "L21002"}, 5)
         Assert.Equal(0, _l.LeerInt(LineaEncajado.DB_ROBOT, 28))
         ' An element a lot, free again, the last lot with the boxes and units left; each box's tare (0.45 kg) in TaraCajas of
         ' the first; each gross weight that of its units (0.5 kg) and tares, the pallet's (18.5 kg) on the first.
-        Dim e = QV.Core.Db.GetDataTableWithParameters("SELECT Lote2, NUM_BULTOS, CONT_ET, PESO_BRUTO, TaraCajas, USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET=@p0 ORDER BY ID", palet).Rows.Cast(Of DataRow)().ToArray()
         Assert.Equal({"L21001:2:16", "L21002:3:24"}, e.Select(Function(r) r("Lote2").ToString() & ":" & r("NUM_BULTOS").ToString() & ":" & r("CONT_ET").ToString()))
         Assert.Equal({27.4D, 13.35D}, e.Select(Function(r) CDec(r("PESO_BRUTO"))))
         Assert.Equal(CDec(e(0)("NUM_BULTOS")) * 0.45D, CDec(e(0)("TaraCajas")))
@@ -118,6 +132,15 @@ Public Class EncajadoTests
         ' The order line made the 5 boxes and 40 units the pallet ended with, and the window says so.
         Assert.Equal({antes(0) + 5, antes(1) + 40}, pedido())
         Assert.Equal(CStr(antes(0) + 5), Texto(f, "LPedCajasProd"))
+    End Sub
+
+    <Fact>
+    Public Sub PaletDelRobotConMasCajasLeidasQuePuestasNoDaLotesSinCajas()
+        Dim f = AbrirConElRobotPreparado()
+        Apretar(f, "BFinalizarPale", LineaEncajado.Escribir("6"), LineaEncajado.Escribir("48"))
+        ' The camera reads 3 boxes of each lot, the robot places 2: the first lot takes them, the second drops out.
+        Dim e = RobotHaceElPalet(f, _l.LeerTexto(LineaEncajado.DB_ROBOT, 162, 20), {"L21001", "L21001", "L21001", "L21002", "L21002", "L21002"}, 2)
+        Assert.Equal({"L21001:2:16:27.40"}, e.Select(Function(r) r("Lote2").ToString() & ":" & r("NUM_BULTOS").ToString() & ":" & r("CONT_ET").ToString() & ":" & CDec(r("PESO_BRUTO")).ToString("0.00", Globalization.CultureInfo.InvariantCulture)))
     End Sub
 
     <Fact>
