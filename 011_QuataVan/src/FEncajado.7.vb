@@ -327,7 +327,7 @@ Partial Public Class FEncajado
             Else
                 'Hay lotes, repartimos:
                 Dim trazaLote As String = String.Empty
-                ' Fills the three arrays in parallel, one position per lot; later code relies on
+                ' Fills the three arrays in parallel, one position per lot with boxes; later code relies on
                 ' them having the same length.
                 _StrP.Core.Empresa.Produccion.Lotes.LotesUI.CalcularArrayLotes(ListLotesPalet, cajasReales, udsReales, arrLotes, arrCajas, arrUnidades, _articulo.udCaja, trazaLote)
 
