@@ -148,22 +148,22 @@ Partial Public Class __Core
                         Lotes = items.Select(Function(t) SL.Datos.VCad(t, " x")).ToArray()
                         CajasLote = items.Select(Function(t) CInt(Val(t.Substring(Math.Max(0, t.LastIndexOf(" x") + 2))))).ToArray()
                         Traza = If(Lotes.Length = 0 OrElse CajasLote.Sum() = Cajas, "", "Las cajas de los lotes (" & CajasLote.Sum() & ") no son las del palet (" & Cajas & ")")
-                        Dim lotesLista = Lotes, cajasLeidas = CajasLote
-                        Dim quedan = Cajas, quedanUds = Unidades
-                        Dim cajasPuestas As New List(Of Integer), conCajas As New List(Of Integer)
-                        For i = 0 To cajasLeidas.Length - 1
-                            cajasPuestas.Add(If(i = cajasLeidas.Length - 1, quedan, Math.Min(cajasLeidas(i), quedan)))
-                            quedan -= cajasPuestas(i)
-                            If cajasPuestas(i) > 0 OrElse (i = 0 AndAlso Cajas = 0) Then conCajas.Add(i)
-                        Next
-                        Lotes = conCajas.Select(Function(i) lotesLista(i)).ToArray()
-                        CajasLote = conCajas.Select(Function(i) cajasPuestas(i)).ToArray()
-                        UnidadesLote = New Integer(CajasLote.Length - 1) {}
-                        For i = 0 To CajasLote.Length - 1
-                            UnidadesLote(i) = If(i = CajasLote.Length - 1, quedanUds, Math.Min(CajasLote(i) * UnidadesCaja, quedanUds))
-                            quedanUds -= UnidadesLote(i)
-                        Next
+                        Dim leidos = Lotes, puestas = Repartir(CajasLote, Cajas)
+                        Dim conCajas = Enumerable.Range(0, puestas.Length).Where(Function(i) puestas(i) > 0 OrElse (i = 0 AndAlso Cajas = 0)).ToArray()
+                        Lotes = conCajas.Select(Function(i) leidos(i)).ToArray()
+                        CajasLote = conCajas.Select(Function(i) puestas(i)).ToArray()
+                        UnidadesLote = Repartir(CajasLote.Select(Function(c) c * UnidadesCaja).ToArray(), Unidades)
                         Return Traza = ""
+                    End Function
+
+                    ''' <summary>Each amount asked for, in order, at most what is still left of Total; the last takes the rest.</summary>
+                    Private Shared Function Repartir(Pedidas As Integer(), Total As Integer) As Integer()
+                        Dim r = CType(Pedidas.Clone(), Integer())
+                        For i = 0 To r.Length - 1
+                            r(i) = If(i = r.Length - 1, Total, Math.Min(r(i), Total))
+                            Total -= r(i)
+                        Next
+                        Return r
                     End Function
                 End Class
 
