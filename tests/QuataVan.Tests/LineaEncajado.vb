@@ -108,21 +108,40 @@ Public Class LineaEncajado
 
     ''' <summary>
     ''' Answers the modal windows that show from now on, each with the next of the actions, in order (call it on the UI thread,
-    ''' before what opens them).
+    ''' before what opens them). A window not ready for the action (a modal one whose Load shows a message box not listed
+    ''' yet) is left, and the action waits for a window that is.
     ''' </summary>
     Public Shared Sub Contestar(ParamArray acciones As Action(Of Form)())
         Dim conocidas = Application.OpenForms.Cast(Of Form)().ToList()
-        Dim cola As New Queue(Of Action(Of Form))(acciones)
+        Dim cola As New List(Of Action(Of Form))(acciones)
         Dim reloj As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler reloj.Tick, Sub()
                                    If cola.Count = 0 Then reloj.Stop() : Return
-                                   Dim f = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso Not conocidas.Contains(x))
-                                   If f Is Nothing Then Return
-                                   conocidas.Add(f)
-                                   cola.Dequeue()(f)
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal AndAlso Not conocidas.Contains(x)).Reverse().ToList()
+                                       Dim accion = cola(0)
+                                       conocidas.Add(f)
+                                       cola.RemoveAt(0)
+                                       Try
+                                           accion(f)
+                                           Return
+                                       Catch ex As NoLista
+                                           conocidas.Remove(f)
+                                           cola.Insert(0, accion)
+                                       End Try
+                                   Next
                                End Sub
         reloj.Start()
     End Sub
+
+    ''' <summary>Thrown by an action, before it does anything, on a window that lacks what it needs.</summary>
+    Private Class NoLista
+        Inherits Exception
+    End Class
+
+    Private Shared Function Lista(Of T As Class)(control As T) As T
+        If control Is Nothing Then Throw New NoLista()
+        Return control
+    End Function
 
     ''' <summary>The text of a message box, or the question of an input box.</summary>
     Public Shared Function Texto(f As Form) As String
@@ -133,24 +152,26 @@ Public Class LineaEncajado
     ''' <summary>The button of result r of a message box (Visto gets its text).</summary>
     Public Shared Function Boton(r As DialogResult, Optional visto As List(Of String) = Nothing) As Action(Of Form)
         Return Sub(f)
+                   Dim cual = Lista(f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = r OrElse b.Text.Replace("&", "") = r.ToString()))
                    visto?.Add(Texto(f))
-                   f.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = r OrElse b.Text.Replace("&", "") = r.ToString()).PerformClick()
+                   cual.PerformClick()
                End Sub
     End Function
 
     ''' <summary>Types the answer into an input box (SW.Util.StrInputBox) and accepts it; "{n}" is the number its question asks for.</summary>
     Public Shared Function Escribir(valor As String) As Action(Of Form)
         Return Sub(f)
-                   Dim pregunta = Texto(f)
-                   f.Controls.Find("TValor", True).OfType(Of TextBox)().First().Text = valor.Replace("{n}", Regex.Match(pregunta, "nº (\d+)").Groups(1).Value)
-                   f.Controls.Find("BAceptar", True).OfType(Of Control)().OfType(Of IButtonControl)().First().PerformClick()
+                   Dim caja = Lista(f.Controls.Find("TValor", True).OfType(Of TextBox)().FirstOrDefault())
+                   Dim aceptar = Lista(f.Controls.Find("BAceptar", True).OfType(Of Control)().OfType(Of IButtonControl)().FirstOrDefault())
+                   caja.Text = valor.Replace("{n}", Regex.Match(Texto(f), "nº (\d+)").Groups(1).Value)
+                   aceptar.PerformClick()
                End Sub
     End Function
 
     ''' <summary>Chooses the row whose column holds valor in the list of a selection window and accepts it.</summary>
     Public Shared Function Elegir(columna As String, valor As String) As Action(Of Form)
         Return Sub(f)
-                   Dim g = f.Controls.Find("GridSeleccion", True).Concat(f.Controls.Find("GridLista", True)).First()
+                   Dim g = Lista(f.Controls.Find("GridSeleccion", True).Concat(f.Controls.Find("GridLista", True)).FirstOrDefault())
                    If TypeOf g Is DataGridView Then
                        Dim d = CType(g, DataGridView)
                        d.CurrentCell = d.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(columna).Value.ToString() = valor).Cells(0)
