@@ -726,6 +726,7 @@ namespace DxFW
                         opt.StoreVisualOptions = true; //=False, la grilla queda vacía
                         opt.Columns.RemoveOldColumns = false; /* Issue #667: StoreDataSettings de FW en RestoreLayoutFromStream 
                                                                * falla porque nueva columna grilla no existe en Layout. */
+                        opt.StoreFormatRules = true; //Se restauran las reglas de formato condicional.
 
                         view.RestoreLayoutFromStream(txtReader.BaseStream, opt);
 
