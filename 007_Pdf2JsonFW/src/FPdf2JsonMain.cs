@@ -308,6 +308,7 @@ namespace Pdf2JsonFW
 
         private bool _fillingResults = false;
         private bool _pendingResults;
+        private HttpRequestException _resultsHttpError;
         private System.ComponentModel.IContainer components = null;
         private async void FPdf2JsonMain_Shown(object sender, EventArgs e)
         {
@@ -467,10 +468,10 @@ namespace Pdf2JsonFW
             {
                 try
                 {
-                    // ShowResultsGrid catches its own exceptions and returns false, so an HTTP
-                    // error raised inside it does not reach the catch below. _pendingResults is
-                    // then false, and the loop ends as if everything were finished.
+                    // ShowResultsGrid catches its own exceptions and returns false; an HTTP
+                    // error it records is thrown again here so the catch below handles it.
                     await ShowResultsGrid();
+                    if (this._resultsHttpError != null) throw this._resultsHttpError;
                     // Si no están pendientes, cancelamos el polling.
                     if (!this._pendingResults)
                     {
@@ -580,6 +581,7 @@ namespace Pdf2JsonFW
         {
             this._fillingResults = true;
             this._pendingResults = false;
+            this._resultsHttpError = null;
             try
             {
                 LabelControlPooling.Visible = true;
@@ -620,6 +622,7 @@ namespace Pdf2JsonFW
             }
             catch (Exception ex)
             {
+                this._resultsHttpError = ex as HttpRequestException;
                 DxFW.Alerts.Show(ex);
                 return false;
             }
