@@ -178,7 +178,7 @@ namespace DorriTix.Models
         /// </summary>
         public static decimal GetPercentValue(string percent)
         {
-            string percentValue = percent.Replace("%", "").Trim().Replace(" ","");
+            string percentValue = (percent ?? "0").Replace("%", "").Trim().Replace(" ","");
             decimal result = percentValue.ToDecimal();
             if (result > 0 && result < 1)
             {
@@ -194,6 +194,7 @@ namespace DorriTix.Models
         public static decimal GetDecimalValue(string numberString)
         {
             string decimalSeparator = Info.DecimalSeparator;
+            numberString = numberString ?? "0";
             if (decimalSeparator == ".")
             {
                 if (numberString.Contains(",") && !numberString.Contains("."))
