@@ -14,11 +14,10 @@ namespace DorriTix.Models
     {
       if ( reader.TokenType == JsonTokenType.Number )
       {
-        // Leer el número como double y convertirlo a string
-        double number = reader.GetDouble();
-        // The number goes through double, so long integers can lose precision. For example,
-        // 12345678901234567890 comes back as 1.2345678901234567E+19.
-        return number.ToString( CultureInfo.InvariantCulture );
+        // Leer el número tal como aparece en el JSON
+        using JsonDocument document = JsonDocument.ParseValue( ref reader );
+        // The raw text is kept, so long integers such as 12345678901234567890 keep every digit.
+        return document.RootElement.GetRawText();
       }
       else if ( reader.TokenType == JsonTokenType.String )
       {
