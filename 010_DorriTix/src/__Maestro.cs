@@ -157,7 +157,7 @@ namespace DorriTix
       try
       {
         object[] values = new object[] { codigo };
-        if ( BuscarRegistro( values, false ) )
+        if ( BuscarRegistro( values, true ) )
         {
           return GetValues_s( campos );
         }
