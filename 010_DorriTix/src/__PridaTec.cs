@@ -232,7 +232,10 @@ namespace DorriTix
                     return false;
                 
                 // Se desconectó la conexión de automatización
-                return CambiarEmpresa(EmpresaIniciada);
+                string empresaIniciada = EmpresaIniciada;
+                EmpresaIniciada = string.Empty;
+                try { return CambiarEmpresa(empresaIniciada); }
+                finally { if (string.IsNullOrWhiteSpace(EmpresaIniciada)) EmpresaIniciada = empresaIniciada; }
 
             }
         }
@@ -1856,9 +1859,9 @@ namespace DorriTix
                                         if (v.Count == 0)
                                         {
 
-                                            // The phone and NIF cleanups change dato, but the LIKE
-                                            // filters still use s2, which was built from the
-                                            // original text before cleanup.
+                                            // The phone and NIF cleanups change dato, and s2 is
+                                            // rebuilt from the cleaned text before the LIKE
+                                            // filters that follow.
                                             dato = dato.
                                                 Replace("TELÉFONO", "").
                                                 Replace("TELEFONO", "").
@@ -1872,6 +1875,7 @@ namespace DorriTix
                                                 Replace("-", "").
                                                 Replace("/", "");
 
+                                            s2 = _connector.DbEmpresa.ToSql("%" + dato + "%");
                                             v.RowFilter = "Telefono LIKE " + s2;
                                             if (v.Count == 0)
                                             {
@@ -1882,6 +1886,7 @@ namespace DorriTix
                                                     if (v.Count == 0)
                                                     {
                                                         dato = dato.ToUpper().Replace("NIF", "").Replace("N.I.F.", "").Replace("CIF", "").Replace("C.I.F.", "");
+                                                        s2 = _connector.DbEmpresa.ToSql("%" + dato + "%");
                                                         v.RowFilter = "Nif LIKE " + s2;
                                                     }
                                                 }
