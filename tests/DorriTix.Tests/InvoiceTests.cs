@@ -18,5 +18,14 @@ namespace DorriTix.Tests
             Assert.Contains("IVA", Assert.Throws<Exception>(() => JsonFra.GetFra(Json("16", "121,00")).CheckData()).Message);
             Assert.Contains("Total", Assert.Throws<Exception>(() => JsonFra.GetFra(Json("21", "120,00")).CheckData()).Message);
         }
+
+        [Fact]
+        public void LineWithoutDiscountOrAmountTakesQuantityTimesPrice()
+        {
+            var fra = JsonFra.GetFra("{\"BASE_IMPONIBLE\": \"100,00\", \"%IVA\": \"21\", \"IMPORTE_IVA\": \"21,00\", \"TOTAL_FACTURA\": \"121,00\", " +
+                "\"LINEAS_DE_FACTURA\": [{\"CANTIDAD\": 4, \"PRECIO\": \"25\"}]}");
+            Assert.True(fra.CheckData());
+            Assert.Equal(100m, fra.Lineas[0].ImporteLinea_dec);
+        }
     }
 }
