@@ -23,6 +23,17 @@ namespace DorriTix.Tests
         }
 
         [Fact]
+        public void SupplierIsFoundByItsWrittenNifAndAMissingCodeHasNoValue()
+        {
+            using (var erp = Login())
+            {
+                Assert.Equal("3", erp.Proveedor.GetTercero("CIF: B-33333333", true, false, out int n).Codigo);
+                Assert.Equal(1, n);
+                Assert.Equal("", erp.Proveedor.GetValue_s("999", "NOMPRO"));
+            }
+        }
+
+        [Fact]
         public void CompanySwitchRaisesItsEventsAndACancelledOneKeepsTheCompany()
         {
             using (var erp = Login())
