@@ -78,6 +78,16 @@ namespace Pdf2JsonFW.Tests
         }
 
         [Fact]
+        public void PollingEndsWithTheErrorOfAResultTheServiceRefuses()
+        {
+            var f = Open(App(Key, Folder()));
+            Pending(f).Add(new __PdfResultDTO { Ulid = "01UNKNOWN" });
+            var e = Assert.ThrowsAny<Exception>(() => Run(() => f.WaitResults(0, 10)));
+            Assert.Contains("404 Not Found", e.Message);
+            Run(async () => { f.Close(); return true; });
+        }
+
+        [Fact]
         public void RefreshShowsAJobThatEndedSinceTheLastPoll()
         {
             string dir = Folder();
