@@ -1,4 +1,0 @@
-Partial Class FrmDoc
-    Inherits System.Windows.Forms.Form
-
-End Class
