@@ -724,7 +724,7 @@ namespace DxFW
                         opt.Columns.StoreAppearance = true; //To save the appearance settings of columns. 
                         opt.Columns.StoreAllOptions = true; //To preserve the column options.
                         opt.StoreVisualOptions = true; //=False, la grilla queda vacía
-                        opt.Columns.RemoveOldColumns = false; /* Issue #667: StoreDataSettings de FW en RestoreLayoutFromStream 
+                        opt.Columns.RemoveOldColumns = false; /* StoreDataSettings de FW en RestoreLayoutFromStream 
                                                                * falla porque nueva columna grilla no existe en Layout. */
                         opt.StoreFormatRules = true; //Se restauran las reglas de formato condicional.
 
