@@ -97,8 +97,8 @@ namespace DxFW
         {
             // Returns null, not an empty table, both when nothing is selected and when the view
             // type is not supported.
-            int[] anInt32Array = GetSelectedRows(view);
-            if (anInt32Array == null || anInt32Array.Length == 0)
+            int[] selectedRows = GetSelectedRows(view);
+            if (selectedRows == null || selectedRows.Length == 0)
                 return null;
             
             var gridControl = view.GridControl;
@@ -108,7 +108,7 @@ namespace DxFW
             if (dt != null)
             {
                 dt = dt.Clone();
-                foreach (int i in anInt32Array)
+                foreach (int i in selectedRows)
                 {
                     // Negative handles, such as group rows, have no data row and are skipped.
                     if (i < 0) continue;
@@ -277,8 +277,7 @@ namespace DxFW
         public static bool SetFindPanelText(GridControl gridControl, string filterText)
         {
 
-            FindControl find = null; //no está en DevExpress.XtraEditors, cuesta verlo en el DevExpress.XtraGrid.Controls.FindControl
-            find = GetFindControl(gridControl);
+            FindControl find = GetFindControl(gridControl); //no está en DevExpress.XtraEditors, cuesta verlo en el DevExpress.XtraGrid.Controls.FindControl
 
             if (find == null) return false;
 
