@@ -54,7 +54,7 @@ namespace DorriTix
             get
             {
                 if (_app == null)
-                    _app = new __AppDocusAI(_apiKey == "NULL" ? new string[] { } : ["ApiKey:" + _apiKey]);
+                    _app = new __AppDocusAI(_apiKey == "NULL" ? new string[] { } : [__AppFW.ARG_API_KEY + _apiKey]);
                 return _app;
             }
         }
@@ -350,12 +350,12 @@ namespace DorriTix
         {
             // Intentar obtener el código de artículo proveniente del parámetro del proveedor
             string result = "";
-            string paramNumSerie = TextEditParamArticulo.Text.Trim();
+            string paramArticulo = TextEditParamArticulo.Text.Trim();
             // Si no viene informado el parámetro del código de artículo, generar el código
-            if (!String.IsNullOrWhiteSpace(paramNumSerie))
+            if (!String.IsNullOrWhiteSpace(paramArticulo))
             {
                 // Si viene informado obtiene el valor del parámetro del proveedor que es el la tabla de coeficientes del proveedor
-                result = _activeX.Proveedor.GetValue_s(codPro, paramNumSerie);
+                result = _activeX.Proveedor.GetValue_s(codPro, paramArticulo);
             }
             // Si no lo ha encontrado que lo busque de la manera estándar, en refencia de proveedor y código de artículo
             if (String.IsNullOrWhiteSpace(result))
@@ -388,7 +388,7 @@ namespace DorriTix
                 // corrected later in the ERP.
                 result = "0";
             }
-            return result; ;
+            return result;
         }
 
         /// <summary>

@@ -145,8 +145,7 @@ namespace DorriTix
             if (string.IsNullOrWhiteSpace(IdColumn)) return string.Empty;
             // The column list is fixed apart from the id and the customer or supplier columns, so
             // every header table named by TableName has to expose all of these fields.
-            string query = "SELECT C." + IdColumn + ",C.Serie,C.NumDoc,C.Fecha,C." + EntityColumn + "," + EntityAlias + "." + EntityNameColumn + "," + EntityAlias + "." + EntityNifColumn + ",C.Base,C.TotDoc,C.CodMon,C.DocPag,C.ForPag,C.CentroCoste,C.CentroCoste2,C.CentroCoste3,C.Param1,C.Param2,C.Param3 FROM " + TableName + " C " + EntityJoin;
-            return query;
+            return "SELECT C." + IdColumn + ",C.Serie,C.NumDoc,C.Fecha,C." + EntityColumn + "," + EntityAlias + "." + EntityNameColumn + "," + EntityAlias + "." + EntityNifColumn + ",C.Base,C.TotDoc,C.CodMon,C.DocPag,C.ForPag,C.CentroCoste,C.CentroCoste2,C.CentroCoste3,C.Param1,C.Param2,C.Param3 FROM " + TableName + " C " + EntityJoin;
         }
 
         private DataRow GetFocusedDataRow()

@@ -7,22 +7,21 @@ namespace DorriTix
   /// </summary>
   public class __Opcion
   {
-    private __PridaTec _x;
-    public __Opcion( __PridaTec x )
+    private __PridaTec _pridaTec;
+    public __Opcion( __PridaTec pridaTec )
     {
-      _x = x;
+      _pridaTec = pridaTec;
     }
     public bool Ejecutar( string idOpcion )
     {
       // A null link or an invalid one returns false without creating the ActiveX object.
-      if ( _x?.EnlaceValido ?? false )
+      if ( _pridaTec?.EnlaceValido ?? false )
       {
         Opcion op = new OpcionClass();
         op.Iniciar();
         op.IdOpcion = idOpcion;
         op.Ejecutar();
         op.Acabar();
-        op = null;
         return true;
       }
       return false;

@@ -262,8 +262,7 @@ namespace DorriTix
             {
                 // DbEmpresa?.Connect() opens a real database connection on every read, so this
                 // property is not cheap.
-                bool b = EnlaceActivo && !string.IsNullOrWhiteSpace(EmpresaActiva) && DbEmpresa?.Connect() == true;
-                return b;
+                return EnlaceActivo && !string.IsNullOrWhiteSpace(EmpresaActiva) && DbEmpresa?.Connect() == true;
             }
         }
 
@@ -382,8 +381,7 @@ namespace DorriTix
                 if (!conexion.Contains(param))
                     param = "Database=";
                 
-                string r = conexion.GetSubstring(param, ";", StringComparison.InvariantCultureIgnoreCase).Trim();
-                return r;
+                return conexion.GetSubstring(param, ";", StringComparison.InvariantCultureIgnoreCase).Trim();
             }
         }
 
@@ -412,8 +410,7 @@ namespace DorriTix
                 if (string.IsNullOrWhiteSpace(v)) return 0;
                 // Only the text before the first "." is used, for example "14.2.1" gives 14. An
                 // empty version gives 0.
-                int i = Text.GetFirstValue(ref v, ".", StringComparison.CurrentCulture).ToInt();
-                return i;
+                return Text.GetFirstValue(ref v, ".", StringComparison.CurrentCulture).ToInt();
             }
         }
         #endregion
@@ -838,11 +835,11 @@ namespace DorriTix
             if (!string.IsNullOrWhiteSpace(Text.ToStringNullSafe(valor)))
                 return true;
 
-            string campoormayúsculas = campo.ToUpper();
+            string campoMayusculas = campo.ToUpper();
 
             // These customer, supplier and payment fields may not be written with an empty value,
             // so that blanks never clear them. Any other field accepts an empty value.
-            switch (campoormayúsculas)
+            switch (campoMayusculas)
             {
                 case "CODBAN": return false;
                 case "FORPAG": return false;
@@ -1214,9 +1211,7 @@ namespace DorriTix
                     // should check for nRows greater than 1 when the result is ambiguous.
                     nRows = t.Rows.Count;
 
-                    var row = GetRow(t.Rows[0]);
-
-                    return row;
+                    return GetRow(t.Rows[0]);
                 }
 
                 public static __TableDefinition GetTableDefinition(IDbSchema dbSchema)
@@ -1813,11 +1808,11 @@ namespace DorriTix
             /// <param name="numRegistros">Número de registro que coinciden, si es 1, el que coincide es el devuelto</param>
             public __DatosTercero GetTercero(string dato, bool busquedaExacta, bool soloCodigo, out int numRegistros)
             {
-                var _getTercero = new __DatosTercero();
+                var tercero = new __DatosTercero();
                 if (string.IsNullOrWhiteSpace(dato))
                 {
                     numRegistros = 0;
-                    return _getTercero;
+                    return tercero;
                 }
                 dato = dato.Trim();
 
@@ -1905,16 +1900,16 @@ namespace DorriTix
                 // result was unique.
                 if (numRegistros > 0)
                 {
-                    _getTercero.Codigo = Text.ToStringNullSafe(v[0]["Codigo"]);
-                    _getTercero.Nombre = Text.ToStringNullSafe(v[0]["Nombre"]);
-                    _getTercero.VatType = Text.ToStringNullSafe(v[0]["TipIva"]);
-                    _getTercero.PaymentMethod = Text.ToStringNullSafe(v[0]["ForPag"]);
-                    _getTercero.DocPag = Text.ToStringNullSafe(v[0]["DocPag"]);
-                    _getTercero.Tarifa = Text.ToStringNullSafe(v[0]["Tarifa"]);
-                    _getTercero.Banco = Text.ToStringNullSafe(v[0]["CodBan"]);
-                    _getTercero.TaxId = Text.ToStringNullSafe(v[0]["Nif"]);
+                    tercero.Codigo = Text.ToStringNullSafe(v[0]["Codigo"]);
+                    tercero.Nombre = Text.ToStringNullSafe(v[0]["Nombre"]);
+                    tercero.VatType = Text.ToStringNullSafe(v[0]["TipIva"]);
+                    tercero.PaymentMethod = Text.ToStringNullSafe(v[0]["ForPag"]);
+                    tercero.DocPag = Text.ToStringNullSafe(v[0]["DocPag"]);
+                    tercero.Tarifa = Text.ToStringNullSafe(v[0]["Tarifa"]);
+                    tercero.Banco = Text.ToStringNullSafe(v[0]["CodBan"]);
+                    tercero.TaxId = Text.ToStringNullSafe(v[0]["Nif"]);
 
-                    return _getTercero;
+                    return tercero;
                 }
                 else
                 {
@@ -1958,7 +1953,7 @@ namespace DorriTix
                     }
 
                     numRegistros = 0;
-                    return _getTercero;
+                    return tercero;
                 }
             }
 

@@ -15,9 +15,7 @@ namespace DorriTix.Json
             };
 
             // Convertir el JSON string a nuestro modelo
-            Invoice result = JsonSerializer.Deserialize<Invoice>(jsonString, options);
-
-            return result;
+            return JsonSerializer.Deserialize<Invoice>(jsonString, options);
         }
 
         /// <summary>
