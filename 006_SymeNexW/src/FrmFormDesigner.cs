@@ -60,8 +60,7 @@ namespace SymeNexW
                     BarStaticItemFormCode.Caption = "Código form.: " + _formRow.CodesJoin();
                     BarStaticItemFormName.Caption = "Nombre form.: " + _formRow.GetName;
 
-                    this.Text = $"{"Formulario"}"
-                              + $" ({_formRow.Id}) - {_formRow.CodesJoin()}";
+                    this.Text = $"Formulario ({_formRow.Id}) - {_formRow.CodesJoin()}";
 
                     // The designer always opens on the form's first page. If the form has no
                     // pages, the "no page" captions are shown instead.

@@ -53,10 +53,10 @@ namespace SymeNexW
             {
                 // The caption is cleared only when the icon was applied, so the button never ends
                 // up blank.
-                if (DxFW.Editors.Button.SetSvgImage(this.SimpleButtonRefresh, ImageKeys.Refresh, 20, ImageLocation.MiddleLeft, "{Images}"))
+                if (DxFW.Editors.Button.SetSvgImage(this.SimpleButtonRefresh, ImageKeys.Refresh, 20, ImageLocation.MiddleLeft, ImageKeys.ImagesFolder))
                     this.SimpleButtonRefresh.Text = string.Empty;
-                DxFW.Editors.Button.SetSvgImage(this.SimpleButtonAccept, ImageKeys.OK, 20, ImageLocation.MiddleCenter, "{Images}");
-                DxFW.Editors.Button.SetSvgImage(this.SimpleButtonCancel, ImageKeys.Delete, 20, ImageLocation.MiddleCenter, "{Images}");
+                DxFW.Editors.Button.SetSvgImage(this.SimpleButtonAccept, ImageKeys.OK, 20, ImageLocation.MiddleCenter, ImageKeys.ImagesFolder);
+                DxFW.Editors.Button.SetSvgImage(this.SimpleButtonCancel, ImageKeys.Delete, 20, ImageLocation.MiddleCenter, ImageKeys.ImagesFolder);
 
                 return true;
             }
@@ -83,8 +83,8 @@ namespace SymeNexW
                 // Reset in the finally block, so a failed fill cannot leave forms refreshing
                 // switched off.
                 this._fillingGroups = true;
-                string sIdGrupos = _sdf.GetGroupsQuery();
-                return XTreeList.FillList(this.TreeListGroups, _sdf.AppDb.GetDataTable(sIdGrupos, "Table", VALRITO.Data.DataTableMethods.FillSchema, CommandBehavior.CloseConnection), "GroupId", "ParentGroupId");
+                string sQueryGrupos = _sdf.GetGroupsQuery();
+                return XTreeList.FillList(this.TreeListGroups, _sdf.AppDb.GetDataTable(sQueryGrupos, "Table", VALRITO.Data.DataTableMethods.FillSchema, CommandBehavior.CloseConnection), "GroupId", "ParentGroupId");
             }
             catch (Exception ex)
             {

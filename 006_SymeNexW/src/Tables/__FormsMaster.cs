@@ -46,7 +46,7 @@ namespace SymeNexW.Tables
         bbiDesigner.Caption = "Diseñador de formulario";
         bbiDesigner.ItemClick += BbiFormDesigner_ItemClick;
         DxFW.Bars.SetSvgImage(bbiDesigner, ImageKeys.Template, 0,
-          "{Images}");
+          ImageKeys.ImagesFolder);
 
         f.Z_BarManager.Bars[0].AddItem(bbiDesigner);
 
@@ -56,7 +56,7 @@ namespace SymeNexW.Tables
         bbiExe.Caption = "Mostrar formulario";
         bbiExe.ItemClick += BbiFormRun_ItemClick;
         DxFW.Bars.SetSvgImage(bbiExe, ImageKeys.Display, 0,
-          "{Images}");
+          ImageKeys.ImagesFolder);
 
         f.Z_BarManager.Bars[0].AddItem(bbiExe);
       }
