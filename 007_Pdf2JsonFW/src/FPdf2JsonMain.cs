@@ -389,7 +389,7 @@ namespace Pdf2JsonFW
                 {
                     this.SimpleButtonClearProcessed.Text = "";
                 }
-                if (DxFW.Editors.Button.SetSvgImage(ChEscaner, "Electronics_Scanner", 22, DevExpress.XtraEditors.ImageLocation.MiddleCenter, "{Images}"))
+                if (DxFW.Editors.Button.SetSvgImage(ChEscaner, "Electronics_Scanner", 22, DevExpress.XtraEditors.ImageLocation.MiddleCenter, DxFW.Images.ImageKeys.ImagesFolder))
                 {
                     this.ChEscaner.Text = "";
                 }
@@ -675,8 +675,8 @@ namespace Pdf2JsonFW
                 DxFW.Layout_.RemoveControls(this.LayoutControlResults);
                 return true;
             }
-            var jsonTemplate = row.JsonTemplate?.ToString();
-            var jsonResult = row.JsonResult?.ToString();
+            var jsonTemplate = row.JsonTemplate;
+            var jsonResult = row.JsonResult;
             this.MemoEditJsonResult.Text = jsonResult;
             // Controls are generated from the result JSON before the saved XML is restored.
             // RestoreLayoutFromXml can only place items that already exist.
@@ -723,14 +723,13 @@ namespace Pdf2JsonFW
         /// </summary>
         public async Task<bool> ProcessFilesAsync(string[] files)
         {
-            bool ok = true;
             foreach (var file in files)
             {
                 await ProcessFileAsync(file);
                 System.Threading.Thread.Sleep(800);
             }
             await this.WaitResults(3000, 1500);
-            return ok;
+            return true;
 
         }
         private bool Log(string message)
@@ -788,11 +787,11 @@ namespace Pdf2JsonFW
         private async Task<bool> ProcessDocAsync_(__PdfResultDTO r)
         {
 
-            this.Log($"Procesando: " + r.Ulid);
+            this.Log("Procesando: " + r.Ulid);
             OnProcessingDoc(r, out var cancel);
             if (cancel)
             {
-                this.Log($"Procesamiento cancelado: " + r.Ulid);
+                this.Log("Procesamiento cancelado: " + r.Ulid);
                 return false;
             }
             await ProcessDocAsync(r);
@@ -813,11 +812,10 @@ namespace Pdf2JsonFW
         }
         private bool OpenDoc_(__PdfResultDTO r)
         {
-            var cancel = false;
-            OnOpeningDoc(r, out cancel);
+            OnOpeningDoc(r, out var cancel);
             if (cancel)
             {
-                this.Log($"Apertura cancelada: " + r.Ulid);
+                this.Log("Apertura cancelada: " + r.Ulid);
                 return false;
             }
             var ok = OpenDoc(r);
