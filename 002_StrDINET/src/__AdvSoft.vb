@@ -125,8 +125,7 @@ Public Class __AdvSoft
         Dim ConnectionString As String = ""
         ConnectionString = ConnectionString & "" & String.Format("Server={0};Database={1};User={2};Password={3}", My.Settings.ServidorWSSTR, "Personas", "svc_personal", "<PASSWORD>")
         Dim db_ As VALRITO.Data.IDb = VALRITO.Tools.GetDbConnector("", VALRITO.Data.DbTypes.SQLServer, ConnectionString)
-        Dim cnx As New __Conexion(db_)
-        Return cnx
+        Return New __Conexion(db_)
     End Function
 
 #End Region
