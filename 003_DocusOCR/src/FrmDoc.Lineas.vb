@@ -42,10 +42,10 @@ Partial Public Class FrmDoc
             ' Discount columns are shown up to the company's configured count, for example 2 shows
             ' Dto1 and Dto2. This only ever sets columns visible and never hides them.
             Dim d = NXE.NumeroDescuentos
-            If d >= 1 Then CType(StrGrLineas.StrGr, DataGridView).Columns(_ColDto1).Visible = True
-            If d >= 2 Then CType(StrGrLineas.StrGr, DataGridView).Columns(_ColDto2).Visible = True
-            If d >= 3 Then CType(StrGrLineas.StrGr, DataGridView).Columns(_ColDto3).Visible = True
-            If d >= 4 Then CType(StrGrLineas.StrGr, DataGridView).Columns(_ColDto4).Visible = True
+            If d >= 1 Then StrGrLineas.StrGr.Columns(_ColDto1).Visible = True
+            If d >= 2 Then StrGrLineas.StrGr.Columns(_ColDto2).Visible = True
+            If d >= 3 Then StrGrLineas.StrGr.Columns(_ColDto3).Visible = True
+            If d >= 4 Then StrGrLineas.StrGr.Columns(_ColDto4).Visible = True
         Catch ex As Exception
             SW.Util.MostrarError(ex, "")
         End Try
@@ -56,31 +56,31 @@ Partial Public Class FrmDoc
         Try
             Select Case e.KeyCode
                 Case Keys.Escape
-                    Dim fil = CType(StrGrLineas.StrGr, DataGridView).CurrentCell.RowIndex
-                    Dim col = CType(StrGrLineas.StrGr, DataGridView).CurrentCell.ColumnIndex
+                    Dim fil = StrGrLineas.StrGr.CurrentCell.RowIndex
+                    Dim col = StrGrLineas.StrGr.CurrentCell.ColumnIndex
                     Select Case col
                         ' Escape clears only the search, price and quantity cells. Any other
                         ' column keeps its value.
                         Case _ColBuscar, _ColPrecio, _ColCantidad
-                            CType(StrGrLineas.StrGr, DataGridView).Item(col, fil).Value = ""
+                            StrGrLineas.StrGr.Item(col, fil).Value = ""
                     End Select
 
                 Case Keys.F12
-                    Dim fil = CType(StrGrLineas.StrGr, DataGridView).CurrentCell.RowIndex
-                    Dim col = CType(StrGrLineas.StrGr, DataGridView).CurrentCell.ColumnIndex
+                    Dim fil = StrGrLineas.StrGr.CurrentCell.RowIndex
+                    Dim col = StrGrLineas.StrGr.CurrentCell.ColumnIndex
                     Select Case col
                         Case _ColTipIva
                             Dim tip As String = CnxNax.DB_SeleccionarTipIva(NXE.DbEmpresa, "", False)
                             ' An empty selection means nothing was picked, and the cell is left
                             ' unchanged.
-                            If tip <> "" Then CType(StrGrLineas.StrGr, DataGridView).CurrentCell.Value = (tip)
+                            If tip <> "" Then StrGrLineas.StrGr.CurrentCell.Value = (tip)
                         Case _ColDto1, _ColDto2, _ColDto3, _ColDto4
                             Dim t As String = StrGrLineas.Texto(col, fil)
                             If SW.Util.StrInputBox("Descuento:", t, True, False, "", False, False, False, False, False) Then
                                 ' Non-numeric text fails this conversion and is reported by the
                                 ' catch below. In that case the cell keeps its old value.
                                 Dim ds As Double = t
-                                CType(StrGrLineas.StrGr, DataGridView).CurrentCell.Value = (ds)
+                                StrGrLineas.StrGr.CurrentCell.Value = (ds)
                             End If
 
                         Case _ColCuenta
@@ -90,7 +90,7 @@ Partial Public Class FrmDoc
                                 ' An account is written to the cell only if it exists. Otherwise
                                 ' the cell is unchanged and the user is told.
                                 If NXE.StrNax.CuentaExiste(t) Then
-                                    CType(StrGrLineas.StrGr, DataGridView).CurrentCell.Value = (t)
+                                    StrGrLineas.StrGr.CurrentCell.Value = (t)
                                 Else
                                     MsgBox("Cuenta no encontrada: " + t)
                                 End If
@@ -103,7 +103,7 @@ Partial Public Class FrmDoc
                                 ' An empty concept is ignored, so confirming a blank entry cannot
                                 ' wipe the line's description.
                                 If t <> "" Then
-                                    CType(StrGrLineas.StrGr, DataGridView).CurrentCell.Value = (t)
+                                    StrGrLineas.StrGr.CurrentCell.Value = (t)
                                 End If
                             End If
 
@@ -141,13 +141,10 @@ Partial Public Class FrmDoc
 
     Private Sub StrGrLineas_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles StrGrLineas.RowEnter
         Try
-            Dim s As String = StrGrLineas.Texto(_ColNombre, e.RowIndex)
-            LNomArt.Text = s
-            Dim c As String = StrGrLineas.Texto(_ColCantidad, e.RowIndex)
-            LCantidad.Text = c
+            LNomArt.Text = StrGrLineas.Texto(_ColNombre, e.RowIndex)
+            LCantidad.Text = StrGrLineas.Texto(_ColCantidad, e.RowIndex)
 
-            Dim p As String = StrGrLineas.Texto(_ColPrecio, e.RowIndex)
-            LPrecio.Text = p
+            LPrecio.Text = StrGrLineas.Texto(_ColPrecio, e.RowIndex)
 
 
         Catch ex As Exception

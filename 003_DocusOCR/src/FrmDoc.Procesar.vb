@@ -48,7 +48,7 @@ Partial Public Class FrmDoc
             ' The arrays are filled from index 1, so slot 0 is never used. They are sized before a
             ' trailing empty row may be dropped, so the last slot can also stay unused.
             Dim sArticulo(iNumLinAux) As String
-            Dim sNombre(iNumLinAux) As String
+            Dim sCuenta(iNumLinAux) As String
             Dim dCantidad(iNumLinAux) As Double
             Dim dPrecio(iNumLinAux) As Double
             Dim dDto1(iNumLinAux) As Double
@@ -76,9 +76,9 @@ Partial Public Class FrmDoc
                     sArticulo(i) = StrGrLineas.StrGr.Item(_ColCodigo, i - 1).Value.ToString
                 End If
                 If StrGrLineas.StrGr.Item(_ColCuenta, i - 1).Value Is Nothing Then
-                    sNombre(i) = ""
+                    sCuenta(i) = ""
                 Else
-                    sNombre(i) = StrGrLineas.StrGr.Item(_ColCuenta, i - 1).Value.ToString
+                    sCuenta(i) = StrGrLineas.StrGr.Item(_ColCuenta, i - 1).Value.ToString
                 End If
                 dCantidad(i) = StrGrLineas.StrGr.ValorD(_ColCantidad, i - 1)
                 dPrecio(i) = StrGrLineas.StrGr.ValorD(_ColPrecio, i - 1)
@@ -139,7 +139,7 @@ Partial Public Class FrmDoc
             ' idDoc, iNumInterno, sSerie, iNumero and dTotalDoc are read after this call and shown
             ' in the result labels.
             Dim bOK As Boolean = NXE.Procesar("-", sTipoDoc, LFecha.Text, LReferencia.Text, LProveedor.Text,
-                                            dTotal, iNumLinAux, sArticulo, sNombre, dCantidad, dPrecio, dDto1, dDto2, dDto3, dDto4,
+                                            dTotal, iNumLinAux, sArticulo, sCuenta, dCantidad, dPrecio, dDto1, dDto2, dDto3, dDto4,
                                             sTipIva, CodigoFormaPago, CodigoDocPago, CodigoBanco, LFechaPago.Text,
                                             bEnviaEMail, sCamposGenericos, sValoresGenericos, idDoc, iNumInterno,
                                             sSerie, iNumero, dTotalDoc, 0)

@@ -197,18 +197,18 @@ Partial Public Class FrmDoc
             End If
 
             ' nReg receives the number of matching records; 0 means not found.
-            Dim IdTercero As DorriTix.__DatosTercero = NXE.StrNax.StrActiveX.Proveedor.GetTercero(sPro, False, False, nReg)
+            Dim Tercero As DorriTix.__DatosTercero = NXE.StrNax.StrActiveX.Proveedor.GetTercero(sPro, False, False, nReg)
 
             If nReg > 0 Then
 
-                Dim CodPro As String = IdTercero.Codigo
-                Dim nPro As String = IdTercero.Nombre
-                Dim TipIva As String = IdTercero.VatType
-                Dim ForPag As String = IdTercero.PaymentMethod
-                Dim DocPag As String = IdTercero.DocPag
-                Dim Tar As String = IdTercero.Tarifa
-                Dim Banco As String = IdTercero.Banco
-                Dim Nif As String = IdTercero.TaxId
+                Dim CodPro As String = Tercero.Codigo
+                Dim nPro As String = Tercero.Nombre
+                Dim TipIva As String = Tercero.VatType
+                Dim ForPag As String = Tercero.PaymentMethod
+                Dim DocPag As String = Tercero.DocPag
+                Dim Tar As String = Tercero.Tarifa
+                Dim Banco As String = Tercero.Banco
+                Dim Nif As String = Tercero.TaxId
 
                 ' VAT type is placed before the default article is written, so it applies to the
                 ' lines already in the grid.

@@ -247,8 +247,7 @@ Partial Public Class FrmMain
 
             'por defecto la empresa leída
             If String.IsNullOrWhiteSpace(empresa) Then
-                Dim e = _d.A3Erp_Company
-                empresa = e
+                empresa = _d.A3Erp_Company
             End If
 
             'Conectar NE de DocusOCR
@@ -329,7 +328,7 @@ Partial Public Class FrmMain
 
             ' The active company is read before the dialog, so the same company is reconnected
             ' under the new settings.
-            Dim user As String = NXE?.StrNax?.StrActiveX?.EmpresaActiva
+            Dim empresa As String = NXE?.StrNax?.StrActiveX?.EmpresaActiva
             '******* MOSTRAR PANTALLA *******' 
             Dim opcionesConfiguracion = New FConfiguracion(_d, NXE)
             Dim resultado = opcionesConfiguracion.ShowDialog()
@@ -337,7 +336,7 @@ Partial Public Class FrmMain
             If resultado = DialogResult.OK Then
                 'Conectar con la nueva configuración
                 _nxe = opcionesConfiguracion.NXE
-                If ConectarTodo(user) Then
+                If ConectarTodo(empresa) Then
                     Return True
                 End If
             Else
