@@ -385,11 +385,11 @@ Public Class FControl
 
                                     Dim Aux As String = ""
                                     Dim IpApa As String = .Nombre
-                                    Dim Puerto As String = SL.Datos.VCad(IpApa, ":")
+                                    Dim Host As String = SL.Datos.VCad(IpApa, ":")
 
-                                    If Puerto <> "" AndAlso IsNumeric(IpApa) Then
-                                        Dim Port As Integer = IpApa.A_Integer(False)
-                                        If StrL.Utils.TcpIp.ClienteTcp.sh_EnviarDatos(.Variable, Puerto, Port, Chr(1) & "q" & Chr(37) & Chr(13) & Chr(10), 1, "@<", ">", Aux, "", "", False) Then
+                                    If Host <> "" AndAlso IsNumeric(IpApa) Then
+                                        Dim Puerto As Integer = IpApa.A_Integer(False)
+                                        If StrL.Utils.TcpIp.ClienteTcp.sh_EnviarDatos(.Variable, Host, Puerto, Chr(1) & "q" & Chr(37) & Chr(13) & Chr(10), 1, "@<", ">", Aux, "", "", False) Then
 
                                             Aux = Aux.Replace("kg", "")
                                             Aux = Aux.Replace("!", "")

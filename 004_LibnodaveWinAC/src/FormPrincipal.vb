@@ -130,7 +130,7 @@ Public Class FormPrincipal
                         LDatoLeido.Text = LND_WinAC.LeerInt(DB, Posicion).ToString
                     Case 3 ' Dint
                     Case 4 ' String
-                        LDatoLeido.Text = LND_WinAC.LeerString(DB, Posicion, NumBytes).ToString
+                        LDatoLeido.Text = LND_WinAC.LeerString(DB, Posicion, NumBytes)
 
                 End Select
 
