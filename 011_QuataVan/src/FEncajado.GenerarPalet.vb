@@ -131,7 +131,7 @@ Partial Public Class FEncajado
                 Else
                     ' The text after the first '#' is kept only when '#' is not the first
                     ' character. For example, "AB#1234" becomes "1234".
-                    If lote.IndexOf("#") > 0 Then lote = lote.Substring(lote.IndexOf("#") + 1).ToString.Trim
+                    If lote.IndexOf("#") > 0 Then lote = lote.Substring(lote.IndexOf("#") + 1).Trim
                 End If
 
                 TLote.Text = lote

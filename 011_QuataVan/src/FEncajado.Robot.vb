@@ -387,7 +387,7 @@ Partial Public Class FEncajado
                         ' The check is > 0, not >= 0, so a leading '#' is kept. For example,
                         ' "ABC#L123" becomes "L123" but "#L123" stays as it is.
                         If lote.IndexOf("#") > 0 Then
-                            lote = lote.Substring(lote.IndexOf("#") + 1).ToString()
+                            lote = lote.Substring(lote.IndexOf("#") + 1)
                         End If
 
                     End If

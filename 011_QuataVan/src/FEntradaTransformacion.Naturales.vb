@@ -195,7 +195,7 @@ Partial Public Class FEntradaTransformacion
     ''' exception was caught and shown.
     ''' </summary>
     Private Function ProcesarIdNat(id As String) As Boolean
-        Dim ka As DataTable
+        Dim dt As DataTable
         Dim codPack As String
         Dim sql As String
 
@@ -241,14 +241,14 @@ Partial Public Class FEntradaTransformacion
                             s &= String.Format(sql, "ELEM_AUX") & vbNewLine
                             s &= "ORDER BY P.Destino"
 
-                            ka = _StrP.Core.Db.GetDataTable(s)
+                            dt = _StrP.Core.Db.GetDataTable(s)
 
                             ' Exactly one matching record is re-read through its own ID. Several
                             ' records are rejected, because only a single-record pallet (a tub) is
                             ' accepted. No rows shows nothing and falls through to the timer.
-                            If ka IsNot Nothing AndAlso ka.Rows.Count > 0 Then
-                                If ka.Rows.Count = 1 Then
-                                    Return ProcesarIdNat(_StrP.Db.GetValue_s(ka.Rows(0)("ID")))
+                            If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
+                                If dt.Rows.Count = 1 Then
+                                    Return ProcesarIdNat(_StrP.Db.GetValue_s(dt.Rows(0)("ID")))
                                 Else
                                     LInfoOKNat.Visible = True
                                     LInfoOKNat.ForeColor = Color.White

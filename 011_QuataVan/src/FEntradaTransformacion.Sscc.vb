@@ -148,8 +148,8 @@ Partial Public Class FEntradaTransformacion
                 If _naturales Then VaciarDatosNat(True)
 
                 nombreControl = cb.Name
-                LLineaActual.Text = CType(cb, DevExpress.XtraEditors.SimpleButton).Text
-                _codigoLineaActual = CType(cb, DevExpress.XtraEditors.SimpleButton).Text
+                LLineaActual.Text = cb.Text
+                _codigoLineaActual = cb.Text
                 numLinea = nombreControl
                 SL.Datos.VCad(numLinea, "_")
 
@@ -175,7 +175,7 @@ Partial Public Class FEntradaTransformacion
             Else
                 ' Unchecking the button of the current line clears the line. Checking another
                 ' button also unchecks this one, but then the codes differ.
-                If CType(cb, DevExpress.XtraEditors.SimpleButton).Text = _codigoLineaActual Then
+                If cb.Text = _codigoLineaActual Then
                     'Ha pulsado sobre la linea pulsada
                     DesasignarLineaActual()
                     VaciarDatosNat(True)
@@ -357,7 +357,7 @@ Partial Public Class FEntradaTransformacion
             Dim Bruto As Double = 0
             Dim Tara As Double = 0
             Dim PaisOri As String = ""
-            Dim PaisCriaria As String = ""
+            Dim PaisCrianza As String = ""
             Dim PaisMat As String = ""
             Dim PaisDespi As String = ""
             Dim NrsDesp As String = ""
@@ -399,7 +399,7 @@ Partial Public Class FEntradaTransformacion
                     NumLote2Origen = NumLoteO
                     NumFechaCad = NumFC
                     PaisOri = Dr("PAIS_ORIGEN").ToString
-                    PaisCriaria = Dr("PAIS_CRIANZA").ToString
+                    PaisCrianza = Dr("PAIS_CRIANZA").ToString
                     PaisMat = Dr("PAIS_SACRIFICIO").ToString
                     NrsMat = Dr("NRS_MATADERO").ToString
                     NumFechaMat = NumFM
@@ -422,7 +422,7 @@ Partial Public Class FEntradaTransformacion
                     End If
                     If NumFechaCad <> NumFC Then NumFechaCad = "(Varios)"
                     If PaisOri <> Dr("PAIS_ORIGEN").ToString Then PaisOri = "(Varios)"
-                    If PaisCriaria <> Dr("PAIS_CRIANZA").ToString Then PaisCriaria = "(Varios)"
+                    If PaisCrianza <> Dr("PAIS_CRIANZA").ToString Then PaisCrianza = "(Varios)"
                     If PaisMat <> Dr("PAIS_SACRIFICIO").ToString Then PaisMat = "(Varios)"
                     If NrsMat <> Dr("NRS_MATADERO").ToString Then NrsMat = "(Varios)"
                     If NumFechaMat <> NumFM Then NumFechaMat = "(Varios)"
@@ -457,7 +457,7 @@ Partial Public Class FEntradaTransformacion
             LNeto.Text = Format(neto, "0.00") & " kg"
             LLoteOrigen.Text = NumLote2Origen
             LPaisOri.Text = PaisOri
-            LPaisCri.Text = PaisCriaria
+            LPaisCri.Text = PaisCrianza
             LPaisMat.Text = PaisMat
             LNrsMat.Text = NrsMat
             LFechaMat.Text = NumFechaMat

@@ -41,21 +41,21 @@ Partial Public Class FOrdenCorte
 
     Private Sub BOtMas_Click(sender As Object, e As EventArgs) Handles BOtMas.Click
         Try
-            Dim fright As Boolean
+            Dim mostrarBotones As Boolean
             ' The button caption is the toggle state. "+" means the extra OT buttons are hidden,
             ' so changing the caption text breaks the toggle.
             Select Case BOtMas.Text
                 Case "+"
                     BOtMas.Text = "-"
-                    fright = True
+                    mostrarBotones = True
                 Case Else
                     BOtMas.Text = "+"
-                    fright = False
+                    mostrarBotones = False
             End Select
 
-            BOtPasarProvisional.Visible = fright
-            BOtEditar.Visible = fright
-            BOtBorrar.Visible = fright
+            BOtPasarProvisional.Visible = mostrarBotones
+            BOtEditar.Visible = mostrarBotones
+            BOtBorrar.Visible = mostrarBotones
         Catch ex As Exception
             SW.Util.MostrarError(ex)
         End Try

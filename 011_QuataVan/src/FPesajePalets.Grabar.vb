@@ -317,8 +317,8 @@ Partial Public Class FPesajePalets
         ' For a new element loteActual is always empty here, so the lot and packaging date are
         ' always asked for. The SSCC path skips this.
         If loteActual = "" AndAlso _sscc = "" Then
-            Dim contollarLoteFechaEntrada As Boolean = Me.ChComprobarExisteEncol.Checked
-            If _producto.PreguntarLote(codArticulo, loteActual, fechaEnvasado, fechaProduccion, contollarLoteFechaEntrada) Then
+            Dim controlarLoteFechaEntrada As Boolean = Me.ChComprobarExisteEncol.Checked
+            If _producto.PreguntarLote(codArticulo, loteActual, fechaEnvasado, fechaProduccion, controlarLoteFechaEntrada) Then
 
             Else
                 _StrP.Core.Utilidades.W_Ko("Lote/Fecha envasado incorrecta")

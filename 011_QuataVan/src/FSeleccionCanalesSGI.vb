@@ -316,7 +316,7 @@ Public Class FSeleccionCanalesSGI
             ' The same order killed in different years ends up in different lots.
             Dim sAno As String = Format(fechaMat, "yyyy")
             If Me._p.Core.Empresa.MatV.Partidas.ExistePartida(sEmp, sDel, sAno, "MV", pedido.A_Integer, idPart) Then Return idPart
-            Dim codTipoProv As String = CType(Me._p.Core.Empresa.Terceros, StrMaestroDX.__Maestro).ValorCampo_s(proveedor, "COD_TIPO_P")
+            Dim codTipoProv As String = Me._p.Core.Empresa.Terceros.ValorCampo_s(proveedor, "COD_TIPO_P")
             ' A supplier without COD_TIPO_P gets no lot, and the carcass fails.
             If codTipoProv = "" Then fLog.NuevaLinea("El tercero " & proveedor & " no tiene definido el tipo de proveedor") : Return 0
             idPart = Me._p.Core.Empresa.MatV.Partidas.GrabarNuevaCabecera("", fechaMat, "", codTipoProv, proveedor, "", "", "MV", pedido.A_Integer)

@@ -293,16 +293,14 @@ Partial Public Class FormPlantilla
         If Me.TCodigo.Text = "" Then
             Return _campoCodigo & " IS NULL"
         Else
-            Dim Condicion As String = _campoCodigo & "=" & _StrP.dbE.SQL.PonComillas(Me.TCodigo.Text)
-            Return Condicion
+            Return _campoCodigo & "=" & _StrP.dbE.SQL.PonComillas(Me.TCodigo.Text)
         End If
     End Function
 
     Private Function CondicionFase(Optional ByVal tablaPrefijo As String = "") As String
         ' The prefix qualifies the condition's columns when the table is aliased, as with "L" in
         ' the detail query.
-        Dim condicionFase_ As String = _MaestroFases.Condicion(Me.CodigoFaseActual, tablaPrefijo)
-        Return condicionFase_
+        Return _MaestroFases.Condicion(Me.CodigoFaseActual, tablaPrefijo)
     End Function
 
     Private Function RellenaFases() As Boolean

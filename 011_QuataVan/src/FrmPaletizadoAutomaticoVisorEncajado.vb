@@ -468,8 +468,8 @@ Public Class FrmPaletizadoAutomaticoVisorEncajado
             Dim cajasVacias As Integer = TCajasVacias.Text.A_Integer(False)
             Dim cajasLeidas As Integer = TCajasLeidas.Text.A_Integer(False)
             ' Example: 40 expected - 25 read gives 15 to prepare.
-            Dim cajasPrepared As Integer = cajasPrev - cajasLeidas
-            TCajasFaltan.Text = cajasPrepared.ToString
+            Dim cajasFaltan As Integer = cajasPrev - cajasLeidas
+            TCajasFaltan.Text = cajasFaltan.ToString
 
         Catch ex As Exception
 

@@ -429,8 +429,7 @@ Public Class __Aux_SeleccionPaletDePedido
         End If
         Cmd = Cmd & " ORDER BY NOMBRE_TERCERO"
         'Obtener tabla
-        Dim Dt As DataTable = _strP.Db.GetDataTable(Cmd)
-        Return Dt
+        Return _strP.Db.GetDataTable(Cmd)
     End Function
     Private Function DtSelCentros() As DataTable
         'Obtiene tabla con datos (CodClientes) de Clientes  de acuerdo con los valores actualmente seleccionados en los controles
@@ -457,8 +456,7 @@ Public Class __Aux_SeleccionPaletDePedido
         End If
         Cmd = Cmd & " ORDER BY NOMBRE_CENTRO"
         'Obtener tabla
-        Dim Dt As DataTable = _strP.Db.GetDataTable(Cmd)
-        Return Dt
+        Return _strP.Db.GetDataTable(Cmd)
     End Function
     Private Function RellenaCentros() As Boolean
         Try
@@ -636,8 +634,7 @@ Public Class __Aux_SeleccionPaletDePedido
         Cmd = Cmd & " AND COD_CENTRO=" & _strP.Db.ToSql(CodCentro)
         Cmd = Cmd & " ORDER BY COD_PEDIDO"
 
-        Dim Dt As DataTable = _strP.Db.GetDataTable(Cmd)
-        Return Dt
+        Return _strP.Db.GetDataTable(Cmd)
 
 
     End Function

@@ -299,14 +299,14 @@ Public Class __OrdenProdFases
                 'Mejoramos el sistema de lote
                 Dim cont As Integer = 0
                 Dim LoteGene As String
-                Dim yro As Object
+                Dim ordenConLote As Object
                 Do
                     '615020915100001
 
                     LoteGene = "6" & Pais3 & SL.Datos.Fecha.DiaJuliano_s(FechaPrOp) & Format(FechaPrOp, "yy").Substring(1) & Sufijo & Format(cont, "00")
                     ' Counters 00 to 99 are tried until no order already uses this LoteDespiece.
-                    yro = _StrP.OrdenesProd.ValorCampo_C("LoteDespiece=" & LoteGene.SQL_EntreComillas("'"), "OrdenProd")
-                    If yro Is Nothing Then
+                    ordenConLote = _StrP.OrdenesProd.ValorCampo_C("LoteDespiece=" & LoteGene.SQL_EntreComillas("'"), "OrdenProd")
+                    If ordenConLote Is Nothing Then
                         ' From here on Pais3 holds the cutting lot, not the country. If all 100
                         ' counters are taken it keeps the three-character country, which the
                         ' length check below rejects until the user types a lot.

@@ -40,12 +40,12 @@ Public Class __OrdenProdMp
         ' Linea goes into the SQL unquoted, so it must be numeric; otherwise the result is -1.
         If IsNumeric(linea) Then
             Dim x = "SELECT TOP 1 Detalle FROM " & Tabla
-            x += " WHERE OrdenProd=" & CType(_DB, __DB).Sql.PonComillas(orden)
-            x += " AND Plantilla=" & CType(_DB, __DB).Sql.PonComillas(plantilla)
-            x += " AND Fase=" & CType(_DB, __DB).Sql.PonComillas(fase)
+            x += " WHERE OrdenProd=" & _DB.Sql.PonComillas(orden)
+            x += " AND Plantilla=" & _DB.Sql.PonComillas(plantilla)
+            x += " AND Fase=" & _DB.Sql.PonComillas(fase)
             x += " AND Linea=" & linea
             x += " ORDER BY Detalle DESC"
-            Dim it As Object() = CType(_DB, __DB).DimeValorCampos(x)
+            Dim it As Object() = _DB.DimeValorCampos(x)
             ' When nothing is returned the result is -1, which DimeNuevoCodigo turns into an empty
             ' code.
             If it IsNot Nothing Then

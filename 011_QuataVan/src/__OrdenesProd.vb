@@ -23,8 +23,7 @@ Public Class __OrdenesProd
     ''' Same names and order as EstadosOrdenesCorte; keep both in step.
     ''' </summary>
     Public Shared Function Estados() As String()
-        Dim miArray() As String = {"Pendiente", "OT_Generadas", "OT_Definitivas", "OT_EnProduccion", "Finalizada"}
-        Return miArray
+        Return New String() {"Pendiente", "OT_Generadas", "OT_Definitivas", "OT_EnProduccion", "Finalizada"}
     End Function
     Public ReadOnly Property QuataVan() As __QuataVan
         Get
@@ -162,9 +161,9 @@ Public Class __OrdenesProd
         Try
 
 
-            Dim EstadoACtual As String = ValorCampo(ordenProd, "Estado").ToString
+            Dim EstadoActual As String = ValorCampo(ordenProd, "Estado").ToString
 
-            Select Case EstadoACtual.ToUpper
+            Select Case EstadoActual.ToUpper
                 Case "PROVISIONAL", "PENDIENTE"
                     Return EstadosOrdenesCorte.Pendiente
                 Case "OT_GENERADAS"
@@ -174,7 +173,7 @@ Public Class __OrdenesProd
                 Case "FINALIZADA"
                     Return EstadosOrdenesCorte.Finalizada
                 Case Else
-                    MsgBox("Estado incorrecto: " & EstadoACtual)
+                    MsgBox("Estado incorrecto: " & EstadoActual)
             End Select
             Return EstadosOrdenesCorte.Pendiente
         Catch ex As Exception
@@ -198,8 +197,8 @@ Public Class __OrdenesProd
     Public Function WinPantallaListaDetalle(Optional formPadre As Form = Nothing) As Boolean
         Try
 
-            Dim clasesArticuasAProducir As String = _StrP.Core.ParametroConfiguracion("ELVONEX_ClasesArticulos")
-            Dim f As New FOrdenesPT(Me, clasesArticuasAProducir)
+            Dim clasesArticulosAProducir As String = _StrP.Core.ParametroConfiguracion("ELVONEX_ClasesArticulos")
+            Dim f As New FOrdenesPT(Me, clasesArticulosAProducir)
             If formPadre Is Nothing Then
                 f.ShowDialog()
             Else
@@ -1519,11 +1518,11 @@ Public Class __OrdenesProd
             Dim estadoActual As __Core.__Empresa.__Produccion.__OrdenProdPt.Estados
             For Each dr As DataRow In dt.Rows
                 n += 1
-                Dim estadoODas As __Core.__Empresa.__Produccion.__OrdenProdPt.Estados = __Core.__Empresa.__Produccion.__OrdenProdPt.__DimeEstadoDadoNombre(dr(0).ToString)
+                Dim estadoLinea As __Core.__Empresa.__Produccion.__OrdenProdPt.Estados = __Core.__Empresa.__Produccion.__OrdenProdPt.__DimeEstadoDadoNombre(dr(0).ToString)
                 If n = 1 Then
-                    estadoActual = estadoODas
+                    estadoActual = estadoLinea
                 Else
-                    If estadoODas < estadoActual Then estadoActual = estadoODas
+                    If estadoLinea < estadoActual Then estadoActual = estadoLinea
                 End If
             Next
             Select Case estadoActual
