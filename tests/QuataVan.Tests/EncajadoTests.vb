@@ -1,6 +1,7 @@
 Imports System.IO
 Imports DevExpress.XtraEditors
 Imports StrTrazaCore
+Imports AppPLCsToSTR
 
 <CollectionDefinition("Línea de encajado")>
 Public Class LineaEncajadoColeccion
@@ -69,8 +70,8 @@ Public Class EncajadoTests
 
     ''' <summary>Encajado with the robot, once its PLC tells it is ready (state 3: Preparado), on the last glued lot.</summary>
     Private Function AbrirConElRobotPreparado() As FEncajado
-        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 0, 3)
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.PALET, 20, "")
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.ESTADO, __Paletizador.Estados.Preparado)
         Dim f = Abrir(True)
         LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LEstadoRobot").Text = "Preparado")
         Apretar(f, "BUltimoEncolado")
@@ -83,22 +84,22 @@ Public Class EncajadoTests
     ''' under the code of recipe revision 0.
     ''' </summary>
     Private Function RobotHaceElPalet(f As FEncajado, palet As String, lotes As String(), cajas As Integer) As DataRow()
-        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, palet)
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 24, 1)
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.PALET, 20, palet)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.INICIADO, 1)
         LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LPaletRobot").Text = palet)
         For Each lote In lotes
-            _l.EscribirTexto(LineaEncajado.DB_ROBOT, 56, 100, "]C10108436020010019" & "10" & lote & ChrW(29) & "91C21")
-            _l.EscribirInt(LineaEncajado.DB_ROBOT, 54, 0)
-            _l.EscribirInt(LineaEncajado.DB_ROBOT, 52, 1)
-            LineaEncajado.Esperar(Function() _l.LeerInt(LineaEncajado.DB_ROBOT, 52) = 0)
+            _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.QR, 100, "]C10108436020010019" & "10" & lote & ChrW(29) & "91C21")
+            _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.NO_LECTURA, 0)
+            _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.CAJA_ENTRANDO, 1)
+            LineaEncajado.Esperar(Function() _l.LeerInt(LineaEncajado.DB_ROBOT, __Paletizador.CAJA_ENTRANDO) = 0)
         Next
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 22, cajas)
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 26, 1)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.CAJAS, cajas)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.COLOCADAS, 1)
         LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LPaleCajasProd").Text = CStr(cajas))
-        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 30, 20, palet)
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 50, cajas)
-        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 28, 1)
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.PALET_FIN, 20, palet)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.CAJAS_FIN, cajas)
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.PALET, 20, "")
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.FINALIZADO, 1)
         palet = palet.Remove(palet.Length - 1) & "0"
         LineaEncajado.Esperar(Function() _l.EtiquetasImpresas().Any(Function(t) t.Contains(palet) AndAlso t.Contains("Cajas: " & cajas)))
         Return QV.Core.Db.GetDataTableWithParameters("SELECT Lote2, NUM_BULTOS, CONT_ET, PESO_BRUTO, TaraCajas, USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET=@p0 ORDER BY ID", palet).Rows.Cast(Of DataRow)().ToArray()
@@ -112,16 +113,16 @@ Public Class EncajadoTests
         Dim antes = pedido()
         Apretar(f, "BFinalizarPale", LineaEncajado.Escribir("6"), LineaEncajado.Escribir("48"))
         ' Queued to the robot: order 1, the pallet's code, its boxes, the robot's box number, article and lot.
-        Dim palet = _l.LeerTexto(LineaEncajado.DB_ROBOT, 162, 20)
+        Dim palet = _l.LeerTexto(LineaEncajado.DB_ROBOT, __Paletizador.ORDEN_PALET, 20)
         Assert.Equal(palet, Texto(f, "LPaletStr"))
-        Assert.Equal({1, 6, 1}, {_l.LeerInt(LineaEncajado.DB_ROBOT, 160), _l.LeerInt(LineaEncajado.DB_ROBOT, 182), _l.LeerInt(LineaEncajado.DB_ROBOT, 184)})
-        Assert.Equal("1001L21001", _l.LeerTexto(LineaEncajado.DB_ROBOT, 186, 20) & _l.LeerTexto(LineaEncajado.DB_ROBOT, 206, 20))
+        Assert.Equal({1, 6, 1}, {_l.LeerInt(LineaEncajado.DB_ROBOT, __Paletizador.ORDEN), _l.LeerInt(LineaEncajado.DB_ROBOT, __Paletizador.ORDEN_CAJAS), _l.LeerInt(LineaEncajado.DB_ROBOT, __Paletizador.ORDEN_CAJA_ROBOT)})
+        Assert.Equal("1001L21001", _l.LeerTexto(LineaEncajado.DB_ROBOT, __Paletizador.ORDEN_ARTICULO, 20) & _l.LeerTexto(LineaEncajado.DB_ROBOT, __Paletizador.ORDEN_LOTE, 20))
         Assert.Equal("ROBOT_1", QV.Core.Db.GetQueryValue_s("SELECT USUBLOQUEO FROM ELEM_RECEPCION WHERE COD_PALET='" & palet & "'"))
         ' The order line counts the pallet when it ends, not when queued.
         Assert.Equal(antes, pedido())
         ' The robot starts it, its camera reads two boxes of lot L21001 and one of L21002, it places 5 boxes and finishes it.
         Dim e = RobotHaceElPalet(f, palet, {"L21001", "L21001", "L21002"}, 5)
-        Assert.Equal(0, _l.LeerInt(LineaEncajado.DB_ROBOT, 28))
+        Assert.Equal(0, _l.LeerInt(LineaEncajado.DB_ROBOT, __Paletizador.FINALIZADO))
         ' An element a lot, free again, the last lot with the boxes and units left; each box's tare (0.45 kg) in TaraCajas of
         ' the first; each gross weight that of its units (0.5 kg) and tares, the pallet's (18.5 kg) on the first.
         Assert.Equal({"L21001:2:16", "L21002:3:24"}, e.Select(Function(r) r("Lote2").ToString() & ":" & r("NUM_BULTOS").ToString() & ":" & r("CONT_ET").ToString()))
@@ -139,32 +140,32 @@ Public Class EncajadoTests
         Dim f = AbrirConElRobotPreparado()
         Apretar(f, "BFinalizarPale", LineaEncajado.Escribir("6"), LineaEncajado.Escribir("48"))
         ' The camera reads 3 boxes of each lot, the robot places 2: the first lot takes them, the second drops out.
-        Dim e = RobotHaceElPalet(f, _l.LeerTexto(LineaEncajado.DB_ROBOT, 162, 20), {"L21001", "L21001", "L21001", "L21002", "L21002", "L21002"}, 2)
+        Dim e = RobotHaceElPalet(f, _l.LeerTexto(LineaEncajado.DB_ROBOT, __Paletizador.ORDEN_PALET, 20), {"L21001", "L21001", "L21001", "L21002", "L21002", "L21002"}, 2)
         Assert.Equal({"L21001:2:16:27.40"}, e.Select(Function(r) r("Lote2").ToString() & ":" & r("NUM_BULTOS").ToString() & ":" & r("CONT_ET").ToString() & ":" & CDec(r("PESO_BRUTO")).ToString("0.00", Globalization.CultureInfo.InvariantCulture)))
     End Sub
 
     <Fact>
     Public Sub CajaQueLeeLaCamaraDelRobotSeDescifraEnSuArticuloYLote()
-        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.PALET, 20, "")
         Dim f = Abrir(True)
         ' A GS1-128 code as the camera reads it: symbology mark, GTIN of the unit, lot, GS, line of the labeller.
-        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 56, 100, "]C10108436020010019" & "10L21001" & ChrW(29) & "91C21")
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 54, 0)
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 52, 1)
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.QR, 100, "]C10108436020010019" & "10L21001" & ChrW(29) & "91C21")
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.NO_LECTURA, 0)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.CAJA_ENTRANDO, 1)
         LineaEncajado.Esperar(Function() Obtener(Of ListBoxControl)(f, "ListLotesPalet").Items.Count > 0)
         Assert.Equal({"L21001 x1"}, Run(Function() Obtener(Of ListBoxControl)(f, "ListLotesPalet").Items.Cast(Of Object)().Select(Function(x) x.ToString()).ToArray()))
     End Sub
 
     <Fact>
     Public Sub CajaDeOtroArticuloLeidaComoEnlaceDigitalAvisa()
-        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.PALET, 20, "")
         Dim f = Abrir(True)
         Dim vistos As New List(Of String)
         Run(Sub() LineaEncajado.Contestar(LineaEncajado.Boton(DialogResult.OK, vistos)))
         ' The camera's QR code as a GS1 Digital Link: a box of article 1002 (its GTIN), its lot and expiry date.
-        _l.EscribirTexto(LineaEncajado.DB_ROBOT, 56, 100, "https://qrs.cye.example.test/01/08436020010026/10/L21001000000/17/271231")
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 54, 0)
-        _l.EscribirInt(LineaEncajado.DB_ROBOT, 52, 1)
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.QR, 100, "https://qrs.cye.example.test/01/08436020010026/10/L21001000000/17/271231")
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.NO_LECTURA, 0)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.CAJA_ENTRANDO, 1)
         LineaEncajado.Esperar(Function() vistos.Count > 0)
         Assert.Contains("COMPRUEBE EL PALET", vistos(0))
     End Sub
@@ -230,12 +231,12 @@ Public Class EncajadoTests
         db.Execute("INSERT INTO P_OrdenTrabajo (OrdenTrabajo, Nombre, Estado, CodArticulo, Fecha, LineaProduccion, OrdenProd) VALUES ('OT-0000099', 'Acabada', 'Finalizada', '1001', GETDATE(), 'C21', 'OPC-0000001')")
         db.Execute("INSERT INTO ELEM_RECEPCION (ID, COD_PALET, COD_ARTICULO, OpOrigen, OtOrigen, COD_PEDIDO_VENTA, LIN_PEDIDO) VALUES ('T000000000099', 'C21999999021', '1001', 'OPC-0000001', 'OT-0000099', 'PV-0001', 1)")
         Try
-            _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "C21999999021")
-            _l.EscribirInt(LineaEncajado.DB_ROBOT, 160, 0)
+            _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.PALET, 20, "C21999999021")
+            _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.ORDEN, 0)
             Dim f = Abrir(True)
-            Assert.Equal(2, _l.LeerInt(LineaEncajado.DB_ROBOT, 160))
-            Assert.Equal("C21999999021", _l.LeerTexto(LineaEncajado.DB_ROBOT, 162, 20))
-            _l.EscribirTexto(LineaEncajado.DB_ROBOT, 2, 20, "")
+            Assert.Equal(2, _l.LeerInt(LineaEncajado.DB_ROBOT, __Paletizador.ORDEN))
+            Assert.Equal("C21999999021", _l.LeerTexto(LineaEncajado.DB_ROBOT, __Paletizador.ORDEN_PALET, 20))
+            _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.PALET, 20, "")
             Finally
             db.Execute("DELETE FROM ELEM_RECEPCION WHERE ID='T000000000099'")
             db.Execute("DELETE FROM P_OrdenTrabajo WHERE OrdenTrabajo='OT-0000099'")

@@ -2,6 +2,7 @@ Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Views.Grid
 Imports StrTrazaCore
+Imports EcmPlcBase
 
 ''' <summary>
 ''' The jobs of FrmPaletizadoAutomatico (Paletizado automático in FormProduccion) and of the windows it opens: the box
@@ -84,14 +85,14 @@ Public Class PaletizadoAutomaticoTests
         Apretar(_pa, "BIniciarLecturas", LineaEncajado.Boton(DialogResult.OK), LineaEncajado.Boton(DialogResult.OK))
         LineaEncajado.Esperar(Function() LineaEncajado.Ventana(Of FrmPaletizadoAutomaticoVisor)()?.Enabled)
         ' A tower of one box read, its DataMatrix from line 21's labeller.
-        _l.EscribirInt(LineaEncajado.DB_CAJAS, 2, 1)
-        _l.EscribirTexto(LineaEncajado.DB_CAJAS, 4, 20, "10000001")
-        _l.EscribirTexto(LineaEncajado.DB_CAJAS, 64, 100, "(01)08436020010019(10)L21001(91)C21")
-        _l.EscribirInt(LineaEncajado.DB_CAJAS, 170, 0)
-        _l.EscribirInt(LineaEncajado.DB_CAJAS, 0, 1)
-        LineaEncajado.Esperar(Function() _l.LeerInt(LineaEncajado.DB_CAJAS, 170) <> 0)
-        Assert.Equal(1, _l.LeerInt(LineaEncajado.DB_CAJAS, 170))
-        Assert.Equal("10000001", _l.LeerTexto(LineaEncajado.DB_CAJAS, 172, 20))
+        _l.EscribirInt(LineaEncajado.DB_CAJAS, __StrPidCajas.TIPO_CAJA, 1)
+        _l.EscribirTexto(LineaEncajado.DB_CAJAS, __StrPidCajas.CAJA1, 20, "10000001")
+        _l.EscribirTexto(LineaEncajado.DB_CAJAS, __StrPidCajas.DATAMATRIX, 100, "(01)08436020010019(10)L21001(91)C21")
+        _l.EscribirInt(LineaEncajado.DB_CAJAS, __StrPidCajas.RESPUESTA, 0)
+        _l.EscribirInt(LineaEncajado.DB_CAJAS, __StrPidCajas.LECTURA, 1)
+        LineaEncajado.Esperar(Function() _l.LeerInt(LineaEncajado.DB_CAJAS, __StrPidCajas.RESPUESTA) <> 0)
+        Assert.Equal(1, _l.LeerInt(LineaEncajado.DB_CAJAS, __StrPidCajas.RESPUESTA))
+        Assert.Equal("10000001", _l.LeerTexto(LineaEncajado.DB_CAJAS, __StrPidCajas.CAJA_RESPONDIDA, 20))
         Dim palet = Palets().Single(Function(r) r(1).ToString() = "C21")
         Assert.Equal("Iniciado", palet("Estado"))
         Dim linea = QV.Core.Db.GetDataTableWithParameters("SELECT IdCaja1, NumCajas, Lote FROM P_PaletsAutLin WHERE IdPalet=@p0", palet(0)).Rows.Cast(Of DataRow)().Single()
