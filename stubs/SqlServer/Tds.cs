@@ -27,7 +27,7 @@ sealed class Result
 sealed class TdsOut
 {
     public const int More = 1, Error = 2, Count = 0x10;
-    static readonly byte[] Collation = { 0x09, 0x04, 0xD0, 0x00, 0x34 };
+    internal static readonly byte[] Collation = { 0x09, 0x04, 0xD0, 0x00, 0x34 };
     readonly MemoryStream _m = new MemoryStream();
     public bool Rpc;
 
@@ -402,7 +402,7 @@ sealed class TdsSession
             o.Done(0xFD, TdsOut.Error, 0, 0);
             return;
         }
-        o.EnvBin(7, new byte[] { 0x09, 0x04, 0xD0, 0x00, 0x34 }, new byte[0]);
+        o.EnvBin(7, TdsOut.Collation, new byte[0]);
         o.Env(2, "us_english", "");
         o.LoginAck();
         o.Env(4, _packet.ToString(CultureInfo.InvariantCulture), _packet.ToString(CultureInfo.InvariantCulture));
