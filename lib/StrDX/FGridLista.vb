@@ -37,7 +37,7 @@ Public Class FGridLista
         Size = New Drawing.Size(800, 500)
         StartPosition = FormStartPosition.CenterParent
         KeyPreview = True
-        _gm = New XtraGridManager(_grid, CType(Nothing, VALRITO.Data.IDb), TipoLista, CodigoLista)
+        _gm = New XtraGridManager(_grid, Nothing, TipoLista, CodigoLista)
         _gm.GridV.OptionsSelection.MultiSelect = Accion = Accion.SeleccionMultiple
         _gm.GridV.OptionsFind.AlwaysVisible = True
         _gm.RellenaLista(Tabla)

@@ -109,7 +109,7 @@ Partial Public Class __Core
                     v("LineaProduccion") = LineaProduccion
                     v("ZonaProd") = If(op Is Nothing, _core.ZonaProd, DataRow_.GetValue_s(op("ZonaProd")))
                     v("TurnoProd") = If(op Is Nothing, "NULL", op("TurnoProd"))
-                    Dim fila = CType(Nuevo(v.Keys.ToArray(), v.Values.ToArray()), DataRow)
+                    Dim fila = Nuevo(v.Keys.ToArray(), v.Values.ToArray())
                     If fila Is Nothing Then Return False
                     Lote = DataRow_.GetValue_s(fila("Lote"))
                     IdLote = DataRow_.GetValue_int(fila("IdLote"))

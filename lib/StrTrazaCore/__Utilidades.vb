@@ -18,7 +18,7 @@ Partial Public Class __Core
 
         ''' <summary>A message in a corner of the screen that goes away after Milisegundos (0: 5 seconds).</summary>
         Private Sub Aviso(Titulo As String, Texto As String, Milisegundos As Integer, Color As Color)
-            Dim a As New AlertControl With {.AutoFormDelay = If(Milisegundos > 0, Math.Min(Milisegundos, Integer.MaxValue), 5000)}
+            Dim a As New AlertControl With {.AutoFormDelay = If(Milisegundos > 0, Milisegundos, 5000)}
             a.Show(Form.ActiveForm, Titulo, Texto)
         End Sub
 
