@@ -47,8 +47,8 @@ Partial Public Class CnxNax
     ''' reference when PrimeraReferencia ("" when it has none). Filtro: a condition more on the supplier (SQL).
     ''' </summary>
     Public Function DB_ProveedorDimeArticuloDefecto(Db As IDb, CodPro As String, Filtro As String, Campo As String, PrimeraReferencia As Boolean) As String
-        Dim y = If(Filtro = "", "", " AND (" & Filtro & ")")
-        If Campo <> "" Then Return Db.GetValue_s(Db.GetQueryValueWithParameters("SELECT " & Campo & " FROM PROVEED WHERE CODPRO = @p0" & y, CodPro)).Trim()
+        Dim filtroSql = If(Filtro = "", "", " AND (" & Filtro & ")")
+        If Campo <> "" Then Return Db.GetValue_s(Db.GetQueryValueWithParameters("SELECT " & Campo & " FROM PROVEED WHERE CODPRO = @p0" & filtroSql, CodPro)).Trim()
         If Not PrimeraReferencia Then Return ""
         Return Db.GetValue_s(Db.GetQueryValueWithParameters("SELECT MIN(CODART) FROM REFPRO WHERE CODPRO = @p0", CodPro)).Trim()
     End Function

@@ -51,9 +51,9 @@ Partial Public Class __NE
     ''' CodArt the code of the article when there is only one. Filtro: a condition more on ARTICULO (SQL).
     ''' </summary>
     Public Function DimeArticulo(Dato As String, ByRef CodArt As String, Filtro As String) As Integer
-        Dim y = If(Filtro = "", "", " AND (" & Filtro & ")")
-        Dim t = DbEmpresa.GetDataTableWithParameters("SELECT CODART FROM ARTICULO WHERE CODART = @p0" & y, Dato)
-        If t.Rows.Count = 0 AndAlso Dato <> "" Then t = DbEmpresa.GetDataTableWithParameters("SELECT CODART FROM ARTICULO WHERE DESCART LIKE @p0" & y, Dato & "%")
+        Dim filtroSql = If(Filtro = "", "", " AND (" & Filtro & ")")
+        Dim t = DbEmpresa.GetDataTableWithParameters("SELECT CODART FROM ARTICULO WHERE CODART = @p0" & filtroSql, Dato)
+        If t.Rows.Count = 0 AndAlso Dato <> "" Then t = DbEmpresa.GetDataTableWithParameters("SELECT CODART FROM ARTICULO WHERE DESCART LIKE @p0" & filtroSql, Dato & "%")
         If t.Rows.Count = 1 Then CodArt = DbEmpresa.GetValue_s(t.Rows(0)(0)).Trim()
         Return t.Rows.Count
     End Function
@@ -92,19 +92,19 @@ Partial Public Class __NE
         End If
         Dim campos = {"FORPAG", "DOCPAG", "CODBAN"}.Concat(If(CamposGenericos, New String() {})).ToArray()
         Dim valores = {FormaPago, DocPago, Banco}.Concat(If(ValoresGenericos, New String() {})).ToArray()
-        Dim x = StrNax.StrActiveX
+        Dim enlace = StrNax.StrActiveX
         Dim fra As __PridaTec.__Factura = Nothing
         Dim doc As Object
         Select Case TipoDoc
             Case "FC"
-                fra = New __PridaTec.__Factura(x, Empresa, True, CDate(Fecha), Proveedor, Referencia, campos, valores, CFG_EsContable)
+                fra = New __PridaTec.__Factura(enlace, Empresa, True, CDate(Fecha), Proveedor, Referencia, campos, valores, CFG_EsContable)
                 doc = fra.Factura
             Case "AC", "OC"
-                x.CambiarEmpresa(If(Empresa = "", "-", Empresa))
+                enlace.CambiarEmpresa(If(Empresa = "", "-", Empresa))
                 doc = If(TipoDoc = "AC", New a3ERPActiveX.AlbaranClass(), CObj(New a3ERPActiveX.OfertaClass()))
                 doc.Iniciar()
                 doc.Nuevo(Format(CDate(Fecha), "dd/MM/yyyy"), Proveedor, True)
-                x.TodoOk(TipoDoc & " " & Proveedor)
+                enlace.TodoOk(TipoDoc & " " & Proveedor)
                 For i = -1 To campos.Length - 1
                     Dim c = If(i < 0, "REFERENCIA", campos(i)), v = If(i < 0, Referencia, valores(i))
                     If Not String.IsNullOrWhiteSpace(c) AndAlso Not String.IsNullOrEmpty(v) Then doc.set_AsStringCab(c, v)
@@ -125,10 +125,10 @@ Partial Public Class __NE
                 doc.set_AsFloatLin("DESC4", Dto4(i))
                 doc.set_AsStringLin("TIPIVA", tipos(i))
                 doc.AnadirLinea()
-                x.TodoOk($"Línea {i}: {Articulos(i)}")
+                enlace.TodoOk($"Línea {i}: {Articulos(i)}")
             Next
             IdDoc = If(fra IsNot Nothing, fra.Grabar(), doc.Anade())
-            x.TodoOk(TipoDoc & " " & Referencia)
+            enlace.TodoOk(TipoDoc & " " & Referencia)
             Serie = doc.get_AsStringCab("SERIE")
             Numero = doc.get_AsIntegerCab("NUMDOC")
             TotalDoc = doc.get_AsFloatCab("TOTDOC")

@@ -75,9 +75,9 @@ Namespace DataForms
                         Fila = _maestro.Table.GetRow(_maestro.DataRow(_maestro.Nuevo(campos.ToArray(), valores.ToArray())))
                     Else
                         _maestro.Actualizar(_maestro.DimeCodigo(Fila.GetDataRow), campos.ToArray(), valores.ToArray())
-                        Dim dr As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
-                        For i = 0 To campos.Count - 1 : dr(campos(i)) = valores(i) : Next
-                        Fila = _maestro.Table.GetRow(_maestro.DataRow(_maestro.CamposClave.Select(Function(c) If(dr.ContainsKey(c), dr(c), Fila.GetDataRow(c))).ToArray()))
+                        Dim nuevos As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+                        For i = 0 To campos.Count - 1 : nuevos(campos(i)) = valores(i) : Next
+                        Fila = _maestro.Table.GetRow(_maestro.DataRow(_maestro.CamposClave.Select(Function(c) If(nuevos.ContainsKey(c), nuevos(c), Fila.GetDataRow(c))).ToArray()))
                     End If
                 ElseIf Fila Is Nothing Then
                     ' A master by id: written through the master too (which signs the row), read back by its id.
