@@ -1,5 +1,5 @@
-' Files made from templates (the exchange files of the labellers). Their making is still to come (the issue of the
-' labelling windows): here is the member the windows call.
+' Files made from templates (the exchange files of the labellers). Their making is still to come: here is the member the
+' labelling windows call.
 
 Public Class ClGeneradorArchivos
 
