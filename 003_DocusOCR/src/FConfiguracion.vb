@@ -258,8 +258,9 @@ Public Class FConfiguracion
     Private Sub SimpleButtonGenerarLicencia_Click(sender As Object, e As EventArgs) Handles SimpleButtonGenerarLicencia.Click
         Try
 
-            Dim frmSatty = New Satty.FrmSatty()
-            frmSatty.ShowDialog()
+            Using frmSatty = New Satty.FrmSatty()
+                frmSatty.ShowDialog()
+            End Using
 
         Catch ex As Exception
             DxFW.Alerts.Show(ex)
