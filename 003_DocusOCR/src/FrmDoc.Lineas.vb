@@ -234,7 +234,8 @@ Partial Public Class FrmDoc
             End If
 
         Catch ex As Exception
-
+            _Voz = Nothing
+            SW.Util.MostrarError(ex, "")
         End Try
 
     End Sub
@@ -420,7 +421,7 @@ Partial Public Class FrmDoc
 
             ' Matches tax IDs that start with the typed text. When several match, the one with the
             ' latest FECHA wins.
-            Dim SQL As String = "SELECT TOP 1 NOMPRO,DTOPRO,DOCPAG,CODBAN FROM CABEFACC WHERE LTRIM(CODPRO)='0' AND NIFPRO LIKE " & ((TGenericoCif.Text) & "%").SQL_EntreComillas("'") & " ORDER BY FECHA DESC"
+            Dim SQL As String = "SELECT TOP 1 NOMPRO,DTOPRO,DOCPAG,CODBAN FROM " & tabla & " WHERE LTRIM(CODPRO)='0' AND NIFPRO LIKE " & ((TGenericoCif.Text) & "%").SQL_EntreComillas("'") & " ORDER BY FECHA DESC"
 
             Dim r As DataRow = NXE.DbEmpresa.GetDataRow(SQL)
             ' No match leaves all fields as they were.
