@@ -99,12 +99,12 @@ Partial Public Class FrmMain
 
         Try
             ' End stops the application right after the cache refresh, and also when NXE is
-            ' Nothing and the call is skipped. If the refresh throws, the empty Catch drops the
-            ' exception and the application keeps running.
+            ' Nothing and the call is skipped. If the refresh throws, the error is shown to the
+            ' user and the application keeps running.
             NXE?.ActualizarCache()
             End
         Catch ex As Exception
-
+            SW.Util.MostrarError(ex, "")
         End Try
     End Sub
 
