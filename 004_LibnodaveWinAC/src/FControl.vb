@@ -7,6 +7,7 @@ Public Class FControl
     Private _Conexion As __Conexion
     Private _Variables As __Variable()
     Private _Milisegundos As Integer
+    Private _Sincronizando As Boolean
 
 
     Private _Lib As Libnodave_WinAC
@@ -193,6 +194,7 @@ Public Class FControl
 
             RaIniciar.Visible = Not RaIniciar.Checked
             RaDetener.Visible = Not RaDetener.Checked
+            If _Sincronizando Then Return
             If RaIniciar.Checked Then
                 Iniciar()
             Else
@@ -207,7 +209,9 @@ Public Class FControl
     Public Function Iniciar() As Boolean
         Try
 
+            _Sincronizando = True
             RaIniciar.Checked = True
+            _Sincronizando = False
 
             If ComprobarIp() Then
                 If _Lib.Conectar(_Conexion) Then
@@ -560,6 +564,8 @@ Public Class FControl
             End If
             sf.FormatFlags = StringFormatFlags.DirectionVertical
             e.Graphics.DrawString(MyBase.Text, LNombre.Font, b, pt, sf)
+            b.Dispose()
+            sf.Dispose()
         Catch ex As Exception
 
         End Try
