@@ -142,6 +142,7 @@ Public Class FormPrincipal
     End Sub
 
     Private Sub Escribir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BEscribir.Click
+        Try
 
         Dim DB As Integer = TDb.Text
         Dim Posicion As Integer = TDireccion.Text
@@ -164,7 +165,7 @@ Public Class FormPrincipal
                 End If
 
             Case 2 ' Integer
-                Dim Int1 As Integer = TCadena.Text
+                Dim Int1 As Integer = CInt(TCadena.Text) And &HFFFF
                 Dim Int2 As Integer
                 ' DivRem splits the value into the high byte (quotient) and the low byte
                 ' (remainder), and the high byte is stored first. For example, 1000 gives Byte0 =
@@ -173,6 +174,11 @@ Public Class FormPrincipal
                 LND_WinAC.BufferEscritura(0) = Byte0
                 LND_WinAC.BufferEscritura(1) = CByte(Int2)
             Case 3 ' Dint
+                Dim DInt1 As Integer = TCadena.Text
+                LND_WinAC.BufferEscritura(0) = CByte((DInt1 >> 24) And &HFF)
+                LND_WinAC.BufferEscritura(1) = CByte((DInt1 >> 16) And &HFF)
+                LND_WinAC.BufferEscritura(2) = CByte((DInt1 >> 8) And &HFF)
+                LND_WinAC.BufferEscritura(3) = CByte(DInt1 And &HFF)
             Case 4 ' String
                 Dim Cadena As String = TCadena.Text
                 For i As Integer = 0 To NumBytes - 1
@@ -185,6 +191,9 @@ Public Class FormPrincipal
         ' Posicion.
         LND_WinAC.EscribirBytesDB(DB, Posicion, NumBytes)
 
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
     End Sub
 
 #End Region
