@@ -22,6 +22,7 @@ Public Class FAsignarAOrdenPT
                 MsgBox("No ha seleccionado nada")
                 DialogResult = Windows.Forms.DialogResult.Cancel
                 Me.Close()
+                Exit Sub
             End If
             Select Case _tipoAsignacion
                 Case tiposAsignaciones.linea
@@ -134,6 +135,7 @@ Public Class FAsignarAOrdenPT
 
             Dim BarraProg As New StrDX.XF_BarraProgreso("Asignación de línea", "", _seleccion.Rows.Count, 75)
             BarraProg.Show()
+            Try
 
             Dim NumOrden As Integer = 0
             ' A failed row only increments numMal, and the remaining rows are still processed.
@@ -158,7 +160,9 @@ Public Class FAsignarAOrdenPT
 
             Next
 
-            BarraProg.Close()
+            Finally
+                BarraProg.Close()
+            End Try
 
             Mens.NuevaLinea(numBien & " registros OK")
             If numMal > 0 Then Mens.NuevaLinea(numMal & " FALLOS *****")
