@@ -80,11 +80,13 @@ Partial Public Class FEncajado
                     If MsgBox($"¿La etiquetadora es la de la línea {LineaProd_Real}?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                         If MsgBox($"Vamos a producir lo planificado para la línea {_LineaProd_Plan} pero etiquetado en la línea {LineaProd_Real}¿Está seguro?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                             Me.Close()
+                            Exit Sub
                         End If
                     Else
                         LNLineaFinal.Text = _LineaProd_Plan
                         If MsgBox($"Vamos a producir lo planificado para la línea {_LineaProd_Plan} y que fue etiquetado en esa misma línea. ¿Está seguro?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                             Me.Close()
+                            Exit Sub
                         End If
                     End If
                 End If
