@@ -572,12 +572,10 @@ Partial Public Class FEncajado
 
                     LQr.Text = txt
 
-                    ' The lot is the 12 characters from index 50. An input shorter than 62
-                    ' characters throws, DarAlerta shows it, and this box is not added to the lot
-                    ' list.
-                    lote = inputQr.Substring(50, 12)
+                    ' The lot is the one parsed from the digital link.
+                    lote = qr.Lote
 
-                    LQr.Text = inputQr.Substring(50, 12)
+                    LQr.Text = qr.Lote
 
                 Else
 
