@@ -61,7 +61,8 @@ Partial Public Class FEncajado
                 If _OP = "" Then 'SI NO HAY ACTIVAS, VBJOS EN PLANIFICACION
                     _OP = _StrP.OrdenesTrabajo.DimeOP_Activa(_LineaProd_Plan, esOp_Activa, 1) 'SI NO HAY ACTIVAS, VBJOS EN PLANIFICACION
                     If _OP = "" Then _StrP.Core.Utilidades.W_Ko("No hay ordenes de producción para la fecha actual", 0, False) : Close()
-                Else
+                End If
+                If _OP <> "" Then
                     If esOp_Activa Then BCambiarOP.Visible = False
                     Text = $"ENCAJADO {My.Application.Info.Version} - ORDEN DE PRODUCCION:   {_OP}"
                     Dim codOT = _StrP.OrdenesTrabajo.DimeOT_Activa(_OP, _LineaProd_Plan)
@@ -144,6 +145,7 @@ Partial Public Class FEncajado
                 Else
                     MsgBox($"El lote: '{lote}' NO ES CORRECTO")
                     lote = ""
+                    TLote.Text = ""
                     Return False
                 End If
             Else
@@ -275,6 +277,7 @@ Partial Public Class FEncajado
                 Else
                     MsgBox($"Lote no existe:{lote} Artículo: {_articulo.codArticulo}")
                 End If
+                TLote.Text = ""
             Else
                 _StrP.Core.Utilidades.W_Ko("Cancelado", 0, False)
                 Return False
@@ -404,8 +407,15 @@ Partial Public Class FEncajado
                 RellenarOT(_OT)
                 RegistrarLog($"PALET ENCOLADO EN ROBOT {sscc}", True, False)
                 ' Every pallet record created for this robot pallet is locked, not only the first.
+                Dim primero As Boolean = True
                 For Each x In codsPales
-                    BloquearPaletEnviadoAlRobot(x)
+                    If primero Then
+                        BloquearPaletEnviadoAlRobot(x)
+                        primero = False
+                    Else
+                        Dim errMsg As String = ""
+                        _StrP.Core.Empresa.ProduccionElementos.Actualizar({x}, {"UsuBloqueo"}, {"ROBOT_" & _lineaRobotPaletizado.ToString}, Nothing, errMsg, False, False, True)
+                    End If
                 Next
                 Return PermitirDatosRobot(True)
 
