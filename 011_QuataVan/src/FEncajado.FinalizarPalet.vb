@@ -484,6 +484,7 @@ Partial Public Class FEncajado
         Dim palet As String = ""
         Try
             Dim cambiarPalet As String = ""
+            Dim paletStrFinalizado As Boolean = False
 
             'Sin linea de robot, no podemos finalizar el robot:
             If _lineaRobotPaletizado = 0 Then Exit Function
@@ -526,6 +527,7 @@ Partial Public Class FEncajado
                         ' On a mismatch the STR pallet is finished first, asking for the boxes,
                         ' and then the robot pallet is cancelled below.
                         FinalizarPaletStr(palet, 0, True)
+                        paletStrFinalizado = True
                         cambiarPalet = "C"
                     End If
                 End If
@@ -533,6 +535,7 @@ Partial Public Class FEncajado
                 If cambiarPalet <> "" Then
                     'Solo cuando podemos cambiar el palet:
                     If _plc.EstadoRobot = AppPLCsToSTR.__Paletizador.Estados.Apagado Then
+                        If paletStrFinalizado Then Return True
                         If MsgBox("El robot está apagado... no se puede lanzar la acción de finalizar al robot" & vbCrLf & "¿Desea finalizar el palet en STR?", MsgBoxStyle.YesNo) = vbYes Then
                             Return FinalizarPaletStr(palet, 0, True)
                         Else
@@ -556,7 +559,7 @@ Partial Public Class FEncajado
                         _cajasPreparar = 0 : _udsPreparar = 0
                         If _plc.CancelarPalet(palet) Then
                             RegistrarLog($"PALET CANCELADO EN ROBOT:{palet}", True, False)
-                            FinalizarPaletStr(palet, 0, True) 'Cancela el palet del robot.
+                            If Not paletStrFinalizado Then FinalizarPaletStr(palet, 0, True) 'Cancela el palet del robot.
                             Return True
                         Else
                             Return False
