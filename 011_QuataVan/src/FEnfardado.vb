@@ -677,7 +677,7 @@ Public Class FEnfardado
             ' The wrap-only code is "0000" + minutes + seconds + recipe. For example, at minute
             ' 07, second 32 with recipe "010" it is "00000732010". The same code comes back every
             ' hour at the same minute and second.
-            Dim codSoloEnfardar = "0000" & Format(Now, "mm") & Format(Now, "ss") & receta
+            Dim codSoloEnfardar = "0000" & Format(Now, "mmss") & receta
             RegistrarEntradaPalet(codSoloEnfardar)
         Catch ex As Exception
             SW.Util.MostrarError(ex, "")
