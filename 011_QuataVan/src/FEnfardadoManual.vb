@@ -175,6 +175,10 @@ Public Class FEnfardadoManual
                     If numero = 0 Then
                         numero = InputBox("Contador:").A_Integer(False)
                     End If
+                    If numero = 0 Then
+                        Me._StrP.Core.Utilidades.W_Ko("CONTADOR INCORRECTO", 0, False)
+                        Return False
+                    End If
                     ' The counter fills the placeholder as five digits. Counter 42 turns
                     ' "812XXXXX031" into "81200042031".
                     Me.TDatosEnvio.Text = Me.TDatosEnvio.Text.Replace("XXXXX", Format(numero, "00000"))
