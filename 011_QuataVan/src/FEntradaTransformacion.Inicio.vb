@@ -53,9 +53,12 @@ Partial Public Class FEntradaTransformacion
                     MsgBox("Este puesto debe estar configurado con un PROCESO de corte y envasado (CYE,HAM,HAMN) para poder usar esta pantalla.")
                     Dim proceso = _StrP.Core.Empresa.Produccion.Procesos.SeleccionarProceso()
                     If proceso <> "" Then _StrP.Core.Empresa.Proceso = proceso
-                    ' After reselecting, only CYE keeps the form open. Picking HAM or HAN here
-                    ' still closes it.
-                    If _StrP.Core.Empresa.TipoTransformacion <> "CYE" Then Me.Close()
+                    ' After reselecting, CYE, HAM or HAN keeps the form open. Any other type
+                    ' closes it and stops loading.
+                    If Array.IndexOf(New String() {"CYE", "HAM", "HAN"}, _StrP.Core.Empresa.TipoTransformacion) < 0 Then
+                        Me.Close()
+                        Exit Sub
+                    End If
             End Select
 
             CargarLineasProd()
