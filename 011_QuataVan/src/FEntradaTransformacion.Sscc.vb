@@ -251,6 +251,7 @@ Partial Public Class FEntradaTransformacion
             Dim id = form.DT.Rows(0)(0).ToString
 
             form.Close()
+            form.Dispose()
             form = Nothing
             Return RellenarId(id, False)
         Else
@@ -259,10 +260,12 @@ Partial Public Class FEntradaTransformacion
             ' nothing is entered.
             If Not form.ShowDialog() = DialogResult.OK Then
                 SW.Util.DarMensaje("Cancelado")
+                form.Dispose()
                 Return False
             Else
                 If form.DT Is Nothing Then
                     _StrP.Core.Utilidades.W_Ko("NO HAY SELECCION")
+                    form.Dispose()
                     Return False
                 Else
                     Dim numOK, numKO, numTratados As Integer
@@ -299,6 +302,7 @@ Partial Public Class FEntradaTransformacion
 
                     If numOK = 0 Then _StrP.Core.Utilidades.W_Ko("NO SE PROCESO NINGUN REGISTRO")
 
+                    form.Dispose()
                     Return numOK > 0
                 End If
             End If
@@ -492,8 +496,8 @@ Partial Public Class FEntradaTransformacion
             Dim CodPers As String = LCodPersonal.Text
 
             Dim Ok As Boolean
-            ' _idLoteDestino is only set by ColocaLoteDestino and nothing here resets it. It keeps
-            ' the last lot id set on this form, and any value above 0 selects the newer entry
+            ' _idLoteDestino is only set by ColocaLoteDestino. Lines whose article does not
+            ' generate lots set it to 0, and any value above 0 selects the newer entry
             ' call.
             If _idLoteDestino > 0 Then
                 Ok = _StrP.Core.Empresa.ProduccionElementos.EntradaEnTransformacion(sscc, _idLoteDestino, linea, , Serie)
@@ -633,8 +637,9 @@ Partial Public Class FEntradaTransformacion
                 End If
             Else
                 ' Articles without CYE_GenerarLotes always get this fixed destination lot, and
-                ' _idLoteDestino is left untouched.
+                ' _idLoteDestino is set to 0.
                 LLoteDestino.Text = "902"
+                ColocaLoteDestino(0)
                 Return True
             End If
 
