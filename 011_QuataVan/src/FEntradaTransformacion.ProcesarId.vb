@@ -232,7 +232,7 @@ Partial Public Class FEntradaTransformacion
                                     ' the fourth character, or are 9 characters long, are read as
                                     ' store pallets, but only when CompanyIsMELVAVEL is set. The
                                     ' pallet number LeerPalet returns is processed again.
-                                    If id.Substring(0, 2) = "00" AndAlso (id.Substring(3, 6) = "843602" OrElse id.Length = 9) Then
+                                    If id.Substring(0, 2) = "00" AndAlso (id.Length = 9 OrElse (id.Length > 9 AndAlso id.Substring(3, 6) = "843602")) Then
                                         'Es el sscc de un palet de Tienda. Obtener el número de palet
                                         'Si esta el código de empresa mio, debería aparecer el numero de palet, en el que busco elementos.
                                         If _StrP.Core.CompanyIsMELVAVEL Then
@@ -436,12 +436,13 @@ Partial Public Class FEntradaTransformacion
             sql_OT &= " WHERE " & w
             sql_OT &= " GROUP BY OT.OrdenTrabajo,OT.Orden,OT.Nombre,OT.CodArticulo,OT.Fecha,OT.DuracionPrevista_min,OT.Estado,P.FechaEntrega, OT.LineaProduccion"
 
-            Dim vw As New FGridLista(FGridLista.Accion.SoloLectura, _StrP.Db, sql_OT, "SelOT", "Def", "Seleccionar OT", False, "", "", "")
-            vw.ShowDialog()
+            Using vw As New FGridLista(FGridLista.Accion.SoloLectura, _StrP.Db, sql_OT, "SelOT", "Def", "Seleccionar OT", False, "", "", "")
+                vw.ShowDialog()
 
 
-            If vw.z_DR_Actual Is Nothing Then Return ""
-            Return vw.z_DR_Actual(0).ToString
+                If vw.z_DR_Actual Is Nothing Then Return ""
+                Return vw.z_DR_Actual(0).ToString
+            End Using
         Catch ex As Exception
             SW.Util.MostrarError(ex, "")
             Return LOT.Text
