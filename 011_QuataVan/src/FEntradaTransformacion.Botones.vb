@@ -73,7 +73,9 @@ Partial Public Class FEntradaTransformacion
                 LkgFaltan.Text = Format(nKgPrevistosOt - nKgConsumidos, "0.0") & " kg"
             End If
         Catch ex As Exception
-
+            LkgConsumidos.Text = "--- / ----"
+            LkgFaltan.Text = ""
+            MostrarError(ex)
         End Try
     End Sub
 
