@@ -184,8 +184,8 @@ Partial Public Class FEntradaTransformacion
             ColocaLoteDestinoNat(idLote)
             Return True
         Else
-            LLoteDestino.Text = "902"
-            Return True
+            _StrP.Core.Utilidades.W_Ko("No se ha podido generar el lote")
+            Return False
         End If
 
     End Function
@@ -264,16 +264,16 @@ Partial Public Class FEntradaTransformacion
                             ' prefix, as 18 characters. Any other length above 4 shows nothing
                             ' here.
                             If id.Substring(0, 2) = "00" AndAlso id.Length = 20 Then
-                                Return ProcesarId(id.Substring(2))
+                                Return ProcesarIdNat(id.Substring(2))
                             End If
 
                     End Select
 
                 Case Else
-                    LInfoOK.Visible = True
-                    LInfoOK.ForeColor = Color.White
-                    LInfoOK.BackColor = Color.Red
-                    LInfoOK.Text = "** Error **"
+                    LInfoOKNat.Visible = True
+                    LInfoOKNat.ForeColor = Color.White
+                    LInfoOKNat.BackColor = Color.Red
+                    LInfoOKNat.Text = "** Error **"
 
             End Select
 
