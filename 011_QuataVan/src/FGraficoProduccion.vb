@@ -60,6 +60,7 @@ Public Class FGraficoProduccion
 
             Return True
         Catch ex As Exception
+            MostrarError(ex, "")
             Return False
         End Try
     End Function
