@@ -177,7 +177,7 @@ Partial Public Class FOrdenCorte
                 End If
             End If
 
-            Return True
+            Return False
         Catch ex As Exception
             SW.Util.MostrarError(ex, "")
             Return False
