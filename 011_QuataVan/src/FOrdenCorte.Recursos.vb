@@ -105,6 +105,7 @@ Partial Public Class FOrdenCorte
                 End If
 
             Catch ex As Exception
+                MostrarError(ex)
             End Try
 
             ' Only the lines and times grids are refilled. Any other grid passed here gets no
