@@ -297,9 +297,10 @@ Public Class FOrdenesPT
             If desde = "" Or hasta = "" Then
                 MsgBox("Debe indicar el rango de fechas")
             Else
-                Dim li As New SW.FListaMensajes
-                _OP.ImportarPrevisionesYPedidos(GrFecha.FechaDesde, GrFecha.FechaHasta, li)
-                li.ShowDialog()
+                Using li As New SW.FListaMensajes
+                    _OP.ImportarPrevisionesYPedidos(GrFecha.FechaDesde, GrFecha.FechaHasta, li)
+                    li.ShowDialog()
+                End Using
                 Rellenar()
             End If
         Catch ex As Exception
@@ -371,10 +372,11 @@ Public Class FOrdenesPT
             Dim dt As DataTable = _StrGrid.Seleccion
             ' The checked rows are handed to the assignment window, and the list is refilled only
             ' when it returns OK.
-            Dim fr As New FAsignarAOrdenPT(FAsignarAOrdenPT.tiposAsignaciones.linea, _OP.QuataVan, dt)
-            If fr.ShowDialog = DialogResult.OK Then
-                Rellenar()
-            End If
+            Using fr As New FAsignarAOrdenPT(FAsignarAOrdenPT.tiposAsignaciones.linea, _OP.QuataVan, dt)
+                If fr.ShowDialog = DialogResult.OK Then
+                    Rellenar()
+                End If
+            End Using
         Catch ex As Exception
             MostrarError(ex, "")
         End Try
@@ -412,10 +414,11 @@ Public Class FOrdenesPT
     Private Sub BBI_AsignarRecursosOptimos_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BBI_AsignarRecursos.ItemClick
         Try
             Dim dt As DataTable = _StrGrid.Seleccion
-            Dim fr As New FAsignarAOrdenPT(FAsignarAOrdenPT.tiposAsignaciones.recurso, _OP.QuataVan, dt)
-            If fr.ShowDialog = DialogResult.OK Then
-                Rellenar()
-            End If
+            Using fr As New FAsignarAOrdenPT(FAsignarAOrdenPT.tiposAsignaciones.recurso, _OP.QuataVan, dt)
+                If fr.ShowDialog = DialogResult.OK Then
+                    Rellenar()
+                End If
+            End Using
         Catch ex As Exception
             MostrarError(ex, "")
         End Try
@@ -434,6 +437,7 @@ Public Class FOrdenesPT
         Try
             Dim dtSel As DataTable = _StrGrid.Seleccion
             If _OP.MoverPtDeOrdenProd(dtSel, "") Then
+                Rellenar()
             End If
         Catch ex As Exception
             MostrarError(ex, "")
