@@ -490,7 +490,10 @@ Public Class FParteProduccion
 
 
         Catch ex As Exception
-            'Nada
+            ClXtraEditors.ComboBoxEdit.ComboVaciar(CoOP)
+            Rellenar()
+            RellenarDetalle()
+            SW.Util.MostrarError(ex, "")
         End Try
     End Sub
     Private Sub CoLinea_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CoLinea.SelectedIndexChanged, CoOP.SelectedIndexChanged
