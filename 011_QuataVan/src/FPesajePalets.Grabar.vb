@@ -202,7 +202,7 @@ Partial Public Class FPesajePalets
                 _StrP.Core.Empresa.ProduccionElementos.BorrarElemento(_id, False, "")
             End If
             ' Only the non-SSCC path issues a new label that replaces the old one.
-            If _sscc = "" Then
+            If _sscc = "" AndAlso Not _noEtiquetar Then
                 _StrP.Core.Utilidades.W_Ok("DESTRUYA LA ETIQUETA ANTERIOR Y COLOQUE LA NUEVA", 1000)
             End If
 
@@ -395,6 +395,9 @@ Partial Public Class FPesajePalets
                 palet = _StrP.Core.Empresa.ProduccionElementos.DimePaletDefinitivo(_sscc)
                 If Not String.IsNullOrWhiteSpace(palet) Then
                     consultaUpdate &= $",COD_PALET={palet.SQL_EntreComillas("'")}"
+                Else
+                    _StrP.Core.Utilidades.W_Ko("Palet definitivo no encontrado: " & _sscc)
+                    Return ""
                 End If
             Else
                 palet = _sscc
