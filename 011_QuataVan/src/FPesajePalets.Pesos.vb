@@ -124,7 +124,7 @@ Partial Public Class FPesajePalets
                 numPalets += _StrP.Core.Db.GetValue_int(dr("NumPalets"))
                 numCajas += numCajas2
                 numUnidades += _StrP.Core.Db.GetValue_int(dr("NumUnidades"))
-                tara += _StrP.Core.Db.GetValue_int(dr("Tara"))
+                tara += dr("Tara").ToString.A_Double(False)
             Next
 
             ' This must be set before RellenarDatos, because the detail grid it fills filters on
@@ -595,8 +595,9 @@ Partial Public Class FPesajePalets
             End If
             Dim id As String = fila("ID").ToString
             ' The selected grid row's element opens in a modal copy of this form.
-            Dim f As New FPesajePalets(Me._StrP, id, True)
-            f.ShowDialog()
+            Using f As New FPesajePalets(Me._StrP, id, True)
+                f.ShowDialog()
+            End Using
 
             ' After the dialog closes, the same pallet or ID is reloaded so any changes made there
             ' are shown.
@@ -639,7 +640,7 @@ Partial Public Class FPesajePalets
                                 Dim l1 As String = ""
                                 l1 = ListLotesPalet.Items(0).ToString
                                 'limpio la coleccion y la relleno con el lote modificado  
-                                ListLotesPalet.Items.RemoveAt(ListLotesPalet.SelectedIndex)
+                                ListLotesPalet.Items.RemoveAt(0)
                                 ListLotesPalet.Items.Add(resultadoLote)
 
                                 'log
