@@ -103,9 +103,9 @@ Public Class FSecuenciarOT
             sSql &= ",MIN(OT.FechaPrevActivacion) PrevActivacion,SUM(OT.DuracionPrevista_min) DuracionPrev_min"
             sSql &= " FROM P_LineasProduccion L"
             sSql &= " LEFT JOIN P_OrdenTrabajo OT ON OT.LineaProduccion=L.LineaProduccion"
-            ' 0<1 is always true, so the date filter can be appended after it. Without a valid
-            ' date there is no WHERE, and totals cover all orders of each line.
-            If IsDate(TFecha.Text) Then sSql &= " WHERE 0<1" & _StrP.Db.GetDateFilter("OT.Fecha", TFecha.Text, TFecha.Text, True, False)
+            ' The date filter is part of the join condition, so lines without orders on that date
+            ' still appear. Without a valid date, totals cover all orders of each line.
+            If IsDate(TFecha.Text) Then sSql &= _StrP.Db.GetDateFilter("OT.Fecha", TFecha.Text, TFecha.Text, True, False)
             sSql &= " GROUP BY L.LineaProduccion,L.Nombre,L.Porc_OEE,L.TipoLinea,L.Orden"
             sSql &= " ORDER BY L.Orden,L.LineaProduccion"
 
@@ -273,7 +273,7 @@ Public Class FSecuenciarOT
             End If
 
         Catch ex As Exception
-
+            SW.Util.MostrarError(ex, "")
         End Try
     End Sub
 
