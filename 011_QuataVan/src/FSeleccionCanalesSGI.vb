@@ -472,7 +472,7 @@ Public Class FSeleccionCanalesSGI
                 ' Matched by position with camposMat, so both arrays must keep the same length and
                 ' order. Gross, net and no-offal net weights all take pesoClasif, and the tare is
                 ' 0.
-                Dim valoresMat As Object() = {lote, 0, fechaSac, CDate(Format(fechaSac, "d")), clasifSTR, pesoClasif, pesoClasif, pesoClasif, pesoOreo, esMaquila, pais, pesoVivo, refCanal, SAE}
+                Dim valoresMat As Object() = {lote, 0, fechaSac, CDate(Format(fechaSac, "d")), clasifSTR, pesoClasif, pesoClasif, pesoClasif, pesoOreo, esMaquila, pais, pesoVivo, refCanal, If(SAE <> "", SAE, fichaDAC)}
                 ' On failure the line already exists in STR, but the SGI row keeps state 0 and is
                 ' still listed as pending.
                 If Not Me._p.Core.Empresa.MatV.Partidas.Lineas.Actualizar(idPartida, nLiquidacion, camposMat, valoresMat) Then
