@@ -308,10 +308,10 @@ Public Class FSeleccionarPedidos
                 For Each row As DataRow In dt.Rows
                     contLinea += 1
                     Dim origen As String = row.Item("Origen").ToString
-                    ' This conversion has no Try of its own. If it throws, the outer Catch shows
-                    ' the error and none of the labels are updated.
-                    nCajas += StrExtensiones.Extensiones.A_Integer_O(row.Item("Cajas"))
+                    ' This conversion has its own Try. If it throws, only the boxes total is
+                    ' hidden and the other labels are still updated.
                     Try
+                        nCajas += StrExtensiones.Extensiones.A_Integer_O(row.Item("Cajas"))
                     Catch ex As System.Exception
                         LSeleccionCajas.Visible = False
                     End Try
@@ -408,9 +408,10 @@ Public Class FSeleccionarPedidos
                 Exit Sub
             End If
 
-            Dim fListadoMsg As New SW.FListaMensajes
-            _OP.ImportarPrevisionesYPedidos(GrFecha.FechaDesde, GrFecha.FechaHasta, fListadoMsg)
-            fListadoMsg.ShowDialog()
+            Using fListadoMsg As New SW.FListaMensajes
+                _OP.ImportarPrevisionesYPedidos(GrFecha.FechaDesde, GrFecha.FechaHasta, fListadoMsg)
+                fListadoMsg.ShowDialog()
+            End Using
 
             Rellenar()
         Catch ex As Exception
