@@ -39,7 +39,7 @@ Partial Public Class FormPlantilla
                 Case Keys.F3
                     ' F3 saves the detail grid when it has focus or a cell is being edited;
                     ' otherwise it saves the header and closes.
-                    If GridDetalle.Focused OrElse _StrGridDetalle.GridV.State = DevExpress.XtraGrid.Views.Grid.GridState.Editing Then
+                    If GridDetalle.Focused OrElse (Not _StrGridDetalle Is Nothing AndAlso _StrGridDetalle.GridV.State = DevExpress.XtraGrid.Views.Grid.GridState.Editing) Then
                         BGrabarDetalle_Click(Nothing, Nothing)
                     Else
                         Me.Grabar(True)
@@ -246,6 +246,9 @@ Partial Public Class FormPlantilla
                 If _Maestro.Actualizar(Me.TCodigo.Text, Campos, Valores, Nothing, MsgError, False, False, True) Then
                     _hayCambios = False
                     Me.BBI_Grabar.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+                Else
+                    DarMensaje(MsgError)
+                    Return False
                 End If
             End If
 
