@@ -73,14 +73,14 @@ Partial Public Class FormPlantilla
                                     If dtMp IsNot Nothing Then
                                         For Each rMp As DataRow In dtMp.Rows
                                             _StrP.OrdenProdMp.Nuevo(New String() {"OrdenProd", "Plantilla", "Fase", "Linea", "ArtGen", "Nombre", "CodArticulo", "Familia", "Unidades", "Peso_kg", "Orden", "Observaciones"},
-                                                                                 New Object() {Me.TCodigo.Text, cP, cF, rMp!Linea, rMp!ArtGen, rMp!Nombre, "", dr!Familia, A_Double_O(rMp!Unidades) * coefNuevo / Coeficiente, A_Double_O(rMp!Peso_kg) * coefNuevo / Coeficiente, rMp!Orden, rMp!Observaciones})
+                                                                                 New Object() {Me.TCodigo.Text, cP, cF, rMp!Linea, rMp!ArtGen, rMp!Nombre, "", familiaF, A_Double_O(rMp!Unidades) * coefNuevo / Coeficiente, A_Double_O(rMp!Peso_kg) * coefNuevo / Coeficiente, rMp!Orden, rMp!Observaciones})
                                         Next
                                     End If
                                     Dim dtPt As DataTable = _StrP.PlantillaPt.DT(False, "*", WhereFP, "Orden")
                                     If dtPt IsNot Nothing Then
                                         For Each rPt As DataRow In dtPt.Rows
                                             _StrP.OrdenProdPt.Nuevo(New String() {"OrdenProd", "Plantilla", "Fase", "Linea", "ArtGen", "Nombre", "CodArticulo", "Familia", "Unidades", "Peso_kg", "Orden", "Observaciones"},
-                                                                                New Object() {Me.TCodigo.Text, cP, cF, rPt!Linea, rPt!ArtGen, rPt!Nombre, "", dr!Familia, A_Double_O(rPt!Unidades) * coefNuevo / Coeficiente, A_Double_O(rPt!Peso_kg) * coefNuevo / Coeficiente, rPt!Orden, rPt!Observaciones})
+                                                                                New Object() {Me.TCodigo.Text, cP, cF, rPt!Linea, rPt!ArtGen, rPt!Nombre, "", familiaF, A_Double_O(rPt!Unidades) * coefNuevo / Coeficiente, A_Double_O(rPt!Peso_kg) * coefNuevo / Coeficiente, rPt!Orden, rPt!Observaciones})
                                         Next
                                     End If
                                 End If
@@ -529,6 +529,7 @@ Partial Public Class FormPlantilla
     ''' Always returns True. The list is cleared only when the detail grid manager exists.
     ''' </summary>
     Private Function VaciarDetalle() As Boolean
+        Me.LLinea.Text = ""
         Me.LArtGen.Text = ""
         Me.TFamilia.Text = ""
         LUnidades.Text = ""
