@@ -378,7 +378,8 @@ Public Class FormProduccion
 			_strProd.WinPantallaPaletizadoAutomatico()
 			Me.Visible = True
 		Catch ex As Exception
-
+			Me.Visible = True
+			SW.Util.MostrarError(ex, "")
 		End Try
 	End Sub
 
