@@ -230,11 +230,15 @@ Public Class FrmInfoLinea
 
                 ' Each ping waits on the UI thread in turn, so the form does not respond until
                 ' every selected address has answered or timed out.
-                If My.Computer.Network.Ping(ip) Then
-                    m.NuevaLinea(Types.Text.AlignLeft(maquina, 15, " "c, False) & " " & Types.Text.AlignLeft(ip, 15, " "c, False) & " Ping correcto", False)
-                Else
-                    m.NuevaLinea(Types.Text.AlignLeft(maquina, 15, " "c, False) & " " & Types.Text.AlignLeft(ip, 15, " "c, False) & " *** NO HAY CONEXION ***", False)
-                End If
+                Try
+                    If My.Computer.Network.Ping(ip) Then
+                        m.NuevaLinea(Types.Text.AlignLeft(maquina, 15, " "c, False) & " " & Types.Text.AlignLeft(ip, 15, " "c, False) & " Ping correcto", False)
+                    Else
+                        m.NuevaLinea(Types.Text.AlignLeft(maquina, 15, " "c, False) & " " & Types.Text.AlignLeft(ip, 15, " "c, False) & " *** NO HAY CONEXION ***", False)
+                    End If
+                Catch exPing As Exception
+                    m.NuevaLinea(Types.Text.AlignLeft(maquina, 15, " "c, False) & " " & Types.Text.AlignLeft(ip, 15, " "c, False) & " *** ERROR: " & exPing.Message, False)
+                End Try
 
             Next
             m.ShowDialog()
