@@ -262,7 +262,7 @@ Partial Public Class FrmPaletizadoAutomatico
 
                     '' Carga del formulario
                     VaciarOT()
-                    CargarLineas()
+                    If Not CargarLineas() Then Return
                     SeleccionarTodasLasLineas()
 
                     SW.Form.Posicion.Recuperar(Me, "", True)
