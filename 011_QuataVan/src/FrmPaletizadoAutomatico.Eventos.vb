@@ -153,7 +153,7 @@ Partial Public Class FrmPaletizadoAutomatico
             Dim valores As Object() = New Object() {ChAgrupado.Checked, ChVerPlataforma.Checked}
 
             ' Errors while closing are swallowed, so they never block the form from closing.
-            SW.Form.Posicion.Guardar(Me, "", True, Nothing, Nothing, Nothing)
+            SW.Form.Posicion.Guardar(Me, "", True, controles, propiedades, valores)
         Catch ex As Exception
 
         End Try
