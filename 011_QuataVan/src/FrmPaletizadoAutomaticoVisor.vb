@@ -583,12 +583,12 @@ Public Class FrmPaletizadoAutomaticoVisor
             ' The untrimmed codes are passed on. Only ComprobarCajas works with the trimmed screen
             ' values.
             If Await ProcesarDatosAsync(iCodigo1, iCodigo2, iCodigo3) Then
-                _plc.CajaRegistradaOK(iCodigo1.Trim, False, "", False)
+                _plc?.CajaRegistradaOK(iCodigo1.Trim, False, "", False)
                 Invoke_frmRegistraLog(String.Format("{0} Comunica al plc CajaRegistrada como OK. [Id]:{1}", _tipoPlc, iCodigo1.Trim), False)
             Else
                 ' The second argument True marks the tower as rejected. Every False from
                 ' ProcesarDatosAsync, including its caught exceptions, ends here.
-                _plc.CajaRegistradaOK(iCodigo1.Trim, True, "", False)
+                _plc?.CajaRegistradaOK(iCodigo1.Trim, True, "", False)
                 Invoke_frmRegistraLog(String.Format("{0} Comunica al plc CajaRegistrada como RECHAZO. [Id]:{1}", _tipoPlc, iCodigo1.Trim), False)
             End If
             Return True
