@@ -206,7 +206,7 @@ Public Class FrmPaletizadoAutomaticoVisorEncajado
                 sql &= " JOIN " & _strP.PaletsAut.Lineas.Tabla & " L ON L.IdPalet=P.IdPalet"
                 sql &= " WHERE P.LineaProduccion=" & SQL_EntreComillas(lineaProd, "'")
                 sql &= " AND P.OrdenProd=" & SQL_EntreComillas(_op, "'")
-                sql &= " AND L.FechaCrea>=" & _strP.Core.Db.ToSql(DateAdd(DateInterval.Minute, 2, Now), True)
+                sql &= " AND L.FechaCrea>=" & _strP.Core.Db.ToSql(DateAdd(DateInterval.Minute, -2, Now), True)
                 sql &= " ORDER BY L.IdLinea DESC"
 
                 Dim dr As DataRow = _strP.Db.GetDataRow(sql)
@@ -335,17 +335,16 @@ Public Class FrmPaletizadoAutomaticoVisorEncajado
 
     Dim ocupado As Boolean
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        ' Ticks run on the UI thread. A dialog shown during a refresh lets another tick run,
+        ' and this flag makes that nested tick return without a second refresh.
+        If ocupado Then Exit Sub
         Try
-            ' Ticks run on the UI thread. A dialog shown during a refresh lets another tick run,
-            ' and this flag makes that nested tick return without a second refresh.
-            If ocupado Then Exit Sub
-
             ocupado = True
             RellenarPalets(True)
         Catch ex As Exception
 
         Finally
-            ' Runs on every exit, including the early one above.
+            ' Runs on every exit once the flag has been set.
             ocupado = False
         End Try
     End Sub
@@ -485,8 +484,10 @@ Public Class FrmPaletizadoAutomaticoVisorEncajado
                 LIdPalet.Text = dr("IdPalet").ToString
                 ' Stop followed by Start restarts the 20-second interval, so an automatic refresh
                 ' does not move the focus right after the operator picks a row.
-                Timer1.Stop()
-                Timer1.Start()
+                If Timer1.Enabled Then
+                    Timer1.Stop()
+                    Timer1.Start()
+                End If
             End If
         Catch ex As Exception
 
@@ -575,6 +576,10 @@ Public Class FrmPaletizadoAutomaticoVisorEncajado
                             RegistrarLog($"Lote {lote} no encontrado")
                             Return False
                         End If
+                    Else
+                        RegistrarLog("PROCESO CANCELADO: Datamatrix Lote incorrecto " & lote)
+                        SW.Util.DarMensaje("PROCESO CANCELADO")
+                        Return False
                     End If
                 Else
                     RegistrarLog("PROCESO CANCELADO: Datamatrix Lote incorrecto " & lote)
