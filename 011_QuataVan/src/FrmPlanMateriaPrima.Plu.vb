@@ -472,6 +472,7 @@ Partial Public Class FrmPlanMateriaPrima
 				End If
 
 				nombreAnt = drNec(1).ToString
+				artGenAnt = drNec(2).ToString
 				ReDim Preserve datosMNec(contMNec)
 				' Indexes 3 and 6 follow the SELECT column order, Fecha and kg. Reordering the
 				' SELECT breaks them.
@@ -484,6 +485,15 @@ Partial Public Class FrmPlanMateriaPrima
 			Next
 			' Flushes the last article, which no code change follows.
 			NuevaLineaNecesidades(dtCruce, articuloAnt, nombreAnt, artGenAnt, datosMNec)
+			' Date columns in date order, so that neighbouring columns are neighbouring days.
+			Dim posicion As Integer = 3
+			For Each fechaCol As Date In dtFix.Rows.Cast(Of DataRow)().Select(Function(r) CDate(r(3)).Date).Distinct().OrderBy(Function(d) d)
+				Dim NomCol As String = VALRITO.Types.Date.WeekDayAbreviature_ES(fechaCol) & Format(fechaCol, "dd")
+				For Each prefijo As String In {"Nec_", "Act_", "Dif_"}
+					dtCruce.Columns(prefijo & NomCol).SetOrdinal(posicion)
+					posicion += 1
+				Next
+			Next
 			' DimeKg leaves a filter on the stock view. Clearing it restores the stock grid.
 			dvStock.RowFilter = ""
 			' Graba datos en la columna
@@ -515,8 +525,8 @@ Partial Public Class FrmPlanMateriaPrima
 
 	End Function
 	''' <summary>
-	''' Columns are created once, from the first article's dates; later articles fill the same
-	''' positions in order. Each column name is the weekday abbreviation plus the day number.
+	''' Date columns are added as new dates appear; each article's values go under the columns
+	''' of its own dates. Each column name is the weekday abbreviation plus the day number.
 	''' </summary>
 	Private Function NuevaLineaNecesidades(ByVal dtGrid As DataTable, ByVal codArt As String, ByVal nombre As String, ByVal artGen As String, ByVal datosNec() As DatosMNecesidades) As Boolean
 
@@ -525,19 +535,21 @@ Partial Public Class FrmPlanMateriaPrima
 			dtGrid.Columns.Add("PLU", Type.GetType("System.String"))
 			dtGrid.Columns.Add("Nombre", Type.GetType("System.String"))
 			dtGrid.Columns.Add("Generico", Type.GetType("System.String"))
-			For i As Integer = 0 To NdN - 1
-				Dim fecha As Date = datosNec(i).fecha
-				Dim NomCol As String = VALRITO.Types.Date.WeekDayAbreviature_ES(fecha) & Format(fecha, "dd")
+		End If
+		For i As Integer = 0 To NdN - 1
+			Dim fecha As Date = datosNec(i).fecha
+			Dim NomCol As String = VALRITO.Types.Date.WeekDayAbreviature_ES(fecha) & Format(fecha, "dd")
+			If Not dtGrid.Columns.Contains("Nec_" & NomCol) Then
 				dtGrid.Columns.Add("Nec_" & NomCol, Type.GetType("System.Decimal"))	' kg_necesarios
 				dtGrid.Columns.Add("Act_" & NomCol, Type.GetType("System.Decimal"))	' kg_actuales
 				' A positive Dif means a shortage. For example, 120 needed and 80 available
 				' gives 40.
 				dtGrid.Columns.Add("Dif_" & NomCol, Type.GetType("System.Decimal"))	' kg_necesarios - kg_actuales
-			Next
-		End If
+			End If
+		Next
 
-		' Three fixed values plus three per date. For example, 2 dates give 9 values.
-		Dim Qt(NdN * 3 + 3 - 1) As Object
+		' One value per grid column; dates this article lacks stay empty.
+		Dim Qt(dtGrid.Columns.Count - 1) As Object
 		Qt(0) = codArt
 		Qt(1) = nombre
 		Qt(2) = artGen
@@ -545,9 +557,10 @@ Partial Public Class FrmPlanMateriaPrima
 		For i As Integer = 0 To NdN - 1
 			Dim kg_necesarios As Decimal = datosNec(i).kg_necesarios
 			Dim kg_actuales As Decimal = datosNec(i).kg_actuales
-			Qt(3 + i * 3) = kg_necesarios
-			Qt(4 + i * 3) = kg_actuales
-			Qt(5 + i * 3) = kg_necesarios - kg_actuales
+			Dim NomCol As String = VALRITO.Types.Date.WeekDayAbreviature_ES(datosNec(i).fecha) & Format(datosNec(i).fecha, "dd")
+			Qt(dtGrid.Columns.IndexOf("Nec_" & NomCol)) = kg_necesarios
+			Qt(dtGrid.Columns.IndexOf("Act_" & NomCol)) = kg_actuales
+			Qt(dtGrid.Columns.IndexOf("Dif_" & NomCol)) = kg_necesarios - kg_actuales
 		Next
 
 		dtGrid.Rows.Add(Qt)
@@ -565,7 +578,7 @@ Partial Public Class FrmPlanMateriaPrima
 	End Function
 	''' <summary>
 	''' Keeps the stock rows of this PLU whose usable window covers fecha. Neto is summed only
-	''' where FechaPrevista equals fecha exactly, including the time part. The filter and sort
+	''' where FechaPrevista falls on the same day as fecha, ignoring the time part. The filter and sort
 	''' stay set on dv afterwards.
 	''' </summary>
 	Private Function DimeKg(ByVal dv As DataView, ByVal fecha As Date, ByVal plu As String, ByVal kgNecesarios As Decimal) As Decimal
@@ -576,7 +589,7 @@ Partial Public Class FrmPlanMateriaPrima
 		For Each drf As DataRowView In dv
 			If IsDate(drf("FechaPrevista")) Then
 				Dim fechaPrev As Date = CDate(drf("FechaPrevista"))
-				If fechaPrev = fecha Then Kg += _strP.Core.Db.GetValue_decimal(drf("Neto"))
+				If fechaPrev.Date = fecha.Date Then Kg += _strP.Core.Db.GetValue_decimal(drf("Neto"))
 			End If
 		Next
 		Return Kg
