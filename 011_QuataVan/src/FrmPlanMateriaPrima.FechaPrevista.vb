@@ -143,7 +143,7 @@ Partial Public Class FrmPlanMateriaPrima
                             sPesoTotal += sKg
                             dvFiltro.RowFilter = "PLU=" & PLU.SQL_EntreComillas("'") & " AND Id=" & ID.SQL_EntreComillas("'")
                             For Each dr As DataRowView In dvFiltro
-                                ActualizarDataSource(_strGridStock, ID, "FechaPrevista", FechaRequerida)
+                                ActualizarDataSource(_strGridStock, ID, "FechaPrevista", FechaRequerida.AddDays(If(adelantar, -1, 1)))
                             Next
                         Else
                             If darMensajesInfo Then Util.DarMensaje("Error moviendo ID " & ID)
@@ -174,10 +174,12 @@ Partial Public Class FrmPlanMateriaPrima
                                         sColumna = _strGridNecesidades.GridV.Columns(n + 3).FieldName
                                     End If
                                 End If
-                                Call ActualizarDataSource(_strGridNecesidades, PLU, sColumna, (KgOrigen + sPesoTotal))
-                                sDif = sColumna.Replace("Act", "Dif")
-                                dif = _strP.Core.Db.GetValue_decimal(DRV(sDif))
-                                Call ActualizarDataSource(_strGridNecesidades, PLU, sDif, (dif - sPesoTotal))
+                                If sColumna <> "" Then
+                                    Call ActualizarDataSource(_strGridNecesidades, PLU, sColumna, (KgOrigen + sPesoTotal))
+                                    sDif = sColumna.Replace("Act", "Dif")
+                                    dif = _strP.Core.Db.GetValue_decimal(DRV(sDif))
+                                    Call ActualizarDataSource(_strGridNecesidades, PLU, sDif, (dif - sPesoTotal))
+                                End If
                                 If darMensajesInfo Then Util.DarMensaje("Ok " & Format(sPesoTotal, "0.00"))
                                 Exit For
                             End If
@@ -407,10 +409,11 @@ Partial Public Class FrmPlanMateriaPrima
                             Dim iIni As Integer = iNum
                             Dim iFin As Integer = iNum + iUnidades - 1
                             If iDestinos = nDestinos Then iFin = -1
-                            Call AsignarPLU(dtSel, sCodArticulo, drD, 0, iIni, iFin)
+                            Dim actualizados As Integer = 0
+                            Call AsignarPLU(dtSel, sCodArticulo, drD, actualizados, iIni, iFin)
+                            totN += actualizados
                             iNum += iUnidades
                         Next
-                        totN += iDestinos
                     End If
                 End If
             Next
