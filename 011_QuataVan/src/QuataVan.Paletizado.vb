@@ -892,7 +892,6 @@ Partial Public Class __QuataVan
                 .AddColumn("Orden", "INT")
                 .AddColumn("Picos", "BIT")
                 .AddColumn("CajasIncompletas", "BIT")
-                .AddColumn("IdPareja", "INT")
                 .AddColumn("CajasRecibeDePareja", "INT")
                 .AddColumn("FechaActPlani", "DATETIME")
                 .AddColumn("UsuarioCrea", "VARCHAR", 20)
@@ -967,7 +966,7 @@ Partial Public Class __QuataVan
         Catch ex As Exception
 
             MostrarError(ex, "")
-            Return True
+            Return False
         End Try
     End Function
 
@@ -984,7 +983,7 @@ Partial Public Class __QuataVan
         Catch ex As Exception
 
             MostrarError(ex, "")
-            Return True
+            Return False
         End Try
     End Function
 
