@@ -55,7 +55,9 @@ Public Class __Plantillas
 
     Public Overrides Function WinPantallaEditar(ByRef Codigo As String, Optional Filtro As String = "") As DialogResult
         Try
-            Return (New FormPlantilla(_StrP, Codigo, True)).ShowDialog
+            Using f As New FormPlantilla(_StrP, Codigo, True)
+                Return f.ShowDialog
+            End Using
         Catch ex As Exception
             MostrarError(ex, "")
             Return DialogResult.Abort
