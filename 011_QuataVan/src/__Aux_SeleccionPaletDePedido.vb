@@ -549,12 +549,12 @@ Public Class __Aux_SeleccionPaletDePedido
                 ' The centre combo is enabled only when the reload found at least one centre.
                 If CoCentro.Properties.Items.Count > 0 Then
                     CoCentro.Enabled = True
-                Else
                     If CoCentro.Properties.Items.Count = 1 Then
                         CoCentro.EditValue = CoCentro.Properties.Items(0)
                         RellenaPedidos()
                         CoPedido.Enabled = True
                     End If
+                Else
                     CoCentro.Enabled = False
                 End If
             End If
@@ -580,12 +580,12 @@ Public Class __Aux_SeleccionPaletDePedido
                 RellenaPedidos()
                 If CoPedido.Properties.Items.Count > 0 Then
                     CoPedido.Enabled = True
-                Else
                     If CoPedido.Properties.Items.Count = 1 Then
                         CoPedido.EditValue = CoPedido.Properties.Items(0)
                         RellenaArticulos()
                         CoArticulo.Enabled = True
                     End If
+                Else
                     CoPedido.Enabled = False
                 End If
             End If
