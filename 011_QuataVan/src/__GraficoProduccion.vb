@@ -78,7 +78,9 @@ Public Class __GraficoProduccion
             Dibujar(e.Graphics)
         Catch ex As Exception
             ' Errors are drawn onto the picture instead of escaping the paint handler.
-            e.Graphics.DrawString(ex.ToString, New Font("Courier New", 8), Brushes.Black, New PointF(0, 0))
+            Using fuenteError As New Font("Courier New", 8)
+                e.Graphics.DrawString(ex.ToString, fuenteError, Brushes.Black, New PointF(0, 0))
+            End Using
         End Try
     End Sub
 
@@ -571,7 +573,7 @@ Public Class __GraficoProduccion
                 If minutos <> 0 Then
                     Dim fec1 As Date = DateAdd(DateInterval.Minute, CDbl(minutos), FechaPrevista)
                     Dim x1 As Single = x_Hora(fec1)
-                    Dim p As Single = minutosHechos / totalMinutos
+                    Dim p As Single = If(totalMinutos <> 0, minutosHechos / totalMinutos, 0)
 
                     Dim x2 As Single = x0 + ((x1 - x0) * p)
 
