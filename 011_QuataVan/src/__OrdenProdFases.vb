@@ -55,7 +55,7 @@ Public Class __OrdenProdFases
         _StrP.OrdenProdMp.Borrar_C(Condicion(Codigo, False))
         'Si existe la fase PT
         Dim DT As DataTable
-        DT = _DB.DataTable("SELECT * FROM P_OrdenProdPT WHERE OrdenProd=" & _DB.SQL.PonComillas(Codigo), Nothing, "Table", False)
+        DT = _DB.DataTable("SELECT * FROM P_OrdenProdPT WHERE " & Condicion(Codigo, False), Nothing, "Table", False)
         If DT Is Nothing OrElse DT.Rows.Count = 0 Then
         Else
             For Each Dr As DataRow In DT.Rows
@@ -116,6 +116,8 @@ Public Class __OrdenProdFases
                 Dim Familia_Plan As String = ""
                 Dim TipoAd As String = ""
                 Dim LoteS As String = ""
+                LoteProv = Nothing
+                FechaLote = Nothing
                 ' Zero means "not known yet". The loop further down keeps asking until it is
                 ' non-zero.
                 Dim CoefCanal As Double = 0
@@ -189,7 +191,7 @@ Public Class __OrdenProdFases
                                                 FechaS = ""
                                             End If
                                         End If
-                                        If LoteS <> "" Then
+                                        If Array.IndexOf(LoteProv, LoteSac) < 0 Then
                                             If LoteSac <> LoteS Then
                                                 LoteS = ""
                                                 Dim jj As Integer = LoteProv.GetUpperBound(0)
@@ -234,10 +236,10 @@ Public Class __OrdenProdFases
 
 
                 Dim FamiliaT As String = DrPF("Familia").ToString
-                Familia_Plan = FamiliaT
+                If FamiliaT <> "" Then Familia_Plan = FamiliaT
                 If Familia_Plan = "" Then
-                    ' The family is only asked for when the template phase has none and parameter
-                    ' OPD_PregFamilia is set.
+                    ' The family is only asked for when neither the carcasses nor the template phase
+                    ' give one and parameter OPD_PregFamilia is set.
                     If Extensiones.A_Boolean(_StrP.Core.ParametroConfiguracion("OPD_PregFamilia")) Then Familia_Plan = _StrP.Core.Empresa.Familias.WinPantallaSeleccionarCodigo("{Codigo},{Nombre}", "", False, "{OmitirAnulados}", "{CampoCodigo}", False, Nothing, "")
                 End If
 
