@@ -46,12 +46,11 @@ Public Class __OrdenProdMp
             x += " AND Linea=" & linea
             x += " ORDER BY Detalle DESC"
             Dim it As Object() = _DB.DimeValorCampos(x)
-            ' When nothing is returned the result is -1, which DimeNuevoCodigo turns into an empty
-            ' code.
+            ' When nothing is returned the line has no detail yet, so the first detail is 1.
             If it IsNot Nothing Then
                 Return CInt(it(0)) + 1
             End If
-            Return -1
+            Return 1
         End If
         Return -1
     End Function
