@@ -68,7 +68,7 @@ Public Class __OrdenesProd
     ''' <summary>
     ''' Moves the selected plan lines to another production order. Different delivery dates are
     ''' warned about once, and answering No skips further checks. With no target given, the user
-    ''' picks among non-annulled orders in state 'Provisional'. Returns True unless cancelled or
+    ''' picks among non-annulled orders in state 'Provisional' or 'Pendiente'. Returns True unless cancelled or
     ''' given Nothing; failures of single lines are only counted.
     ''' </summary>
     Public Function MoverPtDeOrdenProd(seleccion As DataTable, Optional ordenProdDestino As String = "") As Boolean
@@ -89,7 +89,7 @@ Public Class __OrdenesProd
         Next
         Dim campos As String = "OrdenProd,Nombre,Fecha,TipoOrden,Estado"
         If ordenProdDestino = "" Then
-            ordenProdDestino = WinPantallaSeleccionar(campos, "", False, "{OmitirAnulados} AND Estado='Provisional'")
+            ordenProdDestino = WinPantallaSeleccionar(campos, "", False, "{OmitirAnulados} AND Estado IN ('Provisional','Pendiente')")
             ordenProdDestino = VCad(ordenProdDestino)
         End If
         If ordenProdDestino <> "" Then
@@ -170,6 +170,8 @@ Public Class __OrdenesProd
                     Return EstadosOrdenesCorte.OT_Generadas
                 Case "OT_DEFINITIVAS"
                     Return EstadosOrdenesCorte.OT_Definitivas
+                Case "OT_ENPRODUCCION"
+                    Return EstadosOrdenesCorte.OT_EnProduccion
                 Case "FINALIZADA"
                     Return EstadosOrdenesCorte.Finalizada
                 Case Else
@@ -251,13 +253,13 @@ Public Class __OrdenesProd
             Dim condFechas As String = _DB.SQL.CondicionFechas("P.FechaEntrega", fechaEntregaDesde, fechaEntregaHasta)
             ' Runs before the merge so it does not meet repeated forecast keys.
             BorrarPrevisionesDuplicadas(condFechas, fLog)
-            Dim sql As String = "Select P.* FROM ELVONEX_Pedidos P"
+            Dim sql As String = "SELECT P.* FROM (Select P.* FROM ELVONEX_Pedidos P"
             sql &= " WHERE 0<1 "
             If condFechas <> "" Then sql &= condFechas
             sql &= " UNION Select P.* FROM ELVONEX_Prevision P"
             sql &= " WHERE P.Linea Is NULL "
             If condFechas <> "" Then sql &= condFechas
-            sql &= " ORDER BY P.FechaEntrega,P.TipoCliente,P.CodCliente,P.CodCentro,P.CodArticulo,P.CodPedido"
+            sql &= ") P ORDER BY CAST(P.FechaEntrega As Date),P.TipoCliente,P.CodCliente,P.CodCentro,P.CodArticulo,P.CodPedido"
             Dim dtPedidos As DataTable = _DB.DataTable(sql)
             Dim m As Integer = 0
             If dtPedidos IsNot Nothing Then m = dtPedidos.Rows.Count
@@ -656,9 +658,9 @@ Public Class __OrdenesProd
         End If
 
         Dim fechaSa As String = ""
-        If StrInputBox("Fecha de sacrificio", fechaSa) Then
+        If StrInputBox("Fecha de sacrificio", fechaSa) AndAlso IsDate(fechaSa) Then
             ' FechaDeclaracionLote is cleared so the clone's lot is declared again. A sacrifice
-            ' date, when entered, must be a valid date.
+            ' date is stored only when a valid date is entered.
             Actualizar(CodigoNuevo, {"Fecha", "LoteDespiece", "FechaSacrificio", "FechaDeclaracionLote"}, {Fecha, loteDespieceNEW, CDate(fechaSa), "NULL"})
         Else
             Actualizar(CodigoNuevo, {"Fecha", "LoteDespiece", "FechaDeclaracionLote"}, {Fecha, loteDespieceNEW, "NULL"})
@@ -690,7 +692,7 @@ Public Class __OrdenesProd
                 If n > 1 Then
                     sql = "SELECT * FROM P_OrdenProdPT P WHERE 0<1 " & filtro
                     sql = sql & " AND P.Origen=" & _DB.SQL.PonComillas(origen)
-                    sql = sql & " AND P.CodPedido=" & _DB.SQL.PonComillas(codPedido)
+                    sql = sql & " AND COALESCE(P.CodPedido,'')=COALESCE(" & _DB.SQL.PonComillas(codPedido) & ",'')"
                     sql = sql & " AND P.FechaEntrega=" & _DB.SQL.A_Fecha(fechaEntrega)
                     sql = sql & " AND P.TipoCliente=" & _DB.SQL.PonComillas(tipoCliente)
                     sql = sql & " AND P.Cliente=" & _DB.SQL.PonComillas(Cliente)
@@ -1644,13 +1646,15 @@ Public Class __OrdenesProd
                                       udPrev As Integer, cajasPrev As Decimal, kgPrev As Decimal,
                                       estado As __Core.__Empresa.__Produccion.__OrdenProdPt.Estados) As Boolean
         ' The last order and line number are kept between calls. A run of inserts into the same
-        ' order reads MAX(Linea) once and then counts up. This holds only while no other path adds
-        ' lines to that order between two calls.
+        ' order counts up from the last number, and MAX(Linea) is read again so lines added to
+        ' that order by other paths are not reused.
         Static _LineaProd_Ordentrabajo As Integer
         Static _LineaProd_ordenProd As String
         Dim linea As Integer
         If _LineaProd_ordenProd = ordenProd Then
             linea = _LineaProd_Ordentrabajo + 1
+            Dim eeAct = _DB.DimeValorCampo("SELECT MAX(Linea) FROM " & _StrP.OrdenProdPt.Tabla & " WHERE OrdenProd=" & _DB.SQL.PonComillas(ordenProd))
+            If eeAct <> "" AndAlso CInt(eeAct) >= linea Then linea = CInt(eeAct) + 1
         Else
             Dim ee = _DB.DimeValorCampo("SELECT MAX(Linea) FROM " & _StrP.OrdenProdPt.Tabla & " WHERE OrdenProd=" & _DB.SQL.PonComillas(ordenProd))
 
