@@ -612,10 +612,10 @@ Partial Public Class FrmMain
 
     Private Sub BBI_SattyAdminPanel_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BBI_SattyAdminPanel.ItemClick
         Try
-            Dim ventana As Satty.FrmSatty
-            ventana = New Satty.FrmSatty
-            ' The panel is modal, and the main window cannot be used until it closes.
-            ventana.ShowDialog()
+            Using ventana As New Satty.FrmSatty
+                ' The panel is modal, and the main window cannot be used until it closes.
+                ventana.ShowDialog()
+            End Using
 
         Catch ex As Exception
             DxFW.Alerts.Show(ex)
