@@ -74,6 +74,23 @@ Public Class FormPrincipalTests
     End Sub
 
     <Fact>
+    Public Sub EnteroNegativoYDobleEnteroSeEscribenEnSusBytes()
+        Using f = Conectada(_s.PuertoPlc)
+            f.TDb.Text = "13"
+            Assert.Equal("-2", EscribirYLeer(f, 2, "40", "-2"))
+            ' A DInt's four bytes, the high one first, read back as two Integers.
+            EscribirYLeer(f, 3, "50", "305419896")
+            f.CoTipoDato.SelectedIndex = 2
+            f.TDireccion.Text = "50"
+            f.BLeer.PerformClick()
+            Assert.Equal("4660", f.LDatoLeido.Text)
+            f.TDireccion.Text = "52"
+            f.BLeer.PerformClick()
+            Assert.Equal("22136", f.LDatoLeido.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RangoDeBytes()
         Using f = Conectada(_s.PuertoPlc)
             f.TDb.Text = "12"
