@@ -99,7 +99,7 @@ Partial Public Class FrmPlanMateriaPrima
                     Dim sSql As String = "SELECT P.ID,P.NetoOrigen FROM ELEM_RECEPCION P"
                     sSql &= " JOIN ARTICULOS A ON A.COD_ARTICULO=P.COD_ARTICULO"
                     sSql &= " WHERE " & DimeFiltro()
-                    sSql &= " AND FechaPrevista=" & _strP.Db.ToSql(FechaRequerida, False)
+                    sSql &= _strP.Db.GetDateFilter("FechaPrevista", FechaRequerida, FechaRequerida)
                     sSql &= " AND CodArticuloFinal=" & PLU.SQL_EntreComillas("'")
                     ' Advancing takes lots with the earliest UtilidadHasta first, delaying takes
                     ' the latest first. COD_PALET breaks ties so the order is repeatable.
