@@ -177,7 +177,24 @@ Public Class PlanificacionTests
                 Assert.Equal(1, QV.Core.SGI.db.Db.GetQueryValue_int("SELECT COUNT(*) FROM LOTES_DESPIECE WHERE LD_LOTE_SACRIFICIO='LS0001' AND LD_LOTE=" & QV.Core.Db.ToSql(lote)))
                 Assert.True(QV.Core.Empresa.MatV.Razas.Existe("DUR"))
                 Assert.Equal("DAC-0001", QV.Core.Db.GetQueryValue_s("SELECT FichaDAC FROM MV_Explotaciones WHERE Explotacion='ES460010001'"))
+                ' A carcass with no SAE sheet of its own keeps its farm's.
+                Assert.Equal("DAC-0001", QV.Core.Db.GetQueryValue_s("SELECT MIN(FichaDAC) FROM MV_PartidasLin WHERE Explotacion='ES460010001'"))
             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LineaDeCorteNoRepiteElNumeroDeOtraAnadidaEntreMedias()
+        Dim nueva = Function() QV.OrdenesProd.GenerarLineaProduccionCorte("OPC-0000961", "", 0, 0, 0, "Manual", "Expedicion", "", 0, "", "", "", Date.Today,
+                                                                       0, 0, 0, 0, 0, 0, StrTrazaCore.__Core.__Empresa.__Produccion.__OrdenProdPt.Estados.Pendiente)
+        Try
+            Assert.True(Run(nueva))
+            ' Line 2 added by another path, as a line moved into the order.
+            QV.Core.Db.Execute("INSERT INTO P_OrdenProdPt (OrdenProd, Plantilla, Fase, Linea, Detalle, Estado) VALUES ('OPC-0000961', 'Corte', '1', 2, 1, 'Pendiente')")
+            Assert.True(Run(nueva))
+            Assert.Equal(3, QV.Core.Db.GetQueryValue_int("SELECT MAX(Linea) FROM P_OrdenProdPt WHERE OrdenProd='OPC-0000961'"))
+        Finally
+            QV.Core.Db.Execute("DELETE FROM P_OrdenProdPt WHERE OrdenProd='OPC-0000961'")
+        End Try
     End Sub
 
     <Fact>
@@ -258,6 +275,12 @@ Public Class PlanificacionTests
                 Assert.True(QV.OrdenesTrabajo.ActivarSiguiente("OPC-0000001", "C21", activada))
                 Assert.Equal("OT-0000900", activada)
                 Assert.Equal("Activa", QV.OrdenesTrabajo.ValorCampo_s("OT-0000900", "Estado"))
+                ' A day with no work orders still lists every line.
+                Buscar(Of DevExpress.XtraEditors.ButtonEdit)(f, "TFecha").Text = Format(Date.Today.AddDays(20), "d")
+                Pulsar(f, "BBI_RehacerLista")
+                Dim lineas = Filas(Buscar(Of GridControl)(f, "GridLineas")).Select(Function(r) r("LineaProduccion").ToString()).ToList()
+                Assert.Contains("C21", lineas)
+                Assert.Contains("C22", lineas)
                 f.Close()
                 ' Line 21 keeps only the seed's active work order for the other tests.
                 QV.Core.Db.ExecuteWithParameters("DELETE FROM P_OrdenTrabajo WHERE OrdenTrabajo=@p0", "OT-0000900")
@@ -266,17 +289,27 @@ Public Class PlanificacionTests
 
     <Fact>
     Public Sub NecesidadesDeMateriaPrimaDelPlan()
-        Run(Sub()
-                Pulsar(Principal, "BBI_MateriaPrima")
-                Dim f = Principal.MdiChildren.OfType(Of FrmPlanMateriaPrima)().Last()
-                Pulsar(f, "BBI_RehacerLista")
-                Assert.Contains(Filas(Buscar(Of GridControl)(f, "GridStock")), Function(r) r("PLU").ToString() = "1003")
-                Buscar(Of DevExpress.XtraEditors.SimpleButton)(f, "BRehacerGridNecesidades").PerformClick()
-                Dim fila = Filas(Buscar(Of GridControl)(f, "GridNecesidadesPLU")).First(Function(r) r("PLU").ToString() = "1003")
-                Dim dia = VALRITO.Types.Date.WeekDayAbreviature_ES(Date.Today.AddDays(1)) & Format(Date.Today.AddDays(1), "dd")
-                Assert.Equal("150:100:50", CDbl(fila("Nec_" & dia)) & ":" & CDbl(fila("Act_" & dia)) & ":" & CDbl(fila("Dif_" & dia)))
-                f.Close()
-            End Sub)
+        ' Article 1002 is also needed the day after: a day of its own, after 1003's.
+        QV.Core.Db.Execute("INSERT INTO P_OrdenProdPt (OrdenProd, Plantilla, Fase, Linea, Detalle, Origen, ArtGen, Nombre, CodArticulo, Familia, Unidades, Cajas, Peso_kg, Orden," &
+                           " FechaEntrega, TipoCliente, Cliente, Centro, Estado) VALUES ('OPC-0000960', 'Corte', '1', 1, 1, 'Manual', 'LOMO', 'Panceta en tiras 400 g', '1002', 'PANC', 100, 10, 40, 1," &
+                           " CAST(GETDATE() + 2 AS DATE), 'C', '00909', '01', 'Pendiente')")
+        Try
+            Run(Sub()
+                    Pulsar(Principal, "BBI_MateriaPrima")
+                    Dim f = Principal.MdiChildren.OfType(Of FrmPlanMateriaPrima)().Last()
+                    Pulsar(f, "BBI_RehacerLista")
+                    Assert.Contains(Filas(Buscar(Of GridControl)(f, "GridStock")), Function(r) r("PLU").ToString() = "1003")
+                    Buscar(Of DevExpress.XtraEditors.SimpleButton)(f, "BRehacerGridNecesidades").PerformClick()
+                    Dim fila = Filas(Buscar(Of GridControl)(f, "GridNecesidadesPLU")).First(Function(r) r("PLU").ToString() = "1003")
+                    Dim dia = Function(n As Integer) VALRITO.Types.Date.WeekDayAbreviature_ES(Date.Today.AddDays(n)) & Format(Date.Today.AddDays(n), "dd")
+                    Assert.Equal("LOMO:150:100:50", fila("Generico").ToString() & ":" & CDbl(fila("Nec_" & dia(1))) & ":" & CDbl(fila("Act_" & dia(1))) & ":" & CDbl(fila("Dif_" & dia(1))))
+                    Assert.True(IsDBNull(fila("Nec_" & dia(2))))
+                    Assert.Equal(fila.Table.Columns.IndexOf("Dif_" & dia(1)) + 1, fila.Table.Columns.IndexOf("Nec_" & dia(2)))
+                    f.Close()
+                End Sub)
+        Finally
+            QV.Core.Db.Execute("DELETE FROM P_OrdenProdPt WHERE OrdenProd='OPC-0000960'")
+        End Try
     End Sub
 
     <Fact>
