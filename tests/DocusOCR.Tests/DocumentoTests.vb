@@ -127,6 +127,27 @@ Public Class DocumentoTests
     End Sub
 
     <Fact>
+    Public Sub TheGenericSupplierOfADeliveryNoteTakesItsDataFromItsLastDeliveryNote()
+        Dim f As FrmMain = Nothing
+        Dim doc = Abrir(f)
+        Try
+            Run(Sub()
+                    doc.NXE.DbEmpresa.Execute("INSERT INTO CABEALBC (SERIE, NUMDOC, FECHA, REFERENCIA, CODPRO, NOMPRO, NIFPRO, DTOPRO) VALUES ('1', 90, '2024-04-01', 'ALB-GEN', '0', 'ALMACEN GOMEZ', 'B4444', '28001')")
+                    Obtener(Of ToolStripMenuItem)(doc, "ALBARANMenuItem").PerformClick()
+                End Sub)
+            Escribir(doc, "TProveedor", "0")
+            Run(Sub()
+                    doc.TGenericoCif.Text = "B4444"
+                    Invocar(doc.TGenericoCif, "OnLeave", EventArgs.Empty)
+                End Sub)
+            Assert.Equal({"ALMACEN GOMEZ", "28001"}, {"TGenericoNombre", "TGenericoCodPostal"}.Select(Function(c) Texto(doc, c)))
+        Finally
+            Run(Sub() doc.NXE.DbEmpresa.Execute("DELETE FROM CABEALBC WHERE REFERENCIA = 'ALB-GEN'"))
+            Cerrar(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheTotalIsWorkedBackIntoTheFirstLinesPriceThroughVatAndDiscounts()
         Dim f As FrmMain = Nothing
         Dim doc = Abrir(f)
