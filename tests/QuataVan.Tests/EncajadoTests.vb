@@ -145,6 +145,36 @@ Public Class EncajadoTests
     End Sub
 
     <Fact>
+    Public Sub PaletDelRobotDistintoDelDeStrSeFinalizaUnaSolaVez()
+        Dim f = AbrirConElRobotPreparado()
+        Dim antes = QV.Core.Db.GetDataRow("SELECT CajasProd, UnidadesProd, PalesProd, kgProd FROM P_OrdenProdPt WHERE OrdenTrabajo='OT-0000001'").ItemArray
+        Apretar(f, "BFinalizarPale", LineaEncajado.Escribir("6"), LineaEncajado.Escribir("48"))
+        ' The robot starts another pallet than the one STR queued (its element under the other code).
+        Dim otro = Texto(f, "LPaletStr") & "9"
+        QV.Core.Db.ExecuteWithParameters("UPDATE ELEM_RECEPCION SET COD_PALET=@p0 WHERE COD_PALET=@p1", otro, Texto(f, "LPaletStr"))
+        _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.PALET, 20, otro)
+        _l.EscribirInt(LineaEncajado.DB_ROBOT, __Paletizador.INICIADO, 1)
+        LineaEncajado.Esperar(Function() Obtener(Of Control)(f, "LPaletRobot").Text = otro)
+        ' Forced to finish: the robot's pallet is finished in STR with the boxes confirmed, and cancelled in the robot.
+        Dim fin = Principal.BeginInvoke(New Action(Sub()
+                                                       LineaEncajado.Contestar(LineaEncajado.Boton(DialogResult.OK), LineaEncajado.Escribir("6"), LineaEncajado.Escribir("48"))
+                                                       Obtener(Of SimpleButton)(f, "BFinalizarRobot").PerformClick()
+                                                   End Sub))
+        Try
+            Dim unaVez = fin.AsyncWaitHandle.WaitOne(15000)
+            ' A second question for its boxes is closed unanswered, so that the test can end.
+            If Not unaVez Then Run(Sub() Application.OpenForms.Cast(Of Form)().Where(Function(v) v.Modal AndAlso v IsNot f).ToList().ForEach(Sub(v) v.Close()))
+            Assert.True(unaVez, "the pallet was asked to be finished again")
+            Assert.Equal(2, _l.LeerInt(LineaEncajado.DB_ROBOT, __Paletizador.ORDEN))
+            Assert.Equal(CInt(antes(0)) + 6, QV.Core.Db.GetQueryValue_int("SELECT CajasProd FROM P_OrdenProdPt WHERE OrdenTrabajo='OT-0000001'"))
+        Finally
+            ' The robot drops the cancelled pallet; the order line as it was, for the other tests.
+            _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.PALET, 20, "")
+            QV.Core.Db.ExecuteWithParameters("UPDATE P_OrdenProdPt SET CajasProd=@p0, UnidadesProd=@p1, PalesProd=@p2, kgProd=@p3 WHERE OrdenTrabajo='OT-0000001'", antes)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CajaQueLeeLaCamaraDelRobotSeDescifraEnSuArticuloYLote()
         _l.EscribirTexto(LineaEncajado.DB_ROBOT, __Paletizador.PALET, 20, "")
         Dim f = Abrir(True)
