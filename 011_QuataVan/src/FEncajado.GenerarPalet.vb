@@ -407,14 +407,11 @@ Partial Public Class FEncajado
                 RellenarOT(_OT)
                 RegistrarLog($"PALET ENCOLADO EN ROBOT {sscc}", True, False)
                 ' Every pallet record created for this robot pallet is locked, not only the first.
-                Dim primero As Boolean = True
                 For Each x In codsPales
-                    If primero Then
+                    If x = codsPales(0) Then
                         BloquearPaletEnviadoAlRobot(x)
-                        primero = False
                     Else
-                        Dim errMsg As String = ""
-                        _StrP.Core.Empresa.ProduccionElementos.Actualizar({x}, {"UsuBloqueo"}, {"ROBOT_" & _lineaRobotPaletizado.ToString}, Nothing, errMsg, False, False, True)
+                        _StrP.Core.Empresa.ProduccionElementos.Actualizar({x}, {"UsuBloqueo"}, {"ROBOT_" & _lineaRobotPaletizado.ToString})
                     End If
                 Next
                 Return PermitirDatosRobot(True)

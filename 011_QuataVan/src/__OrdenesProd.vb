@@ -1651,12 +1651,11 @@ Public Class __OrdenesProd
         Static _LineaProd_Ordentrabajo As Integer
         Static _LineaProd_ordenProd As String
         Dim linea As Integer
+        Dim ee = _DB.DimeValorCampo("SELECT MAX(Linea) FROM " & _StrP.OrdenProdPt.Tabla & " WHERE OrdenProd=" & _DB.SQL.PonComillas(ordenProd))
         If _LineaProd_ordenProd = ordenProd Then
             linea = _LineaProd_Ordentrabajo + 1
-            Dim eeAct = _DB.DimeValorCampo("SELECT MAX(Linea) FROM " & _StrP.OrdenProdPt.Tabla & " WHERE OrdenProd=" & _DB.SQL.PonComillas(ordenProd))
-            If eeAct <> "" AndAlso CInt(eeAct) >= linea Then linea = CInt(eeAct) + 1
+            If ee <> "" AndAlso CInt(ee) >= linea Then linea = CInt(ee) + 1
         Else
-            Dim ee = _DB.DimeValorCampo("SELECT MAX(Linea) FROM " & _StrP.OrdenProdPt.Tabla & " WHERE OrdenProd=" & _DB.SQL.PonComillas(ordenProd))
 
             If ee = "" Then
                 linea = 1

@@ -81,12 +81,12 @@ Public Class FormPrincipalTests
             ' A DInt's four bytes, the high one first, read back as two Integers.
             EscribirYLeer(f, 3, "50", "305419896")
             f.CoTipoDato.SelectedIndex = 2
-            f.TDireccion.Text = "50"
-            f.BLeer.PerformClick()
-            Assert.Equal("4660", f.LDatoLeido.Text)
-            f.TDireccion.Text = "52"
-            f.BLeer.PerformClick()
-            Assert.Equal("22136", f.LDatoLeido.Text)
+            Dim leer = Function(direccion As String)
+                           f.TDireccion.Text = direccion
+                           f.BLeer.PerformClick()
+                           Return f.LDatoLeido.Text
+                       End Function
+            Assert.Equal({"4660", "22136"}, {leer("50"), leer("52")})
         End Using
     End Sub
 
