@@ -219,7 +219,7 @@ Partial Public Class FrmMain
             Me.Text = "...conectando " & empresa
             Refresh()
 
-            NXE.ActualizarCache()
+            NXE?.ActualizarCache()
 
             ' For the company that is already active, it is disconnected and reconnected rather
             ' than switched.
@@ -371,7 +371,7 @@ Partial Public Class FrmMain
                 Me.BBI_ActualizarCache.Visibility = BarItemVisibility.Never
             End If
 
-            If EstoyConectadoNax Then
+            If Nax?.StrActiveX?.EnlaceValido Then
                 TUsuario.EditValue = Nax.StrActiveX.Usuario
                 Me.BSI_Nax.ItemAppearance.Normal.ForeColor = System.Drawing.Color.DarkGreen
                 CoEmpresa.EditValue = NXE?.StrNax?.StrActiveX?.EmpresaActiva

@@ -32,6 +32,13 @@ Public Class ArranqueTests
     End Sub
 
     <Fact>
+    Public Sub ACompanyThatCantBeOpenedLeavesTheWindowDisconnected()
+        Dim salida = Arrancar("LicenceULID: 01JD0C05CR000000000000TEST", "a3Erp_User: ADMIN", Password, "a3Erp_Company: NOEXISTE")
+        Assert.Contains(salida, Function(l) l.StartsWith("Mensaje: No se ha podido conectar a la empresa NOEXISTE"))
+        Assert.EndsWith(" - (Revise configuración)", salida.Last())
+    End Sub
+
+    <Fact>
     Public Sub WithNoErpUserTheStartOpensTheSetupFirst()
         Dim salida = Arrancar("LicenceULID: ", "a3Erp_User: ", "a3Erp_Company: DEMO")
         Assert.True(salida.Any(), "DocusOCR no mostró nada")
