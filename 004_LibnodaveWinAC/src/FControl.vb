@@ -315,7 +315,7 @@ Public Class FControl
                                     Case __Variable.TiposDato.t_Byte
                                         res = _Lib.EscribirByte(.DB, .Direccion, CByte(Valor))
                                     Case __Variable.TiposDato.t_DInt
-                                        res = _Lib.EscribirInt(.DB, .Direccion, CInt(Valor))
+                                        res = _Lib.EscribirDInt(.DB, .Direccion, CInt(Valor))
                                     Case __Variable.TiposDato.t_Int
                                         res = _Lib.EscribirInt(.DB, .Direccion, CInt(Valor))
                                     Case __Variable.TiposDato.t_String
@@ -380,7 +380,7 @@ Public Class FControl
                                 Case __Variable.TiposDato.t_Byte
                                     res = _Lib.LeerByte(.DB, .Direccion)
                                 Case __Variable.TiposDato.t_DInt
-                                    res = _Lib.LeerInt(.DB, .Direccion)
+                                    res = _Lib.LeerDInt(.DB, .Direccion)
                                 Case __Variable.TiposDato.t_Int
                                     res = _Lib.LeerInt(.DB, .Direccion)
                                 Case __Variable.TiposDato.t_String

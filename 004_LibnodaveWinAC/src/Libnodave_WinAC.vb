@@ -114,6 +114,12 @@ Public Class Libnodave_WinAC
         Return v
     End Function
 
+    ''' <summary>A 32-bit signed integer, high byte first.</summary>
+    Public Function LeerDInt(DB As Integer, Posicion As Integer) As Integer
+        Dim b = LeerValor(DB, Posicion, 4)
+        Return (CInt(b(0)) << 24) Or (CInt(b(1)) << 16) Or (CInt(b(2)) << 8) Or b(3)
+    End Function
+
     Public Function LeerString(DB As Integer, Posicion As Integer, NumBytes As Integer) As String
         Return Latin1.GetString(LeerValor(DB, Posicion, NumBytes), 0, NumBytes)
     End Function
@@ -141,6 +147,11 @@ Public Class Libnodave_WinAC
     ''' <summary>A 16-bit integer, high byte first.</summary>
     Public Function EscribirInt(DB As Integer, Posicion As Integer, Valor As Integer) As Boolean
         Return Escribir(DB, Posicion, 2, New Byte() {CByte((Valor >> 8) And &HFF), CByte(Valor And &HFF)})
+    End Function
+
+    ''' <summary>A 32-bit integer, high byte first.</summary>
+    Public Function EscribirDInt(DB As Integer, Posicion As Integer, Valor As Integer) As Boolean
+        Return Escribir(DB, Posicion, 4, New Byte() {CByte((Valor >> 24) And &HFF), CByte((Valor >> 16) And &HFF), CByte((Valor >> 8) And &HFF), CByte(Valor And &HFF)})
     End Function
 
     Public Function EscribirString(DB As Integer, Posicion As Integer, Valor As String) As Boolean

@@ -39,17 +39,20 @@ Public Class FControlTests
     <Fact>
     Public Sub EscribirLanzaVariableEscrita()
         Dim Vars = {New __Variable("Contador", "Contador", 22, 4, 2, __Variable.TiposDato.t_Int, True, True, True, ""),
-                    New __Variable("Estado", "Estado", 22, 8, 1, __Variable.TiposDato.t_Byte, True, True, True, "")}
+                    New __Variable("Estado", "Estado", 22, 8, 1, __Variable.TiposDato.t_Byte, True, True, True, ""),
+                    New __Variable("Total", "Total", 22, 10, 4, __Variable.TiposDato.t_DInt, True, True, True, "")}
         Dim Escritas As New Dictionary(Of String, Object)
         Using f As New FControl(Conexion(), 0, Vars)
             AddHandler f.Variable_Escrita, Sub(v, valor) Escritas(v.Variable) = valor
             f.Show()
             Assert.True(f.Escribir("Contador", 4321))
             Assert.True(f.Escribir("Estado", 9))
+            Assert.True(f.Escribir("Total", -100000))
             Assert.Equal(4321, Escritas("Contador"))
             Assert.Equal(9, Escritas("Estado"))
             Assert.Equal(4321, f.LeerVariable("Contador"))
             Assert.Equal(CByte(9), f.LeerVariable("Estado"))
+            Assert.Equal(-100000, f.LeerVariable("Total"))
         End Using
     End Sub
 
