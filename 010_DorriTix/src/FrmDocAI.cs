@@ -511,9 +511,9 @@ namespace DorriTix
 
             // Graba la factura
             decimal idFra = f.Grabar();
-            // Status and ErrorMessage are set right after Grabar, whatever its result.
-            // ErrorMessage carries the new invoice id rather than an error.
-            r.Status = "Processed";
+            // Status is set only for a saved invoice. ErrorMessage carries the new invoice id
+            // rather than an error.
+            if (idFra > decimal.Zero) r.Status = "Processed";
             r.ErrorMessage = idFra.ToString();
             // Cierra  el documento
             f.Acabar();
