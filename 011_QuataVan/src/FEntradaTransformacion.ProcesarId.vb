@@ -188,8 +188,6 @@ Partial Public Class FEntradaTransformacion
                                                 If conteoPls = 1 Then esPaletSalidaTrans = True
                                             End If
 
-                                            esPaletSalidaTrans = True
-
                                             ' RellenarSSCC handles the whole pallet. Row is
                                             ' cleared so the per-element step below does nothing.
                                             If esPaletSalidaTrans Then

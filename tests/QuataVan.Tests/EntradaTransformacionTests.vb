@@ -55,11 +55,19 @@ Public Class EntradaTransformacionTests
                 avisos.Add(Obtener(Of LabelControl)(f, "LInfoOK").Text)
                 Escanear(f, "0000000000012")
                 avisos.Add(Obtener(Of LabelControl)(f, "LInfoOK").Text & " " & Obtener(Of LabelControl)(f, "LLoteDestino").Text)
+                ' A pallet of several raw-material elements asks which one enters; cancelled, none does.
+                Responder(Of FGridLista)(Sub(g)
+                                             avisos.Add(g.Text)
+                                             g.DialogResult = DialogResult.Cancel
+                                         End Sub, Function(g) g.Text = "Seleccione el ID")
+                ResponderMensaje(DialogResult.OK, Sub(m) avisos.Add(Obtener(Of String)(m, "msgbox_text")))
+                Escanear(f, "384360200000000042")
             End Sub)
         Assert.Equal({"Transformacion", "L21001", "OPC-0000001", "OT-0000001", "C21", "1001"},
                      Elemento("0000000000011", "DESTINO", "Lote2Destino", "OpDestino", "OtDestino", "LineaProdDestino", "CodArticuloFinal"))
         Dim nuevo = Elemento("0000000000012", "Lote2Destino")(0)
-        Assert.Equal({"OK - Línea C21", "OK - Línea C21 " & nuevo}, avisos.ToArray())
+        Assert.Equal({"OK - Línea C21", "OK - Línea C21 " & nuevo, "Seleccione el ID", "CANCELADO"}, avisos.ToArray())
+        Assert.Equal({"Almacen"}, Elemento("0000000000013", "DESTINO"))
         Dim lote = QV.Core.Db.GetDataRow("SELECT LoteDes, LineaProduccion, OrdenTrabajo, CodArtFinal, IdMpCambioLote FROM P_Lotes WHERE Lote='" & nuevo & "'")
         Assert.Equal({"LD0102", "C21", "OT-0000001", "1001", "0000000000012"}, lote.ItemArray.Select(Function(v) v.ToString()).ToArray())
         Assert.Equal(Right(Date.Today.Year.ToString(), 1) & Date.Today.DayOfYear.ToString("000"), nuevo.Substring(0, 4))
