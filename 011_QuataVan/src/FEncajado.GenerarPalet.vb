@@ -47,7 +47,7 @@ Partial Public Class FEncajado
                         Else
                             _expedicion = _producto.Expedicion(codPedido, linPedido)
                             _ordenPedido = 0
-                            RellenarOT(_OT)
+                            RellenarOT(_OT, True)
                             PermitirDatosRobot(True)
                         End If
                     End If
@@ -536,7 +536,7 @@ Partial Public Class FEncajado
                     Dim codOT_nx As String = ""
                     If _StrP.OrdenesTrabajo.ActivarSiguiente(_OP, _LineaProd_Plan, codOT_nx) Then
                         _OT = codOT_nx
-                        RellenarOT(_OT)
+                        RellenarOT(_OT, True)
                     Else
                         _StrP.Core.Utilidades.W_Ko("No hay más órdenes", 0, False)
                     End If
@@ -546,7 +546,7 @@ Partial Public Class FEncajado
                 End If
             Else
                 _expedicion = _producto.Expedicion(codpedido, linPedido)
-                RellenarOT(_OT)
+                RellenarOT(_OT, True)
             End If
             Return True
         Else

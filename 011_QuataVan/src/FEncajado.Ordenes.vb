@@ -43,15 +43,14 @@ Partial Public Class FEncajado
     End Function
 
 
-    Private Function RellenarOT(ByVal ot As String) As Boolean
+    Private Function RellenarOT(ByVal ot As String, Optional IncorporarPosicion As Boolean = False) As Boolean
 
         Dim iPedido As Integer
-        Dim IncorporarPosicion As Boolean
-        Dim OrdenPedido As Integer
         RellenarOT = False
         Try
 
-            ' Asking for the OT that is already active returns True without reloading anything.
+            ' Asking for the OT that is already active returns True without reloading anything,
+            ' unless a new customer order is to be shown.
             If ot = _OT AndAlso IncorporarPosicion = False Then
                 RellenarOT = True
                 Exit Function
@@ -83,7 +82,7 @@ Partial Public Class FEncajado
             If _expedicion.codPedido = "" Then
 
                 Dim s_Nombre As String = "", s_Nombre2 As String = "", s_calle As String = ""
-                Dim CodPedido As String = _StrP.OrdenProdPt.DimePedidoOT_Activa(_OP, _OT, "", "", iPedido, s_Nombre, s_Nombre2, s_calle, OrdenPedido)
+                Dim CodPedido As String = _StrP.OrdenProdPt.DimePedidoOT_Activa(_OP, _OT, "", "", iPedido, s_Nombre, s_Nombre2, s_calle, _ordenPedido)
                 _expedicion = _producto.Expedicion(CodPedido, iPedido)
             End If
 
@@ -380,7 +379,7 @@ Partial Public Class FEncajado
 
             If codPedido <> "" Then
                 _expedicion = _producto.Expedicion(codPedido, iPed)
-                RellenarOT(_OT) : Return True
+                RellenarOT(_OT, True) : Return True
             End If
 
             ' Reached when no further order exists in the chosen direction.

@@ -214,6 +214,23 @@ Public Class EncajadoTests
     End Sub
 
     <Fact>
+    Public Sub ElPedidoSiguienteDeLaOrdenDeTrabajoSeMuestra()
+        ' A second customer order of the work order, after PV-0001.
+        QV.OrdenProdPt.Nuevo({"OrdenProd", "Plantilla", "Fase", "Linea", "Detalle", "Orden", "CodArticulo", "Unidades", "Cajas", "LineaProduccion", "OrdenTrabajo", "CodPedido", "LineaPedido", "Estado"},
+                             {"OPC-0000001", "Corte", "1", 8, 1, 8, "1001", 80, 10, "C21", "OT-0000001", "PV-0002", 1, "OT_EnProduccion"})
+        Try
+            Dim f = Abrir(False)
+            Dim primero = Texto(f, "LPlataforma")
+            Apretar(f, "BPedSiguiente")
+            Assert.Equal("00909-02", Texto(f, "LPlataforma"))
+            Apretar(f, "BPedAnterior")
+            Assert.Equal(primero, Texto(f, "LPlataforma"))
+        Finally
+            QV.Core.Db.ExecuteWithParameters("DELETE FROM P_OrdenProdPt WHERE OrdenProd=@p0 AND Linea=8", "OPC-0000001")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OtraOrdenDeTrabajoSeActivaYSeEncaja()
         ' A paused work order of the same order on line 21, for article 1002.
         QV.OrdenesTrabajo.Nuevo({"OrdenTrabajo", "Nombre", "Estado", "CodArticulo", "Fecha", "LineaProduccion", "Orden", "OrdenProd"},
