@@ -212,7 +212,7 @@ Public Class FEnfardadoManual
 
                 Dim codigoPalet As String = _StrP.Core.Empresa.ProduccionElementos.Nuevo_PT(logistica, fechaEnvasado, fechaLote, 0, lote, lote, UbicacionEnfardado, "", atributos, valores, "")
                 ' Nuevo_PT has already recorded the pallet at this point. If the controller
-                ' rejects it, that record stays and only "ERROR" is shown.
+                ' rejects it, that record is deleted and "ERROR" is shown.
                 If _plc.NuevoPaletEnEntrada(Me.TDatosEnvio.Text) Then
                     Me._formEnfardado.RegistrarLog("NuevoPalet:" & Me.TDatosEnvio.Text, True, False)
                     _StrP.Core.Utilidades.W_Ok("OK - " & Me.TDatosEnvio.Text, 0)
@@ -227,6 +227,7 @@ Public Class FEnfardadoManual
                     Me.Close()
                     Return True
                 Else
+                    _StrP.Core.Empresa.ProduccionElementos.BorrarElemento(codigoPalet, False, "")
                     SW.Util.DarMensaje("ERROR")
                     Return False
                 End If
