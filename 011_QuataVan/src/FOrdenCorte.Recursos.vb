@@ -211,11 +211,12 @@ Partial Public Class FOrdenCorte
         End If
 
         If ChAgruparPorFechaProd.Checked Then
-            If IsDate(dr("FechaEntrega")) Then
-                Dim fechaProd As Date = CDate(dr("FechaEntrega"))
-                where &= " AND FechaEntrega=" & _StrP.dbE.SQL.A_Fecha(fechaProd)
+            ' The production date is the order's (P_OrdenProd.Fecha), as the summary groups it.
+            If IsDate(dr("FechaProduccion")) Then
+                Dim fechaProd As Date = CDate(dr("FechaProduccion"))
+                where &= " AND OrdenProd IN (SELECT OrdenProd FROM P_OrdenProd WHERE Fecha=" & _StrP.dbE.SQL.A_Fecha(fechaProd) & ")"
             Else
-                where &= " AND FechaEntrega IS NULL"
+                where &= " AND OrdenProd IN (SELECT OrdenProd FROM P_OrdenProd WHERE Fecha IS NULL)"
             End If
         End If
 

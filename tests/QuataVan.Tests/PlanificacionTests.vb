@@ -425,6 +425,27 @@ Public Class PlanificacionTests
     End Sub
 
     <Fact>
+    Public Sub LineaParaLasLineasDeUnaFechaDeProduccionDelResumen()
+        Run(Sub()
+                Dim aviso As String = Nothing, lineas = 0
+                Responder(Of FOrdenCorte)(Sub(fc)
+                                              Buscar(Of DevExpress.XtraTab.XtraTabControl)(fc, "XtraTabControl1").SelectedTabPageIndex = 1
+                                              Buscar(Of DevExpress.XtraEditors.CheckEdit)(fc, "ChAgruparPorFechaProd").Checked = True
+                                              Seleccionar(Vista(fc, "GridResumen"), Function(r) True)
+                                              Responder(Of Form)(Sub(w)
+                                                                     If TypeOf w Is FAsignarAOrdenPT Then lineas = Obtener(Of DataTable)(w, "_seleccion").Rows.Count Else aviso = Obtener(Of String)(w, "msgbox_text")
+                                                                     w.Close()
+                                                                 End Sub, Function(w) TypeOf w Is FAsignarAOrdenPT OrElse w.GetType().Name = "MessageBoxForm")
+                                              Buscar(Of DevExpress.XtraEditors.SimpleButton)(fc, "BResumenAsignarLineaProd").PerformClick()
+                                              Pulsar(fc, "BBI_Cancelar")
+                                          End Sub)
+                QV.OrdenesProd.WinPantallaEditar("OPC-0000001")
+                Assert.Null(aviso)
+                Assert.Equal(2, lineas)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub UnidadesPrevistasDeLosPedidosSeCalculan()
         Run(Sub()
                 QV.OrdenesProd.Nuevo({"OrdenProd", "Nombre", "Plantilla", "TipoOrden", "Fecha", "Estado"}, {"OPD-0000950", "Despiece con pedidos", "Corte", "Despiece", Date.Today, "Pendiente"})
